@@ -1,0 +1,52 @@
+Partial Class Settings
+    Inherits System.Windows.Forms.Form
+
+    Friend WithEvents OK_Button As System.Windows.Forms.Button
+    Friend WithEvents Cancel_Button As System.Windows.Forms.Button
+    Friend WithEvents P1 As System.Windows.Forms.PictureBox
+    Friend WithEvents PPA As System.Windows.Forms.Label
+    Friend WithEvents PPP As System.Windows.Forms.Label
+    Friend WithEvents P2 As System.Windows.Forms.PictureBox
+    Friend WithEvents Voortgang As System.Windows.Forms.Label
+    Friend WithEvents P3 As System.Windows.Forms.PictureBox
+    Friend WithEvents Afstoottimer As System.Windows.Forms.Label
+    Friend WithEvents P4 As System.Windows.Forms.PictureBox
+    Friend WithEvents Opstart As System.Windows.Forms.Label
+    Friend WithEvents P5 As System.Windows.Forms.PictureBox
+    Friend WithEvents Emailsetting As System.Windows.Forms.Label
+    Friend WithEvents Geluid As System.Windows.Forms.Label
+    Friend WithEvents Bell As System.Windows.Forms.Label
+    Friend WithEvents PBell As System.Windows.Forms.PictureBox
+    Friend WithEvents Beep As System.Windows.Forms.Label
+    Friend WithEvents DubbelAfdruk As System.Windows.Forms.Label
+    Friend WithEvents PAfdr As System.Windows.Forms.PictureBox
+    Friend WithEvents Inspeeltijd As System.Windows.Forms.Label
+    Friend WithEvents InspeelBeep As System.Windows.Forms.PictureBox
+    Friend WithEvents PBeep As System.Windows.Forms.PictureBox
+    Friend WithEvents PTimeoutAutostart As System.Windows.Forms.PictureBox
+    Friend WithEvents TimeoutAutostart As System.Windows.Forms.Label
+    Friend WithEvents P10Sec As System.Windows.Forms.PictureBox
+    Friend WithEvents Ting10Seconden As System.Windows.Forms.Label
+    Friend WithEvents Backup As System.Windows.Forms.Label
+    Friend WithEvents Maken As System.Windows.Forms.Label
+    Friend WithEvents Terug As System.Windows.Forms.Label
+    Friend WithEvents Printer As System.Windows.Forms.Label
+    Friend WithEvents AutoBackup As System.Windows.Forms.Label
+    Friend WithEvents AutoB As System.Windows.Forms.PictureBox
+    Friend WithEvents Timer1 As System.Windows.Forms.Timer
+    Friend WithEvents BackupMelding As System.Windows.Forms.Label
+    Friend WithEvents AutoEmail As System.Windows.Forms.Label
+    Friend WithEvents AutoEm As System.Windows.Forms.PictureBox
+    Friend WithEvents Timer2 As System.Windows.Forms.Timer
+    Friend WithEvents InfoL As System.Windows.Forms.Label
+    Friend WithEvents BackupSturen As System.Windows.Forms.PictureBox
+    Friend WithEvents BackupSturenL As System.Windows.Forms.Label
+    Friend WithEvents ResetWedstrijdL As System.Windows.Forms.Label
+    Friend WithEvents Resetwedstrijd As System.Windows.Forms.PictureBox
+    Friend WithEvents BlockPuntenL As System.Windows.Forms.Label
+    Friend WithEvents BlockPuntenP As System.Windows.Forms.PictureBox
+    Friend WithEvents Remote As System.Windows.Forms.Label
+    Friend WithEvents Relat As System.Windows.Forms.Label
+    Friend WithEvents RelatP As System.Windows.Forms.PictureBox
+    Friend WithEvents Winsluiten As System.Windows.Forms.Label
+End Class

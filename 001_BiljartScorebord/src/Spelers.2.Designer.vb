@@ -1,0 +1,57 @@
+Partial Class Spelers
+    Inherits System.Windows.Forms.Form
+
+    Friend WithEvents TextBox1 As System.Windows.Forms.TextBox
+    Friend WithEvents TextBox2 As System.Windows.Forms.TextBox
+    Friend WithEvents TextBox3 As System.Windows.Forms.TextBox
+    Friend WithEvents TextBox4 As System.Windows.Forms.TextBox
+    Friend WithEvents TextBox5 As System.Windows.Forms.TextBox
+    Friend WithEvents TextBox6 As System.Windows.Forms.TextBox
+    Friend WithEvents TextBox7 As System.Windows.Forms.TextBox
+    Friend WithEvents TextBox8 As System.Windows.Forms.TextBox
+    Friend WithEvents TextBox9 As System.Windows.Forms.TextBox
+    Friend WithEvents TextBox10 As System.Windows.Forms.TextBox
+    Friend WithEvents TSP1 As System.Windows.Forms.TextBox
+    Friend WithEvents TSP2 As System.Windows.Forms.TextBox
+    Friend WithEvents TSP3 As System.Windows.Forms.TextBox
+    Friend WithEvents TSP4 As System.Windows.Forms.TextBox
+    Friend WithEvents TSP5 As System.Windows.Forms.TextBox
+    Friend WithEvents TSP6 As System.Windows.Forms.TextBox
+    Friend WithEvents TSP7 As System.Windows.Forms.TextBox
+    Friend WithEvents TSP8 As System.Windows.Forms.TextBox
+    Friend WithEvents TSP9 As System.Windows.Forms.TextBox
+    Friend WithEvents TSP10 As System.Windows.Forms.TextBox
+    Friend WithEvents TextBox11 As System.Windows.Forms.TextBox
+    Friend WithEvents TextBox12 As System.Windows.Forms.TextBox
+    Friend WithEvents TextBox13 As System.Windows.Forms.TextBox
+    Friend WithEvents TSP11 As System.Windows.Forms.TextBox
+    Friend WithEvents TSP12 As System.Windows.Forms.TextBox
+    Friend WithEvents TSP13 As System.Windows.Forms.TextBox
+    Friend WithEvents TextBox14 As System.Windows.Forms.TextBox
+    Friend WithEvents TextBox15 As System.Windows.Forms.TextBox
+    Friend WithEvents TextBox16 As System.Windows.Forms.TextBox
+    Friend WithEvents TextBox17 As System.Windows.Forms.TextBox
+    Friend WithEvents TextBox18 As System.Windows.Forms.TextBox
+    Friend WithEvents TextBox19 As System.Windows.Forms.TextBox
+    Friend WithEvents TextBox20 As System.Windows.Forms.TextBox
+    Friend WithEvents TextBox21 As System.Windows.Forms.TextBox
+    Friend WithEvents TextBox22 As System.Windows.Forms.TextBox
+    Friend WithEvents TextBox23 As System.Windows.Forms.TextBox
+    Friend WithEvents TextBox24 As System.Windows.Forms.TextBox
+    Friend WithEvents TSP14 As System.Windows.Forms.TextBox
+    Friend WithEvents TSP15 As System.Windows.Forms.TextBox
+    Friend WithEvents TSP16 As System.Windows.Forms.TextBox
+    Friend WithEvents TSP17 As System.Windows.Forms.TextBox
+    Friend WithEvents TSP18 As System.Windows.Forms.TextBox
+    Friend WithEvents TSP19 As System.Windows.Forms.TextBox
+    Friend WithEvents TSP20 As System.Windows.Forms.TextBox
+    Friend WithEvents TSP21 As System.Windows.Forms.TextBox
+    Friend WithEvents TSP22 As System.Windows.Forms.TextBox
+    Friend WithEvents TSP23 As System.Windows.Forms.TextBox
+    Friend WithEvents TSP24 As System.Windows.Forms.TextBox
+    Friend WithEvents StartTimer As System.Windows.Forms.Timer
+    Friend WithEvents OpenScore As System.Windows.Forms.Label
+    Friend WithEvents TextModeKnop As System.Windows.Forms.Label
+    Friend WithEvents Knipper As System.Windows.Forms.Timer
+    Friend WithEvents Help_Button As System.Windows.Forms.Label
+End Class
