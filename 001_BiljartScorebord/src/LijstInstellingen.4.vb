@@ -105,7 +105,7 @@ Partial Public Class LijstInstellingen
                 Else : Spelers.MeetAfstoottijd = False
                 End If
                 Spelers.LijstNummer = 2
-                Spelers.WedstrijdOpslagSubMap = Spelers.WedstrijdOpslagMap + "KLein-Band\"
+                Spelers.WedstrijdOpslagSubMap = Spelers.WedstrijdOpslagMap + "Klein-Band\"
                 Spelers.GegevensOpslagBestand = Spelers.SettingMap + "Klein-Band.dat"
 
             Case 3
@@ -142,7 +142,7 @@ Partial Public Class LijstInstellingen
                 Else : Spelers.MeetAfstoottijd = False
                 End If
                 Spelers.LijstNummer = 3
-                Spelers.WedstrijdOpslagSubMap = Spelers.WedstrijdOpslagMap + "KLein-Kader\"
+                Spelers.WedstrijdOpslagSubMap = Spelers.WedstrijdOpslagMap + "Klein-Kader\"
                 Spelers.GegevensOpslagBestand = Spelers.SettingMap + "Klein-Kader.dat"
 
             Case 4
@@ -178,7 +178,7 @@ Partial Public Class LijstInstellingen
                 Else : Spelers.MeetAfstoottijd = False
                 End If
                 Spelers.LijstNummer = 4
-                Spelers.WedstrijdOpslagSubMap = Spelers.WedstrijdOpslagMap + "KLein-Drieband\"
+                Spelers.WedstrijdOpslagSubMap = Spelers.WedstrijdOpslagMap + "Klein-Drieband\"
                 Spelers.GegevensOpslagBestand = Spelers.SettingMap + "Klein-Drieband.dat"
 
             Case 5

@@ -205,12 +205,12 @@ Partial Public Class Spelers
     ''' Fixed path on drive C. The trailing backslash lets sub-folder and file names be appended
     ''' directly.
     ''' </summary>
-    Friend WedstrijdOpslagMap As String = "C:\Biljart Scorebord Uitslagen\" 'Map waar alle uitslagen worden opgeslagen
+    Friend WedstrijdOpslagMap As String = If(IO.Path.DirectorySeparatorChar = "\"c, "C:", Environment.GetFolderPath(Environment.SpecialFolder.UserProfile)) & "\Biljart Scorebord Uitslagen\" 'Map waar alle uitslagen worden opgeslagen
     ''' <summary>
     ''' This is a sub-folder of WedstrijdOpslagMap, and both strings must be edited together if the
     ''' root changes.
     ''' </summary>
-    Friend Wedstrijdbladenmap As String = "C:\Biljart Scorebord Uitslagen\Wedstrijdbladen\"
+    Friend Wedstrijdbladenmap As String = If(IO.Path.DirectorySeparatorChar = "\"c, "C:", Environment.GetFolderPath(Environment.SpecialFolder.UserProfile)) & "\Biljart Scorebord Uitslagen\Wedstrijdbladen\"
     Friend WedstrijdOpslagSubMap As String = "" 'Sub-map die binnen WedstrjidOpslagMap wordt aangemaakt op basis van kies onderdeel
     Friend TBLocatie(1) As Int32
     Friend NoEnter As Boolean = False

@@ -29,7 +29,7 @@ Public Class ScorebordSync
     ''' This fixed folder holds LastFolder.dat and the discipline subfolders that Importeren fills
     ''' and Dubbels_Click reads.
     ''' </summary>
-    Dim WedstrijdOpslagMap As String = "C:\Biljart Scorebord Uitslagen\"
+    Dim WedstrijdOpslagMap As String = If(IO.Path.DirectorySeparatorChar = "\"c, "C:", Environment.GetFolderPath(Environment.SpecialFolder.UserProfile)) & "\Biljart Scorebord Uitslagen\"
     Dim LastUsedFolder As String
     Dim Canceled As Boolean = False
     ''' <summary>

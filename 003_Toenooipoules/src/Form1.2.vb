@@ -460,9 +460,9 @@ Partial Public Class Form1
     End Sub
 
     Sub FileError()
-        Foutmelding.Label1.Text = "Fout bij schrijven " & Openfile
-        Foutmelding.ShowDialog()
-        Foutmelding.Dispose()
+        Melding.Label1.Text = "Fout bij schrijven " & Openfile
+        Melding.ShowDialog()
+        Melding.Dispose()
         ' After a write error, all three lists are emptied and marked as changed.
         ListBox1.Items.Clear()
         ListBox2.Items.Clear()

@@ -170,7 +170,7 @@ Partial Public Class Form1
             SaveMap = System.IO.Path.GetDirectoryName(openFileUrl) + "\"
             Folder.Visible = True
             ' InStr returning 1 means the chosen folder starts with the standard list folder.
-            If InStr(SaveMap, "C:\BiljartScorebord Spelerslijsten\") = 1 Then
+            If InStr(SaveMap.Replace("/", "\"), Usermap.Replace("/", "\")) = 1 Then
                 Folder.Text = "Bestand geopend" + vbCrLf +
                 "vanuit de standaard" + vbCrLf + "opslagmap"
                 Folder.BackColor = Color.Yellow
@@ -283,13 +283,13 @@ Partial Public Class Form1
             ' For a new list whose default name is already taken: Yes overwrites it, and No asks
             ' for another name.
             If File.Exists(OpslagFile) Then
-                Bevestig.Label1.Text = "Bestand " + OpenFile + " bestaat reeds"
-                Bevestig.Label2.Text = "Bestand overschrijven?"
-                Bevestig.OK_Button.Text = "Ja"
-                Bevestig.Cancel_Button.Text = "Nee"
-                Bevestig.ShowDialog()
+                Vraag.Label1.Text = "Bestand " + OpenFile + " bestaat reeds"
+                Vraag.Label2.Text = "Bestand overschrijven?"
+                Vraag.OK_Button.Text = "Ja"
+                Vraag.Cancel_Button.Text = "Nee"
+                Vraag.ShowDialog()
 
-                If Bevestig.DialogResult = Windows.Forms.DialogResult.OK Then
+                If Vraag.DialogResult = Windows.Forms.DialogResult.OK Then
                     Try
                         Using Writer As StreamWriter = New StreamWriter(IniFile)
                             Writer.WriteLine("Nieuw.dat")
@@ -309,9 +309,9 @@ Partial Public Class Form1
                         ErrorTimer.Start()
                         e.Cancel = True
                     End Try
-                    Bevestig.Dispose()
+                    Vraag.Dispose()
                 Else
-                    Bevestig.Dispose()
+                    Vraag.Dispose()
                     Afsluiten.Ja.Text = "Okay"
                     Afsluiten.Nee.Text = "Annuleren"
                     Afsluiten.Label1.Text = "Geef nieuwe bestandsnaam"
@@ -354,15 +354,15 @@ Partial Public Class Form1
                 Application.DoEvents()
                 ' A cancelled or failed Save As needs confirmation before the form closes.
                 If FileIsSaved = False Then
-                    Bevestig.Label1.Text = "Bestand is niet opgeslagen"
-                    Bevestig.Label2.Text = "Doorgaan?"
-                    Bevestig.OK_Button.Text = "Ja"
-                    Bevestig.Cancel_Button.Text = "Nee"
-                    Bevestig.ShowDialog()
-                    If Bevestig.DialogResult = Windows.Forms.DialogResult.OK Then
-                        Bevestig.Dispose()
+                    Vraag.Label1.Text = "Bestand is niet opgeslagen"
+                    Vraag.Label2.Text = "Doorgaan?"
+                    Vraag.OK_Button.Text = "Ja"
+                    Vraag.Cancel_Button.Text = "Nee"
+                    Vraag.ShowDialog()
+                    If Vraag.DialogResult = Windows.Forms.DialogResult.OK Then
+                        Vraag.Dispose()
                     Else
-                        Bevestig.Dispose()
+                        Vraag.Dispose()
                         e.Cancel = True
                     End If
                 End If

@@ -106,7 +106,7 @@ Partial Public Class Form1
     Friend TaskBarHeight As Integer = My.Computer.Screen.Bounds.Height - My.Computer.Screen.WorkingArea.Height
     Friend ThuisploegInvullen As Boolean = False
     Friend ScorebordLijstNaam As String = ""
-    Friend ScorebordMap As String = Environment.GetFolderPath(Environment.SpecialFolder.LocalApplicationData) & "\BiljartScorebord\"
+    Friend ScorebordMap As String = Environment.GetFolderPath(Environment.SpecialFolder.LocalApplicationData) & "\Biljartscorebord\"
     ''' <summary>
     ''' Held in a Byte, so a scrollbar wider than 255 would overflow on assignment.
     ''' </summary>
@@ -129,8 +129,8 @@ Partial Public Class Form1
     Private OpslaanInOpenMap As Boolean = False
     Friend FileChanged As Boolean = False : Friend NieuwBestand As Boolean = False : Friend NieuwExcel As Boolean = False : Friend NieuwPdf As Boolean = False
     Private Lindex As Integer = 0
-    Friend OpenFile As String = "Spelerslijst.dat" : Friend Usermap As String = "C:\BiljartScorebord Spelerslijsten\" : Friend SaveMap As String = Usermap
-    Private LocalMap As String = Environment.GetFolderPath(Environment.SpecialFolder.LocalApplicationData) & "\BiljartScorebord\Spelerslijsten\"
+    Friend OpenFile As String = "Spelerslijst.dat" : Friend Usermap As String = If(IO.Path.DirectorySeparatorChar = "\"c, "C:", Environment.GetFolderPath(Environment.SpecialFolder.UserProfile)) & "\BiljartScorebord Spelerslijsten\" : Friend SaveMap As String = Usermap
+    Private LocalMap As String = Environment.GetFolderPath(Environment.SpecialFolder.LocalApplicationData) & "\Biljartscorebord\Spelerslijsten\"
     Private IniFile As String = ""
     ''' <summary>
     ''' Scale factors against a 1600 x 900 layout. Example: 1920 x 1080 gives 1.2 for both.

@@ -11,10 +11,10 @@ Public Class Lijstnaam
         ' even when that name is free.
         If UCase(TextBox1.Text) = "THUISPLOEG" And Form1.ListBox1.Items.Count > 15 Then
             Me.Visible = False
-            Foutmelding.Width = 1200
-            Foutmelding.Label1.Text = "Lijst " + Form1.Openbestand.Text + " bevat meer spelers dan toegestaan in de Thuisploeglijst (Maximum = 15)"
-            Foutmelding.ShowDialog()
-            Foutmelding.Dispose()
+            Melding.Width = 1200
+            Melding.Label1.Text = "Lijst " + Form1.Openbestand.Text + " bevat meer spelers dan toegestaan in de Thuisploeglijst (Maximum = 15)"
+            Melding.ShowDialog()
+            Melding.Dispose()
             Me.Visible = True
             Exit Sub
         End If

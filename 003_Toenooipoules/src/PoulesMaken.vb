@@ -95,11 +95,11 @@ Partial Public Class PoulesMaken
         ' These names are file or fax writers, not physical printers, so the default printer is
         ' reported as not connected.
         If PrintDialog1.PrinterSettings.PrinterName = "Microsoft Print to PDF" Or PrintDialog1.PrinterSettings.PrinterName = "Fax" Or PrintDialog1.PrinterSettings.PrinterName = "Microsoft XPS Document Writer" Then
-            AfdrukDialog.Width = 650
-            AfdrukDialog.Label1.Width = AfdrukDialog.Width - AfdrukDialog.Label1.Left * 2
-            AfdrukDialog.Label1.Text = "Standaardprinter is niet verbonden"
-            AfdrukDialog.ShowDialog()
-            AfdrukDialog.Dispose()
+            Melding.Width = 650
+            Melding.Label1.Width = Melding.Width - Melding.Label1.Left * 2
+            Melding.Label1.Text = "Standaardprinter is niet verbonden"
+            Melding.ShowDialog()
+            Melding.Dispose()
             Printing = False
             Button1.BackColor = Color.Yellow
             PDF.BackColor = Color.Yellow
@@ -108,10 +108,10 @@ Partial Public Class PoulesMaken
         End If
 
         If Not PrinterIsOnline(PrintDialog1.PrinterSettings.PrinterName) Then
-            AfdrukDialog.Label1.TextAlign = ContentAlignment.MiddleCenter
-            AfdrukDialog.Label1.Text = "Printer is niet verbonden"
-            AfdrukDialog.ShowDialog()
-            AfdrukDialog.Dispose()
+            Melding.Label1.TextAlign = ContentAlignment.MiddleCenter
+            Melding.Label1.Text = "Printer is niet verbonden"
+            Melding.ShowDialog()
+            Melding.Dispose()
             Printing = False
             Button1.BackColor = Color.Yellow
             PDF.BackColor = Color.Yellow
@@ -397,14 +397,14 @@ Partial Public Class PoulesMaken
             Threading.Thread.Sleep(1000)
 
 
-            Dialog1.Label1.Text = "Excel map openen?"
-            Dialog1.ShowDialog()
+            Vraag.Label1.Text = "Excel map openen?"
+            Vraag.ShowDialog()
             ' A result of 1 is DialogResult.OK.
-            If Dialog1.DialogResult = 1 Then
+            If Vraag.DialogResult = 1 Then
                 ' Opens the folder in a new Explorer window.
                 Process.Start("explorer.exe", String.Format("/n, /e, {0}", ExcelMap))
             End If
-            Dialog1.Dispose()
+            Vraag.Dispose()
         Catch
             PopupMelding.Longtime = True
             PopupMelding.Label1.Text = "Kan bestand niet schrijven"
@@ -472,11 +472,11 @@ Partial Public Class PoulesMaken
         ' Below 10 the PDF route is refused with a message. This check runs before the Printing
         ' guard.
         If VersieNr < 10 Then
-            AfdrukDialog.Width = 650
-            AfdrukDialog.Label1.Width = AfdrukDialog.Width - AfdrukDialog.Label1.Left * 2
-            AfdrukDialog.Label1.Text = WindowsNaam
-            AfdrukDialog.ShowDialog()
-            AfdrukDialog.Dispose()
+            Melding.Width = 650
+            Melding.Label1.Width = Melding.Width - Melding.Label1.Left * 2
+            Melding.Label1.Text = WindowsNaam
+            Melding.ShowDialog()
+            Melding.Dispose()
             Printing = False
             PDF.BackColor = Color.Yellow
             PrintDialog2.Dispose()
@@ -563,12 +563,12 @@ Partial Public Class PoulesMaken
             Button1.BackColor = Color.Yellow
             System.Threading.Thread.Sleep(500)
             PDF.BackColor = Color.Yellow
-            Dialog1.Label1.Text = "PDF map openen?"
-            Dialog1.ShowDialog()
-            If Dialog1.DialogResult = 1 Then
+            Vraag.Label1.Text = "PDF map openen?"
+            Vraag.ShowDialog()
+            If Vraag.DialogResult = 1 Then
                 Process.Start("explorer.exe", String.Format("/n, /e, {0}", PDFmap))
             End If
-            Dialog1.Dispose()
+            Vraag.Dispose()
 
 
         Catch

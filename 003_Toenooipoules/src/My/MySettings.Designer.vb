@@ -1,0 +1,18 @@
+Option Strict On
+Option Explicit On
+
+Namespace My
+
+    ''' <summary>The program's settings class, which MySettingsProperty hands out as My.Settings. It holds no settings.</summary>
+    Partial Friend NotInheritable Class MySettings
+        Inherits Global.System.Configuration.ApplicationSettingsBase
+
+        Private Shared defaultInstance As MySettings = CType(Global.System.Configuration.ApplicationSettingsBase.Synchronized(New MySettings()), MySettings)
+
+        Public Shared ReadOnly Property [Default]() As MySettings
+            Get
+                Return defaultInstance
+            End Get
+        End Property
+    End Class
+End Namespace
