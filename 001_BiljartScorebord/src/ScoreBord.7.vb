@@ -668,5 +668,4 @@ Partial Public Class Scorebord
         ActieTimer.Stop()
     End Sub
 
-    Private Declare Function SetCursorPos Lib "user32" (ByVal X As Int32, ByVal Y As Int32) As Int32
 End Class

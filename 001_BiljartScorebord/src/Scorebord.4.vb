@@ -1,7 +1,6 @@
 Partial Public Class Scorebord
     Inherits System.Windows.Forms.Form
 
-    Private Declare Function SetCursorPos Lib "user32" (ByVal X As Integer, ByVal Y As Integer) As Integer
 
     Private MatchReset As Boolean
     Private BackKey As Boolean

@@ -1,7 +1,6 @@
 Partial Public Class Scorebord
     Inherits System.Windows.Forms.Form
 
-    Public Declare Function SendMessageW Lib "user32" (ByVal hWnd As IntPtr, ByVal Msg As Integer, ByVal wParam As IntPtr, ByVal lParam As IntPtr) As IntPtr
     Private Noresetvraag As Boolean
     Private TussenTijd As Boolean
     Private Waiting As Boolean
@@ -19,8 +18,6 @@ Partial Public Class Scorebord
     ''' Sent back on the opposite volume key, VolDn on VolumeUp and VolUp on VolumeDown, so each
     ''' volume key's own volume change is cancelled out.
     ''' </summary>
-    Private Const VolUp As Integer = 655360
-    Private Const VolDn As Integer = 589824
     Private Const MsgNo As Integer = &H319
     Private WaitToReset As Boolean
     Private AllButtonsBlock As Boolean

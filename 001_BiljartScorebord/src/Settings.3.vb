@@ -9,13 +9,8 @@ Imports System.Runtime.InteropServices
 Partial Public Class Settings
     Inherits System.Windows.Forms.Form
 
-    Private Declare Function SetCursorPos Lib "user32" (ByVal X As Integer, ByVal Y As Integer) As Integer
-    Public Declare Auto Function RegisterWindowMessage Lib "User32.Dll" (ByVal lpString As String) As Integer
 
 #Region "Meldingen over vrije ruimte en verwijderbare schijven"
-    Const WM_DEVICECHANGE = &H219
-    Const DBT_DEVICEARRIVAL = &H8000
-    Const DBT_DEVICEREMOVECOMPLETE = &H8004
     Structure DEV_BROADCAST_HDR
         Dim dbch_size As Integer
         Dim dbch_devicetype As Integer

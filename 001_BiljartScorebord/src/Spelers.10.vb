@@ -3,11 +3,6 @@ Imports System.Threading
 Partial Public Class Spelers
     Inherits System.Windows.Forms.Form
 
-    Public Declare Function ShowCursor Lib "user32" _
-          (ByVal bShow As Integer) As Integer 'Je kan de cursor onzichtbaar maken
-    Public Declare Function HideCaret Lib "user32" (ByVal hwnd As Integer) As Integer
-    Private Declare Sub keybd_event Lib "user32" (ByVal bVk As Byte, bScan As Byte, dwFlags As Long, dwExtraInfo As Long)
-    Public Declare Function GetKeyState Lib "user32" (ByVal ByValnVirtKey As Integer) As Short
 
     Public Sub Openscorebord()
         ' The board is made fully transparent before its fields are reset, so the old values are

@@ -6,7 +6,6 @@ Partial Public Class Spelers
     ''' <summary>
     ''' Win32 virtual-key code for Num Lock, passed to GetKeyState and keybd_event.
     ''' </summary>
-    Public Const VK_NUMLOCK As Integer = 144
 
     ''' <summary>
     ''' Loads the display text, save folders, data file, turn limit and list number for the game

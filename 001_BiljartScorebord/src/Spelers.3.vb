@@ -156,12 +156,9 @@ Partial Public Class Spelers
     ''' The previous state is returned.
     ''' </summary>
     Private Function No_Sleep() As EXECUTION_STATE
-        Return SetThreadExecutionState(EXECUTION_STATE.System_Required Or EXECUTION_STATE.Display_Required Or EXECUTION_STATE.Continuous)
+        Return SetThreadExecutionState(EXECUTION_STATE.ES_SYSTEM_REQUIRED Or EXECUTION_STATE.ES_DISPLAY_REQUIRED Or EXECUTION_STATE.ES_CONTINUOUS)
     End Function
 
-    Const VolUp = 655360
-    Const VolDn = 589824
-    Const MsgNo = 793
     ''' <summary>
     ''' Runs before the focused control sees the key, and returning True swallows it. keyData is
     ''' matched by its number, so a key held with Shift, Ctrl or Alt gives a different value and

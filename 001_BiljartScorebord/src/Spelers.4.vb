@@ -4,7 +4,6 @@ Imports Biljart_Scorebord.Common
 Partial Public Class Spelers
     Inherits System.Windows.Forms.Form
 
-    Private Declare Function SetCursorPos Lib "user32" (ByVal X As Integer, ByVal Y As Integer) As Integer
     Private Sub Sluiten_Click(sender As Object, e As EventArgs)
         ' Closing only proceeds when no data entry or text input is active and MouseStatus is not
         ' negative; otherwise the click does nothing.

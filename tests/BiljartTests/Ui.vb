@@ -23,29 +23,54 @@ Friend Module Ui
         If fout IsNot Nothing Then Throw New Exception(fout.ToString(), fout)
     End Sub
 
+    ''' <summary>The texts of the dialogs that Start answered.</summary>
+    Friend ReadOnly Meldingen As New List(Of String)
+
     ''' <summary>
-    ''' Starts a program through its own entry point (My.MyApplication.Main), runs check on its main form once that form
-    ''' is shown, then closes it.
+    ''' Starts a program through its own entry point (My.MyApplication.Main). Every modal dialog that opens meanwhile is
+    ''' answered with its default button (its text is kept in Meldingen); once the main form T is shown with no dialog
+    ''' open, check runs on it, then sluit closes the program (by default the form's Close).
     ''' </summary>
-    Sub Start(programma As Reflection.Assembly, check As Action(Of Form))
+    Sub Start(Of T As Form)(check As Action(Of T), Optional sluit As Action(Of T) = Nothing)
+        Meldingen.Clear()
         OpUi(Sub()
                  Dim fout As Exception = Nothing
-                 Dim klok As New Windows.Forms.Timer With {.Interval = 300}
+                 Dim rustig As Integer = 0
+                 Dim klok As New Windows.Forms.Timer With {.Interval = 250}
                  AddHandler klok.Tick, Sub()
-                                           Dim hoofd = Application.OpenForms.Cast(Of Form)().FirstOrDefault(Function(f) f.Visible)
-                                           If hoofd Is Nothing Then Return
+                                           Dim dialoog = Application.OpenForms.Cast(Of Form)().FirstOrDefault(Function(f) f.Visible AndAlso f.Modal)
+                                           If dialoog IsNot Nothing Then
+                                               rustig = 0
+                                               Meldingen.Add(String.Join(" ", Alle(dialoog).OfType(Of Label)().Select(Function(l) l.Text)))
+                                               KlikStandaard(dialoog)
+                                               Return
+                                           End If
+                                           Dim hoofd = Application.OpenForms.OfType(Of T)().FirstOrDefault(Function(f) f.Visible)
+                                           rustig += 1
+                                           If hoofd Is Nothing OrElse rustig < 4 Then Return
                                            klok.Stop()
                                            Try
                                                check(hoofd)
                                            Catch ex As Exception
                                                fout = ex
                                            End Try
-                                           hoofd.Close()
+                                           If sluit Is Nothing Then hoofd.Close() Else sluit(hoofd)
                                        End Sub
                  klok.Start()
-                 programma.EntryPoint.Invoke(Nothing, {New String() {}})
+                 Try
+                     GetType(T).Assembly.EntryPoint.Invoke(Nothing, {New String() {}})
+                 Catch ex As Exception
+                     Throw New Exception("Meldingen: " & String.Join(" | ", Meldingen), ex)
+                 End Try
                  If fout IsNot Nothing Then Throw New Exception(fout.ToString(), fout)
              End Sub)
+    End Sub
+
+    ''' <summary>Presses a dialog's default button: its AcceptButton, else the one that says yes or okay.</summary>
+    Sub KlikStandaard(dialoog As Form)
+        Dim knop = TryCast(dialoog.AcceptButton, Button)
+        If knop Is Nothing Then knop = Alle(dialoog).OfType(Of Button)().FirstOrDefault(Function(b) {"Okay", "OK", "Ja", "Opslaan"}.Contains(b.Text.Replace("&", "")))
+        If knop IsNot Nothing Then knop.PerformClick() Else dialoog.Close()
     End Sub
 
     ''' <summary>
