@@ -129,11 +129,11 @@ Public Class ScorebordSync
         Try
 
 
-            If File.Exists(BackupZip) Then 'En bestand
+            If Directory.Exists(BackupZip) Then 'En bestand
                 'Bewaren laatste selekcie folder
 
                 Using writer As StreamWriter = New StreamWriter(WedstrijdOpslagMap & "LastFolder.dat")
-                    writer.Write(LastUsedFolder)
+                    writer.Write(backupteksten)
                 End Using
                 Application.DoEvents()
 
@@ -326,7 +326,7 @@ Public Class ScorebordSync
                     ' This strips the extraction prefix so the subfolder is kept. For example,
                     ' "...\WedstrijdData\Klein-Band\x.txt" becomes "Klein-Band\x.txt" under the
                     ' results folder.
-                    datanaam = datanaam.Replace(BackupZip & "\WedstrijdData\", "")
+                    datanaam = datanaam.Replace("/", "\").Replace(BackupZip.Replace("/", "\") & "\WedstrijdData\", "")
                     ' A file that already exists locally is counted and left untouched. Only
                     ' missing files are copied.
                     If Not File.Exists(WedstrijdOpslagMap & datanaam) Then
@@ -1003,15 +1003,15 @@ Public Class ScorebordSync
         Dim Halte As Integer = 0
 
         ' Pages are counted at 40 pieces each. For example, 85 pieces give haltezooiaantal 84, and
-        ' Math.Ceiling(84 / 40) = 3 pages.
+        ' Math.Ceiling(84 / 40) = 3 pages. The pages of an earlier print are cleared.
         AantalAfdrukBladen = Math.Ceiling(haltezooiaantal / 40)
-        ReDim Preserve AfdrukBladen(AantalAfdrukBladen)
+        ReDim AfdrukBladen(AantalAfdrukBladen)
         For I = 1 To AantalAfdrukBladen
             For ii = 0 To haltezooiaantal
-                ' Pieces are appended in order, at most 50 per page. The piece at index
+                ' Pieces are appended in order, at most 40 per page. The piece at index
                 ' haltezooiaantal is never added; Afdruk ends with vbNewLine, so that last piece
                 ' comes after the final line break.
-                If ii < 50 And Halte < haltezooiaantal Then
+                If ii < 40 And Halte < haltezooiaantal Then
                     AfdrukBladen(I) &= zooi(Halte)
                     Halte += 1
                 End If

@@ -1,3 +1,4 @@
+Imports System.Diagnostics
 Imports System.Threading
 
 <Assembly: CollectionBehavior(DisableTestParallelization:=True)>
@@ -106,5 +107,19 @@ Friend Module Ui
         Dim map = Path.Combine(Path.GetTempPath(), "biljarttest-" & Guid.NewGuid().ToString("N"))
         Directory.CreateDirectory(map)
         Return map
+    End Function
+
+    ''' <summary>The PDFs that the CUPS-PDF printer has written so far (for root in its spool folder, or ~/PDF).</summary>
+    Function PdfBestanden() As List(Of String)
+        Return {"/root/PDF", "/var/spool/cups-pdf/ANONYMOUS", Environment.GetEnvironmentVariable("HOME") & "/PDF"}.
+            Where(Function(m) Directory.Exists(m)).SelectMany(Function(m) Directory.GetFiles(m, "*.pdf")).Distinct().ToList()
+    End Function
+
+    ''' <summary>The text of a printed PDF (pdftotext).</summary>
+    Function PdfTekst(pdf As String) As String
+        Dim info As New ProcessStartInfo("pdftotext", "-layout """ & pdf & """ -") With {.UseShellExecute = False, .RedirectStandardOutput = True}
+        Using p = Process.Start(info)
+            Return p.StandardOutput.ReadToEnd()
+        End Using
     End Function
 End Module
