@@ -390,28 +390,7 @@ Partial Public Class Form1
 
         SaveMap = Usermap
         Folder.Visible = True
-        Dim TeDoen As Integer = 0
-
-        If File.Exists(Usermap & Openfile) = True Then
-            Using sr As StreamReader = New StreamReader(Usermap & Openfile)
-                Try
-                    AantalPerpoule.Text = Val(sr.ReadLine())
-                    ' At most 15 rows are read for every list, not only for home-team lists. Each
-                    ' line holds name;handicap;contact. A line with fewer than three fields
-                    ' throws, which ends reading; rows added before it stay.
-                    Do Until sr.EndOfStream = True Or TeDoen = 15
-                        TeDoen = TeDoen + 1
-
-                        Dim VoorlSplit() As String = Split(sr.ReadLine(), ";")
-
-                        ListBox1.Items.Add(VoorlSplit(0))
-                        ListBox2.Items.Add(VoorlSplit(1))
-                        ListBox3.Items.Add(VoorlSplit(2))
-                    Loop
-                Catch
-                End Try
-            End Using
-        End If
+        LijstLaden(Usermap & Openfile)
 
         AantalInLijst.Text = ListBox1.Items.Count
         Openbestand.Text = IO.Path.GetFileNameWithoutExtension(Openfile)
@@ -427,7 +406,7 @@ Partial Public Class Form1
             ThuisploegEnTeKiezenLijstToolStripMenuItem.Enabled = True
             Max15 = False
         End If
-        If AantalPerpoule.Text = "" Then
+        If Val(AantalPerpoule.Text) = 0 Then
             AantalPerpoule.Text = "4"
             AantalPerpoule.Select()
             AantalPerpoule.SelectionStart = 0
@@ -459,6 +438,29 @@ Partial Public Class Form1
         Application.DoEvents()
     End Sub
 
+    ''' <summary>
+    ''' Adds the players of a list file to the three columns: line 1 is the pool size, then one line per player,
+    ''' name;TSP;contact. A line with fewer than three fields ends reading; the rows added before it stay.
+    ''' </summary>
+    Sub LijstLaden(bestand As String)
+        If File.Exists(bestand) = True Then
+            Using sr As StreamReader = New StreamReader(bestand)
+                Try
+                    AantalPerpoule.Text = Val(sr.ReadLine())
+                    Do Until sr.EndOfStream = True
+
+                        Dim VoorlSplit() As String = Split(sr.ReadLine(), ";")
+
+                        ListBox1.Items.Add(VoorlSplit(0))
+                        ListBox2.Items.Add(VoorlSplit(1))
+                        ListBox3.Items.Add(VoorlSplit(2))
+                    Loop
+                Catch
+                End Try
+            End Using
+        End If
+    End Sub
+
     Sub FileError()
         Melding.Label1.Text = "Fout bij schrijven " & Openfile
         Melding.ShowDialog()
@@ -470,7 +472,7 @@ Partial Public Class Form1
         FileChanged = True
     End Sub
 
-    Private Sub ListBox1_SelectedIndexChanged(sender As Object, e As EventArgs)
+    Private Sub ListBox1_SelectedIndexChanged(sender As Object, e As EventArgs) Handles ListBox1.SelectedIndexChanged
         LockWindowUpdate(Me.Handle)
         Fout = False
         If ListBox1.SelectedIndex > -1 Then
@@ -485,7 +487,7 @@ Partial Public Class Form1
         LockWindowUpdate(0)
     End Sub
 
-    Private Sub ListBox2_SelectedIndexChanged(sender As Object, e As EventArgs)
+    Private Sub ListBox2_SelectedIndexChanged(sender As Object, e As EventArgs) Handles ListBox2.SelectedIndexChanged
         LockWindowUpdate(Me.Handle)
         Fout = False
         If ListBox2.SelectedIndex > -1 Then
@@ -497,7 +499,7 @@ Partial Public Class Form1
         LockWindowUpdate(0)
     End Sub
 
-    Private Sub ListBox3_MouseDown(sender As Object, e As MouseEventArgs)
+    Private Sub ListBox3_MouseDown(sender As Object, e As MouseEventArgs) Handles ListBox3.MouseDown
         If e.Button = Windows.Forms.MouseButtons.Right Then
             Dim SenderClass As ListBox = CType(sender, ListBox)
             Dim location As New Point(e.X, e.Y)
@@ -540,7 +542,7 @@ Partial Public Class Form1
     End Sub
 
 
-    Private Sub ListBox3_SelectedIndexChanged(sender As Object, e As EventArgs)
+    Private Sub ListBox3_SelectedIndexChanged(sender As Object, e As EventArgs) Handles ListBox3.SelectedIndexChanged
         LockWindowUpdate(Me.Handle)
         Fout = False ' De eerste verandering door de fout niet uitvoeren. Attribuut wordt niet gereset als er een fout optreedt en de indexverandering ongedaan wordt gemaakt.
         If ListBox1.SelectedIndex > -1 Then
@@ -552,7 +554,7 @@ Partial Public Class Form1
         LockWindowUpdate(0)
     End Sub
 
-    Private Sub Listbox1_Mousewheel(sender As System.Object, e As System.Windows.Forms.MouseEventArgs)
+    Private Sub Listbox1_Mousewheel(sender As System.Object, e As System.Windows.Forms.MouseEventArgs) Handles ListBox1.MouseWheel
         ' Marking the wheel event handled stops the list box from scrolling by itself. The
         ' selection moves instead, and the other two lists follow it.
         CType(e, HandledMouseEventArgs).Handled = True

@@ -3,7 +3,7 @@ Imports System.IO
 Partial Public Class Form1
     Inherits System.Windows.Forms.Form
 
-    Private Sub Listbox2_Mousewheel(ByVal sender As System.Object, ByVal e As System.Windows.Forms.MouseEventArgs)
+    Private Sub Listbox2_Mousewheel(ByVal sender As System.Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles ListBox2.MouseWheel
         Dim hme = CType(e, HandledMouseEventArgs)
         ' Marking the wheel event handled stops the list from scrolling by itself, so the three
         ' parallel lists cannot drift apart.
@@ -58,7 +58,7 @@ Partial Public Class Form1
         Me.ListBox3.SelectedIndex = Me.ListBox1.SelectedIndex
     End Sub
 
-    Private Sub ListBox3_Mousewheel(ByVal sender As System.Object, ByVal e As System.Windows.Forms.MouseEventArgs)
+    Private Sub ListBox3_Mousewheel(ByVal sender As System.Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles ListBox3.MouseWheel
         Dim hme = CType(e, HandledMouseEventArgs)
         hme.Handled = True
 
@@ -111,7 +111,7 @@ Partial Public Class Form1
         ShowScrollBar(ListBox3.Handle, 1, 0)
     End Sub
 
-    Private Sub OpslaanToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub OpslaanToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles OpslaanToolStripMenuItem.Click
         ' A new list only has the name "Nieuw.dat", so it goes through Save As to pick a name and
         ' folder.
         If NieuwBestand Then
@@ -150,7 +150,7 @@ Partial Public Class Form1
         End Try
     End Sub
 
-    Private Sub OpslaanAlsToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub OpslaanAlsToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles OpslaanAlsToolStripMenuItem.Click
         OpslaanAls()
     End Sub
 
@@ -167,31 +167,7 @@ Partial Public Class Form1
         dialog.FileName = OpenFile
         If dialog.ShowDialog = Windows.Forms.DialogResult.OK Then
             Dim openFileUrl = dialog.FileName
-            SaveMap = System.IO.Path.GetDirectoryName(openFileUrl) + "\"
-            Folder.Visible = True
-            ' InStr returning 1 means the chosen folder starts with the standard list folder.
-            If InStr(SaveMap.Replace("/", "\"), Usermap.Replace("/", "\")) = 1 Then
-                Folder.Text = "Bestand geopend" + vbCrLf +
-                "vanuit de standaard" + vbCrLf + "opslagmap"
-                Folder.BackColor = Color.Yellow
-            Else
-                Folder.Text = "Bestand geopend" + vbCrLf +
-                "buiten de standaard" + vbCrLf + "opslagmap"
-                Folder.BackColor = Color.Aqua
-            End If
-            OpenFile = System.IO.Path.GetFileName(openFileUrl)
-            Openbestand.Text = System.IO.Path.GetFileNameWithoutExtension(OpenFile)
-            If UCase(Openbestand.Text) = "THUISPLOEG-DRIEBAND" Then
-                Openbestand.Text = Openbestand.Text.Replace("-", " ")
-            End If
-            If UCase(Openbestand.Text) = "THUISPLOEG-VRIJSPEL" Then
-                Openbestand.Text = Openbestand.Text.Replace("-", " ")
-            End If
-            If UCase(Openbestand.Text) = "THUISPLOEG DRIEBAND" Or UCase(Openbestand.Text) = "THUISPLOEG VRIJSPEL" Then
-                Max15 = True
-            Else
-                Max15 = False
-            End If
+            BestandGekozen(openFileUrl)
             Openbestand.Left = AantalPerPoule.Left
             Try
                 Using writer As StreamWriter = New StreamWriter(openFileUrl)
@@ -216,30 +192,67 @@ Partial Public Class Form1
             Catch ex As Exception
             End Try
             NieuwBestand = False
-            ' The home-team menu items are disabled once that file exists or is the current list.
-            ' They are not enabled again here.
-            If UCase(Openbestand.Text) = "THUISPLOEG VRIJSPEL" Or File.Exists(Usermap + "Thuisploeg-vrijspel.dat") Then
-                VrijspelMenu = False
-            Else
-                VrijspelMenu = True
-            End If
-            If UCase(Openbestand.Text) = "THUISPLOEG DRIEBAND" Or File.Exists(Usermap + "Thuisploeg-Drieband.dat") Then
-                Driebandmenu = False
-            Else
-                Driebandmenu = True
-            End If
+            ThuisploegMenus()
             Max15 = False
-            If VrijspelMenu = False Then
-                VrijspelToolStripMenuItem.Text = "Thuisploeg-vrijspel (reeds gemaakt)"
-                VrijspelToolStripMenuItem.Enabled = False
-            End If
-            If Driebandmenu = False Then
-                DriebandToolStripMenuItem.Text = "Thuisploeg-Drieband (reeds gemaakt)"
-                DriebandToolStripMenuItem.Enabled = False
-            End If
         End If
     End Sub
 
+
+    ''' <summary>
+    ''' Takes the chosen list file as the open list: its folder becomes SaveMap, the Folder label tells whether that is the
+    ''' standard folder, and the name decides the home-team limit (Max15).
+    ''' </summary>
+    Sub BestandGekozen(openFileUrl As String)
+        SaveMap = System.IO.Path.GetDirectoryName(openFileUrl) + "\"
+        Folder.Visible = True
+        ' InStr returning 1 means the chosen folder starts with the standard list folder.
+        If InStr(SaveMap.Replace("/", "\"), Usermap.Replace("/", "\")) = 1 Then
+            Folder.Text = "Bestand geopend" + vbCrLf +
+            "vanuit de standaard" + vbCrLf + "opslagmap"
+            Folder.BackColor = Color.Yellow
+        Else
+            Folder.Text = "Bestand geopend" + vbCrLf +
+            "buiten de standaard" + vbCrLf + "opslagmap"
+            Folder.BackColor = Color.Aqua
+        End If
+        OpenFile = System.IO.Path.GetFileName(openFileUrl)
+        Openbestand.Text = System.IO.Path.GetFileNameWithoutExtension(OpenFile)
+        If UCase(Openbestand.Text) = "THUISPLOEG-DRIEBAND" Then
+            Openbestand.Text = Openbestand.Text.Replace("-", " ")
+        End If
+        If UCase(Openbestand.Text) = "THUISPLOEG-VRIJSPEL" Then
+            Openbestand.Text = Openbestand.Text.Replace("-", " ")
+        End If
+        If UCase(Openbestand.Text) = "THUISPLOEG DRIEBAND" Or UCase(Openbestand.Text) = "THUISPLOEG VRIJSPEL" Then
+            Max15 = True
+        Else
+            Max15 = False
+        End If
+    End Sub
+
+    ''' <summary>
+    ''' The home-team menu items are disabled once that file exists or is the current list.
+    ''' </summary>
+    Sub ThuisploegMenus()
+        If UCase(Openbestand.Text) = "THUISPLOEG VRIJSPEL" Or File.Exists(Usermap + "Thuisploeg-vrijspel.dat") Then
+            VrijspelMenu = False
+        Else
+            VrijspelMenu = True
+        End If
+        If UCase(Openbestand.Text) = "THUISPLOEG DRIEBAND" Or File.Exists(Usermap + "Thuisploeg-Drieband.dat") Then
+            Driebandmenu = False
+        Else
+            Driebandmenu = True
+        End If
+        If VrijspelMenu = False Then
+            VrijspelToolStripMenuItem.Text = "Thuisploeg-vrijspel (reeds gemaakt)"
+            VrijspelToolStripMenuItem.Enabled = False
+        End If
+        If Driebandmenu = False Then
+            DriebandToolStripMenuItem.Text = "Thuisploeg-Drieband (reeds gemaakt)"
+            DriebandToolStripMenuItem.Enabled = False
+        End If
+    End Sub
 
     Private Sub Form1_Closing(sender As Object, e As System.ComponentModel.CancelEventArgs) Handles Me.Closing
         TopMost = False
@@ -523,7 +536,11 @@ Partial Public Class Form1
         PoulesMaken.Show()
     End Sub
 
-    Private Sub NieuweLijstMakenToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles NieuweLijstMakenToolStripMenuItem.Click
+    ''' <summary>
+    ''' Before another list replaces the open one: when it was edited, OpenNieuw asks to save it (Ja saves, Nee drops the
+    ''' changes). False when the user cancels, so the open list stays.
+    ''' </summary>
+    Function WijzigingenBewaard() As Boolean
         If FileChanged Then
             OpenNieuw.Label1.Text = "Bestand " + Openbestand.Text + " werd bewerkt"
             OpenNieuw.ShowDialog()
@@ -537,11 +554,16 @@ Partial Public Class Form1
                     OpenNieuw.Dispose()
                 Else
                     OpenNieuw.Dispose()
-                    Exit Sub
+                    Return False
                 End If
             End If
             OpenNieuw.Dispose()
         End If
+        Return True
+    End Function
+
+    Private Sub NieuweLijstMakenToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles NieuweLijstMakenToolStripMenuItem.Click
+        If Not WijzigingenBewaard() Then Exit Sub
         ListBox1.Items.Clear()
         ListBox2.Items.Clear()
         ListBox3.Items.Clear()
@@ -559,7 +581,7 @@ Partial Public Class Form1
         Folder.Visible = True
     End Sub
 
-    Private Sub ListBox1_Click(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs)
+    Private Sub ListBox1_Click(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles ListBox1.MouseClick
         ' IndexFromPoint gives -1 below the last item, which clears the selection in the other two
         ' lists.
         Lindex = ListBox1.IndexFromPoint(e.X, e.Y)
@@ -567,12 +589,12 @@ Partial Public Class Form1
         ListBox3.SelectedIndex = Lindex
     End Sub
 
-    Private Sub ListBox2_Click(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs)
+    Private Sub ListBox2_Click(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles ListBox2.MouseClick
         ListBox1.SelectedIndex = ListBox2.SelectedIndex
         ListBox3.SelectedIndex = ListBox2.SelectedIndex
     End Sub
 
-    Private Sub ListBox3_Click(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs)
+    Private Sub ListBox3_Click(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles ListBox3.MouseClick
         ListBox1.SelectedIndex = ListBox3.SelectedIndex
         ListBox2.SelectedIndex = ListBox3.SelectedIndex
     End Sub

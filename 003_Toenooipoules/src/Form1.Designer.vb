@@ -8,11 +8,11 @@ Partial Class Form1
     Private Sub InitializeComponent()
         Me.components = New System.ComponentModel.Container()
         Dim resources As System.ComponentModel.ComponentResourceManager = New System.ComponentModel.ComponentResourceManager(GetType(Form1))
-        Me.ListBox1 = New System.Windows.Forms.ListBox()
+        Me.ListBox1 = New WielListBox()
         Me.TextBox1 = New System.Windows.Forms.TextBox()
         Me.TextBox2 = New System.Windows.Forms.TextBox()
-        Me.ListBox2 = New System.Windows.Forms.ListBox()
-        Me.ListBox3 = New System.Windows.Forms.ListBox()
+        Me.ListBox2 = New WielListBox()
+        Me.ListBox3 = New WielListBox()
         Me.TextBox3 = New System.Windows.Forms.TextBox()
         Me.MenuStrip1 = New System.Windows.Forms.MenuStrip()
         Me.BestandToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
@@ -87,6 +87,7 @@ Partial Class Form1
         Me.ListBox1.ItemHeight = 31
         Me.ListBox1.Location = New System.Drawing.Point(12, 193)
         Me.ListBox1.Name = "ListBox1"
+        Me.ListBox1.ContextMenuStrip = Me.ContextMenuStrip1
         Me.ListBox1.Size = New System.Drawing.Size(440, 155)
         Me.ListBox1.TabIndex = 0
         Me.ListBox1.TabStop = False

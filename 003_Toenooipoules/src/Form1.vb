@@ -118,7 +118,7 @@ Partial Public Class Form1
     Private IsUcase As Boolean = False
     Friend Afdruk As String
     Friend AfdrukZonderContacten As String = ""
-    Private Sub TextBox1_Click(sender As Object, e As EventArgs)
+    Private Sub TextBox1_Click(sender As Object, e As EventArgs) Handles TextBox1.Click
         ListBox1.SelectedIndex = -1 : ListBox2.SelectedIndex = -1 : ListBox3.SelectedIndex = -1
     End Sub
 
@@ -176,7 +176,7 @@ Partial Public Class Form1
         End If
     End Sub
 
-    Private Sub TextBox1_KeyDown(sender As Object, e As KeyEventArgs)
+    Private Sub TextBox1_KeyDown(sender As Object, e As KeyEventArgs) Handles TextBox1.KeyDown
         ' Moving and erasing keys skip the width check, so a full box can still be edited.
         If Not (e.KeyCode = Keys.Left Or e.KeyCode = Keys.Right Or e.KeyCode = Keys.Delete Or e.KeyCode = Keys.Back) Then
             IsUcase = False
@@ -208,7 +208,7 @@ Partial Public Class Form1
         End If
     End Sub
 
-    Private Sub TextBox1_TextChanged(sender As Object, e As EventArgs)
+    Private Sub TextBox1_TextChanged(sender As Object, e As EventArgs) Handles TextBox1.TextChanged
         Dim SelPos As Int32 = TextBox1.SelectionStart
         If Not IsUcase Then
             ' The caret is saved because assigning Text moves it to the start.
@@ -223,7 +223,7 @@ Partial Public Class Form1
         End If
     End Sub
 
-    Private Sub TextBox1_KeyPress(sender As Object, e As KeyPressEventArgs)
+    Private Sub TextBox1_KeyPress(sender As Object, e As KeyPressEventArgs) Handles TextBox1.KeyPress
         ' 13 is Enter. It is swallowed so it is not inserted, and focus moves on only when a name
         ' is present.
         If Asc(e.KeyChar) = 13 Then
@@ -231,7 +231,7 @@ Partial Public Class Form1
             If TextBox1.Text <> "" Then TextBox2.Select()
         End If
     End Sub
-    Private Sub TextBox2_KeyDown(sender As Object, e As KeyEventArgs)
+    Private Sub TextBox2_KeyDown(sender As Object, e As KeyEventArgs) Handles TextBox2.KeyDown
         ' A period is blocked because points are whole numbers.
         If e.KeyCode = Keys.OemPeriod Then e.SuppressKeyPress = True
         If e.KeyCode = Keys.Down Then
@@ -244,7 +244,7 @@ Partial Public Class Form1
         End If
     End Sub
 
-    Private Sub TextBox2_KeyPress(sender As Object, e As KeyPressEventArgs)
+    Private Sub TextBox2_KeyPress(sender As Object, e As KeyPressEventArgs) Handles TextBox2.KeyPress
         ' 8 is Backspace and passes. Any other non-digit is dropped, Enter included, which is then
         ' handled below.
         If Not Asc(e.KeyChar) = 8 Then
@@ -258,7 +258,7 @@ Partial Public Class Form1
         End If
     End Sub
 
-    Private Sub TextBox3_KeyDown(sender As Object, e As KeyEventArgs)
+    Private Sub TextBox3_KeyDown(sender As Object, e As KeyEventArgs) Handles TextBox3.KeyDown
         If e.KeyCode = Keys.Down Then
             If ListBox1.Items.Count > 0 Then
                 ListBox1.Select()
@@ -277,7 +277,7 @@ Partial Public Class Form1
         End If
     End Sub
 
-    Private Sub TextBox3_KeyPress(sender As Object, e As KeyPressEventArgs)
+    Private Sub TextBox3_KeyPress(sender As Object, e As KeyPressEventArgs) Handles TextBox3.KeyPress
         If Asc(e.KeyChar) = 13 Then
             e.Handled = True
             If TextBox1.Text <> "" Then
@@ -297,7 +297,7 @@ Partial Public Class Form1
     ''' <summary>
     ''' Same digits-only rule as the points box, but Enter moves nowhere.
     ''' </summary>
-    Private Sub AantalPerPoule_KeyPress(sender As Object, e As KeyPressEventArgs)
+    Private Sub AantalPerPoule_KeyPress(sender As Object, e As KeyPressEventArgs) Handles AantalPerPoule.KeyPress
         If Not Asc(e.KeyChar) = 8 Then
             If Not IsNumeric(e.KeyChar) Then
                 e.Handled = True

@@ -119,7 +119,7 @@ Partial Public Class PoulesMaken
             Exit Sub
         End If
 
-        PrintDocument1.PrinterSettings.PrintToFile = True
+        PrintDocument1.PrinterSettings.PrintToFile = False
         PrintFilename = True
         PrintDocument1.Print()
         PrintDocument1.Dispose()

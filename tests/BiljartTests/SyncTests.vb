@@ -19,9 +19,9 @@ Public Class SyncTests
         Directory.CreateDirectory(bron & "/Settings")
         If clubnaam IsNot Nothing Then File.WriteAllText(bron & "/Settings/Clubnaam.dat", clubnaam)
         File.WriteAllText(bron & "/Settings/BackupDate", "04-12-2026")
-        For Each bestand In bestanden
-            Directory.CreateDirectory(Path.GetDirectoryName(bron & "/WedstrijdData/" & bestand.Key))
-            File.WriteAllText(bron & "/WedstrijdData/" & bestand.Key, bestand.Value)
+        For Each regel In bestanden
+            Directory.CreateDirectory(Path.GetDirectoryName(bron & "/WedstrijdData/" & regel.Key))
+            File.WriteAllText(bron & "/WedstrijdData/" & regel.Key, regel.Value)
         Next
         Dim zip = NieuweMap() & "/BiljartScorebord-Backup-04-12-2026.zip"
         ZipFile.CreateFromDirectory(bron, zip)
@@ -29,7 +29,7 @@ Public Class SyncTests
     End Function
 
     Private Shared Sub Selecteer(sync As ScorebordSync, zip As String)
-        KiesBestand(zip)
+        Beantwoord(Bestand(zip))
         sync.OkayKnop.PerformClick()
     End Sub
 

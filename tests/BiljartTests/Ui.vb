@@ -34,6 +34,7 @@ Friend Module Ui
     ''' </summary>
     Sub Start(Of T As Form)(check As Action(Of T), Optional sluit As Action(Of T) = Nothing)
         Meldingen.Clear()
+        AntwoordFouten.Clear()
         OpUi(Sub()
                  Dim fout As Exception = Nothing
                  Dim rustig As Integer = 0
@@ -52,6 +53,7 @@ Friend Module Ui
                                            klok.Stop()
                                            Try
                                                check(hoofd)
+                                               If AntwoordFouten.Any() Then Throw New AggregateException(AntwoordFouten)
                                            Catch ex As Exception
                                                fout = ex
                                            End Try
@@ -75,28 +77,46 @@ Friend Module Ui
     End Sub
 
     ''' <summary>
-    ''' Answers the next modal dialog that opens while the test code runs: antwoord gets that dialog and closes it.
+    ''' Answers the modal dialogs that open while the test code runs, in order: each answer gets the next new dialog and
+    ''' closes it (or leaves it open for the answer after it, when it opens a dialog of its own).
     ''' </summary>
-    Sub Beantwoord(antwoord As Action(Of Form))
-        Dim open = Application.OpenForms.Cast(Of Form)().ToList()
-        Dim klok As New Windows.Forms.Timer With {.Interval = 200}
+    Sub Beantwoord(ParamArray antwoorden() As Action(Of Form))
+        Dim gezien As New HashSet(Of Form)(Application.OpenForms.Cast(Of Form)())
+        Dim rij As New Queue(Of Action(Of Form))(antwoorden)
+        Dim klok As New Windows.Forms.Timer With {.Interval = 150}
         AddHandler klok.Tick, Sub()
-                                  Dim dialoog = Application.OpenForms.Cast(Of Form)().FirstOrDefault(Function(f) f.Visible AndAlso f.Modal AndAlso Not open.Contains(f))
+                                  Dim dialoog = Application.OpenForms.Cast(Of Form)().LastOrDefault(Function(f) f.Visible AndAlso f.Modal AndAlso Not gezien.Contains(f))
                                   If dialoog Is Nothing Then Return
-                                  klok.Stop()
-                                  antwoord(dialoog)
+                                  gezien.Add(dialoog)
+                                  Dim antwoord = rij.Dequeue()
+                                  If rij.Count = 0 Then klok.Stop()
+                                  Try
+                                      antwoord(dialoog)
+                                  Catch ex As Exception
+                                      ' A dialog that could not be answered is closed, and the test fails on it.
+                                      AntwoordFouten.Add(ex)
+                                      dialoog.Close()
+                                  End Try
                               End Sub
         klok.Start()
     End Sub
 
-    ''' <summary>Answers the next file dialog (Mono's open or save dialog) with the given file.</summary>
-    Sub KiesBestand(pad As String)
-        Beantwoord(Sub(dialoog)
-                       Dim naam = Alle(dialoog).OfType(Of ComboBox)().First(Function(c) c.DropDownStyle = ComboBoxStyle.DropDown)
-                       naam.Text = pad
-                       Alle(dialoog).OfType(Of Button)().First(Function(b) b.Text.Replace("&", "") = "Open" OrElse b.Text.Replace("&", "") = "Save").PerformClick()
-                   End Sub)
-    End Sub
+    ''' <summary>What went wrong while answering dialogs; Start fails the test on it.</summary>
+    Friend ReadOnly AntwoordFouten As New List(Of Exception)
+
+    ''' <summary>The answer to a file dialog (Mono's open or save dialog): the given file.</summary>
+    Function Bestand(pad As String) As Action(Of Form)
+        Return Sub(dialoog)
+                   Dim naam = Alle(dialoog).OfType(Of ComboBox)().First(Function(c) c.DropDownStyle = ComboBoxStyle.DropDown)
+                   naam.Text = pad
+                   Alle(dialoog).OfType(Of Button)().First(Function(b) {"Open", "Save", "Openen", "Opslaan"}.Contains(b.Text.Replace("&", ""))).PerformClick()
+               End Sub
+    End Function
+
+    ''' <summary>The answer that presses the button with this text.</summary>
+    Function Knop(tekst As String) As Action(Of Form)
+        Return Sub(dialoog) Alle(dialoog).OfType(Of Button)().First(Function(b) b.Text.Replace("&", "") = tekst).PerformClick()
+    End Function
 
     Function Alle(bovenste As Control) As IEnumerable(Of Control)
         Return bovenste.Controls.Cast(Of Control)().SelectMany(Function(c) {c}.Concat(Alle(c)))
@@ -122,4 +142,9 @@ Friend Module Ui
             Return p.StandardOutput.ReadToEnd()
         End Using
     End Function
+
+    ''' <summary>A click on a control that has no PerformClick (a label), as the mouse gives it.</summary>
+    Sub Klik(c As Control)
+        GetType(Control).GetMethod("OnClick", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(c, {EventArgs.Empty})
+    End Sub
 End Module
