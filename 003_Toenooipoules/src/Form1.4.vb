@@ -389,7 +389,12 @@ Partial Public Class Form1
         Dim map As String = Usermap & "Documenten\"
         Directory.CreateDirectory(map)
         Try
-            Process.Start("explorer.exe", String.Format("/n, /e, {0}", map))
+            ' The folder opens in the desktop's file manager: Explorer on Windows, xdg-open elsewhere.
+            If Path.DirectorySeparatorChar = "\"c Then
+                Process.Start("explorer.exe", String.Format("/n, /e, {0}", map))
+            Else
+                Process.Start("xdg-open", """" & map.Replace("\"c, "/"c) & """")
+            End If
         Catch
         End Try
     End Sub
