@@ -671,7 +671,7 @@ Public Class Uitslagen
         If DataLoaded Then
             Spelers.NoClikOnList = True
             Spelers.BoardActionTimer.Start()
-            Me.Dispose()
+            Me.Close()
             Spelers.TopMost = True
             Application.DoEvents()
             Spelers.TopMost = False

@@ -67,6 +67,14 @@ Public Class ScorebordTests
                 Assert.True(bord.BeginKnop.Visible)
                 bord.BeginKnop.PerformClick()
                 Wacht(500)
+                ' The results of the list show the day's file.
+                Dim getoond As String = Nothing
+                Beantwoord(Sub(scherm)
+                               getoond = CType(scherm, Uitslagen).TextBox1.Text
+                               Knop("Sluiten")(scherm)
+                           End Sub)
+                Klik(lijst.UitslagenKnop)
+                Assert.Contains("Anna" & ChrW(160) & "- Bert", getoond)
             End Sub)
         Dim dag = Uitslagen & "Klein-Band/" & Date.Today.ToString("dd-MM-yyyy") & ".txt"
         Assert.True(File.Exists(dag), dag)

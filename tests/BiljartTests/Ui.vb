@@ -81,12 +81,12 @@ Friend Module Ui
     ''' closes it (or leaves it open for the answer after it, when it opens a dialog of its own).
     ''' </summary>
     Sub Beantwoord(ParamArray antwoorden() As Action(Of Form))
-        Dim gezien As New HashSet(Of Form)(Application.OpenForms.Cast(Of Form)())
+        Dim gezien As New HashSet(Of Form)(Application.OpenForms.Cast(Of Form)().Where(Function(f) f.Visible))
         Dim rij As New Queue(Of Action(Of Form))(antwoorden)
         Dim klok As New Windows.Forms.Timer With {.Interval = 150}
         AddHandler klok.Tick, Sub()
                                   Dim dialoog = Application.OpenForms.Cast(Of Form)().LastOrDefault(Function(f) f.Visible AndAlso f.Modal AndAlso Not gezien.Contains(f))
-                                  If dialoog Is Nothing Then Return
+                                  If dialoog Is Nothing OrElse InLoad() Then Return
                                   gezien.Add(dialoog)
                                   Dim antwoord = rij.Dequeue()
                                   If rij.Count = 0 Then klok.Stop()
@@ -100,6 +100,13 @@ Friend Module Ui
                               End Sub
         klok.Start()
     End Sub
+
+    ''' <summary>
+    ''' True while a form's Load runs (the timer can tick in its DoEvents): its dialog is not ready to be answered.
+    ''' </summary>
+    Function InLoad() As Boolean
+        Return New StackTrace().GetFrames().Any(Function(f) f.GetMethod()?.Name = "OnLoad")
+    End Function
 
     ''' <summary>What went wrong while answering dialogs; Start fails the test on it.</summary>
     Friend ReadOnly AntwoordFouten As New List(Of Exception)
