@@ -146,6 +146,15 @@ Public Class ToenooipoulesTests
                 Dim poules = String.Join(vbLf, Toenooipoules.My.MyProject.Forms.PoulesMaken.TextBox1.Lines).Split({vbLf & vbLf}, StringSplitOptions.None)
                 Assert.Equal({4, 4, 2}, poules.Select(Function(p) p.Split(ChrW(10)).Length))
                 Assert.Equal(7, Enumerable.Range(1, 7).Count(Function(i) Toenooipoules.My.MyProject.Forms.PoulesMaken.TextBox1.Text.Contains("Speler " & i & " ")))
+                ' The pools go to the printer, here the PDF printer.
+                Dim pdfs = PdfBestanden()
+                Toenooipoules.My.MyProject.Forms.PoulesMaken.Button1.PerformClick()
+                Dim tot = Date.Now.AddSeconds(30)
+                While Not PdfBestanden().Except(pdfs).Any() And Date.Now < tot
+                    Application.DoEvents()
+                    Threading.Thread.Sleep(100)
+                End While
+                Assert.Contains("Poule 3", PdfTekst(Assert.Single(PdfBestanden().Except(pdfs))))
                 Toenooipoules.My.MyProject.Forms.PoulesMaken.Close()
             End Sub)
     End Sub
