@@ -345,7 +345,7 @@ Partial Public Class Settings
                             ' remaining files.
                             ErrorImport = True
                         End Try
-                    ElseIf UCase(KlantNummer) <> UCase("BackupPath.dat") And UCase(KlantNummer) = UCase("ImportBackupPath.dat") And UCase(KlantNummer) <> UCase("Clubnaam.dat") And UCase(KlantNummer) <> UCase("Email_Settings.dat") And UCase(KlantNummer) <> UCase("Volume") And UCase(KlantNummer) <> UCase("Laatstewedstrijd.dat") Then
+                    ElseIf UCase(KlantNummer) <> UCase("BackupPath.dat") And UCase(KlantNummer) <> UCase("ImportBackupPath.dat") And UCase(KlantNummer) <> UCase("Clubnaam.dat") And UCase(KlantNummer) <> UCase("Email_Settings.dat") And UCase(KlantNummer) <> UCase("Volume") And UCase(KlantNummer) <> UCase("Laatstewedstrijd.dat") Then
                         'Alle ontbrekende / toegevooegde settings kopieren
                         Try
                             My.Computer.FileSystem.CopyFile(AmbiFile, Spelers.SettingMap & KlantNummer, True)
@@ -491,13 +491,11 @@ Partial Public Class Settings
                 IO.File.Delete(Spelers.TempBackupMap & "BiljartScorebord-Backup.zip")
             End If
             Application.DoEvents()
-            ' The form is closed and HerstartTimer is started so the program restarts with the
-            ' imported settings.
-            MyBase.Dispose()
+            ' The form is closed (the caller disposes it) and HerstartTimer is started so the program
+            ' restarts with the imported settings.
             Opacity = 0
             Close()
             Opacity = 0
-            MyBase.Dispose()
             Application.DoEvents()
             Spelers.HerstartTimer.Start()
         Catch

@@ -262,7 +262,7 @@ Partial Public Class Settings
         RelatGem = Not RelatGem
         If RelatGem Then RelatP.Image = My.Resources.Vinkje Else RelatP.Image = My.Resources.Uit
     End Sub
-    Private Sub Spelersbeheer_Click(sender As Object, e As EventArgs)
+    Private Sub Spelersbeheer_Click(sender As Object, e As EventArgs) Handles Spelersbeheer.Click
         ' A password is only asked for list numbers below 9.
         If Spelers.LijstNummer < 9 And Spelers.UserPW Then
             UserPasw.ShowDialog()

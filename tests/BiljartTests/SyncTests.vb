@@ -54,6 +54,21 @@ Public Class SyncTests
     End Sub
 
     <Fact>
+    Sub BackupVanHetScorebordWordtIngevoerd()
+        Dim zip = SettingsTests.BackupMaken("02-10-2026.txt")
+        File.Delete(Uitslagen & "Klein-Band/02-10-2026.txt")
+        Start(Of ScorebordSync)(
+            Sub(sync)
+                Selecteer(sync, zip)
+                Assert.StartsWith("Backupbestand is backup van Scorebord:  Testclub van ", sync.Label1.Text)
+                sync.OkayKnop.PerformClick()
+                sync.OkayKnop.PerformClick()
+                Assert.EndsWith("wedstrijden werden ingevoerd", sync.Label1.Text)
+            End Sub)
+        Assert.Equal("uitslag", File.ReadAllText(Uitslagen & "Klein-Band/02-10-2026.txt"))
+    End Sub
+
+    <Fact>
     Sub BackupZonderClubnaamWordtGeweigerd()
         Directory.CreateDirectory(Uitslagen)
         Dim zip = Backup(Nothing, New Dictionary(Of String, String) From {{"Klein-Vrijspel/03-11-2026.txt", Blok(1, "Jan", "Piet")}})
