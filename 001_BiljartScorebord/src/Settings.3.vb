@@ -277,10 +277,10 @@ Partial Public Class Settings
                 UserPasw.Dispose()
             End If
         End If
-        If File.Exists(Application.StartupPath + "\Spelerslijsten_Beheer.exe") Then
+        If File.Exists(IO.Path.Combine(Application.StartupPath, "Spelerslijsten_Beheer.exe")) Then
             Spelers.ExternBeheerGebruikt = True
             ' The list number is passed as the command-line argument.
-            Process.Start(Application.StartupPath + "\Spelerslijsten_Beheer.exe", Spelers.LijstNummer)
+            Process.Start(IO.Path.Combine(Application.StartupPath, "Spelerslijsten_Beheer.exe"), Spelers.LijstNummer)
         Else
             Popup.Label1.Text = "Bestand niet gevonden"
             Popup.ShowDialog()

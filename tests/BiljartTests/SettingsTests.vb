@@ -56,6 +56,35 @@ Public Class SettingsTests
         Assert.Equal("<ProgresBar>" & vbCrLf & "ON" & vbCrLf, File.ReadAllText(Instellingen & "Settings.dat"))
     End Sub
 
+    <Fact>
+    Sub SpelersbeheerStartHetLijstenbeheerMetHetLijstnummer()
+        ScorebordTests.MetSpelers(Spelers,
+            Sub(lijst)
+                Instellen(lijst, Sub(scherm)
+                                     Klik(scherm.Spelersbeheer)
+                                     scherm.Cancel_Button.PerformClick()
+                                 End Sub)
+            End Sub)
+        ' The list management program (003) runs as a process of its own, with the number of list Klein-Band.
+        Dim tot = Date.Now.AddSeconds(10)
+        Dim beheer As String() = Nothing
+        While beheer Is Nothing And Date.Now < tot
+            For Each map In Directory.GetDirectories("/proc").Where(Function(m) IsNumeric(Path.GetFileName(m)))
+                Try
+                    Dim regel = File.ReadAllText(map & "/cmdline").Split(ChrW(0))
+                    If regel.Any(Function(a) a.EndsWith("Spelerslijsten_Beheer.exe")) Then
+                        beheer = regel
+                        Process.GetProcessById(CInt(Path.GetFileName(map))).Kill()
+                    End If
+                Catch ex As IOException
+                End Try
+            Next
+            Threading.Thread.Sleep(200)
+        End While
+        Assert.NotNull(beheer)
+        Assert.Contains("2", beheer)
+    End Sub
+
     ''' <summary>A backup zip made with Settings, Maken, from the given results.</summary>
     Friend Shared Function BackupMaken(uitslag As String) As String
         Directory.CreateDirectory(Uitslagen & "Klein-Band")
