@@ -57,6 +57,28 @@ Public Class SettingsTests
     End Sub
 
     <Fact>
+    Sub EmailInstellingenEnAfstandsbedieningOpenen()
+        Dim geopend As New List(Of String)
+        ScorebordTests.MetSpelers(Spelers,
+            Sub(lijst)
+                Instellen(lijst, Sub(scherm)
+                                     Beantwoord(Sub(email)
+                                                    geopend.Add(email.Name)
+                                                    Knop("Annuleren")(email)
+                                                End Sub)
+                                     Klik(scherm.Emailsetting)
+                                     Beantwoord(Sub(remote)
+                                                    geopend.Add(remote.Name)
+                                                    Knop("Sluiten")(remote)
+                                                End Sub)
+                                     Klik(scherm.Remote)
+                                     scherm.Cancel_Button.PerformClick()
+                                 End Sub)
+            End Sub)
+        Assert.Equal({"Emailsettings", "RemoteSetting"}, geopend)
+    End Sub
+
+    <Fact>
     Sub SpelersbeheerStartHetLijstenbeheerMetHetLijstnummer()
         ScorebordTests.MetSpelers(Spelers,
             Sub(lijst)
