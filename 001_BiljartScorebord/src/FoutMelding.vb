@@ -22,6 +22,15 @@ Public Class FoutMelding
         Height = Okay.Bottom + 35 * Spelers.Verhh
         Top = Screen.PrimaryScreen.Bounds.Height / 2 - Height / 2
         Left = Screen.PrimaryScreen.Bounds.Width / 2 - Width / 2
+        Timer1.Start()
+    End Sub
+
+    ''' <summary>
+    ''' The message closes itself after Timer1's 2000 ms, as Okay closes it.
+    ''' </summary>
+    Private Sub Timer1_Tick(sender As Object, e As EventArgs) Handles Timer1.Tick
+        Timer1.Stop()
+        Close()
     End Sub
 
     Private Sub Okay_Click(sender As Object, e As EventArgs) Handles Okay.Click

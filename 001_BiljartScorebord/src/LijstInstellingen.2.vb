@@ -655,6 +655,8 @@ Partial Public Class LijstInstellingen
                             VVI = LaatsteLijst.ReadLine() : If VVI = "ShOn" Then SetShotTimer(i) = True
                         End If
                     Next i
+                    ' The colour line (Balkleur-On/Off) comes before the bell line.
+                    LaatsteLijst.ReadLine()
                     VVI = LaatsteLijst.ReadLine()
                     ' Any value other than "BelOn5", including a missing line, selects the bell at
                     ' 3 remaining.

@@ -142,11 +142,11 @@ Public Class ListboxWedstrijdAfdrukken
         Me.Top = Spelers.ResV / 2 - Me.Height / 2
     End Sub
 
-    Private Sub ComboBox1_Click(sender As Object, e As System.Windows.Forms.MouseEventArgs) Handles ComboBox1.Click
+    Private Sub ComboBox1_Click(sender As Object, e As System.Windows.Forms.MouseEventArgs) Handles ComboBox1.MouseClick
         ComboBox1.DroppedDown = True
     End Sub
 
-    Private Sub ListBox1_Click(sender As Object, e As System.Windows.Forms.MouseEventArgs) Handles ListBox1.Click
+    Private Sub ListBox1_Click(sender As Object, e As System.Windows.Forms.MouseEventArgs) Handles ListBox1.MouseClick
         Dim SelectedIndexVoorraadVanBoven As Integer
         With DirectCast(sender, System.Windows.Forms.ListBox)
             Dim MousePt As New Point(e.X, e.Y)

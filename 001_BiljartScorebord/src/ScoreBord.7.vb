@@ -342,6 +342,8 @@ Partial Public Class Scorebord
                     ' "25" is written as 24 for B.
                     If SpelerBVerlies Then
                         BrtTekst = Val(BRT.Text) - 1
+                        ' Only the set that ended without B's last inning; the next set counts in full.
+                        SpelerBVerlies = False
                     Else
                         BrtTekst = Val(BRT.Text)
                     End If

@@ -391,7 +391,7 @@ Partial Public Class Scorebord
                 End If
 
                 If NPB.Visible Then
-                    If Val(BPA.Text) = 0 Then
+                    If Val(BPB.Text) = 0 Then
                         If Val(TSPB.Text) - Val(NPB.Text) < 6 Then
                             NTMB.Visible = True
                         Else
@@ -420,7 +420,7 @@ Partial Public Class Scorebord
                 End If
 
                 If NPB.Visible Then
-                    If Val(BPA.Text) = 0 Then
+                    If Val(BPB.Text) = 0 Then
                         If Val(TSPB.Text) - Val(NPB.Text) < 4 Then
                             NTMB.Visible = True
                         Else

@@ -333,7 +333,7 @@ Partial Public Class Scorebord
     ''' </summary>
     Private Sub HideCursor()
         MouseX = CInt(BeginKnop.Left + BeginKnop.Width / 2)
-        MouseX = AfdrukKnop.Top - BeginKnop.Height
+        MouseY = AfdrukKnop.Top - BeginKnop.Height
         SetCursorPos(CInt(BeginKnop.Left + BeginKnop.Width / 2), AfdrukKnop.Top - BeginKnop.Height)
         Application.DoEvents()
 

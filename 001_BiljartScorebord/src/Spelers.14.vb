@@ -477,9 +477,9 @@ Partial Public Class Spelers
             ' Names are trimmed before comparing, so " Jan" and "Jan" count as duplicates.
             TtextBox.Text = TtextBox.Text.TrimStart()
             TtextBox.Text = TtextBox.Text.TrimEnd()
-            ' The pairwise check runs only while DubbeleNaam is True. A pass that finds no
-            ' duplicate leaves it False, and later calls then only trim and reset colours.
-            If DubbeleNaam Then
+            ' The pairwise check runs while no duplicate is known (DubbeleNaam False), as in
+            ' CheckLijst; the first pair found sets DubbeleNaam and ends the check.
+            If Not DubbeleNaam Then
                 DubbeleNaam = False
                 For Y = 1 To 30
                     If Not I = Y Then

@@ -51,6 +51,12 @@ Public Class ScorebordTests
     End Function
 
     <Fact>
+    Sub DubbeleNamenInDeLijstWordenGemeld()
+        MetSpelers({"Anna", "30", "Bert", "20", "anna ", "25"}, Sub(lijst) Assert.Equal("anna", lijst.TextBox3.Text))
+        Assert.Contains(Meldingen, Function(m) m.Contains("Identieke spelersnamen"))
+    End Sub
+
+    <Fact>
     Sub WedstrijdSpelenEnUitslagBewaren()
         MetSpelers({"Anna", "3", "Bert", "3"},
             Sub(lijst)
