@@ -5,10 +5,10 @@ Public Class ScorebordTests
     Private Shared ReadOnly Uitslagen As String = Environment.GetFolderPath(Environment.SpecialFolder.UserProfile) & "/Biljart Scorebord Uitslagen/"
 
     ''' <summary>Starts 001 on list Klein-Band with the given players (name, points to play).</summary>
-    Friend Shared Sub MetSpelers(spelers As String(), check As Action(Of Spelers))
+    Friend Shared Sub MetSpelers(spelers As String(), check As Action(Of Spelers), Optional lijstinstelling As String() = Nothing)
         Directory.CreateDirectory(Instellingen)
         File.WriteAllText(Instellingen & "Clubnaam.dat", "Testclub")
-        File.WriteAllLines(Instellingen & "LastList.dat", {"ListVersion-1", "KLBand"})
+        File.WriteAllLines(Instellingen & "LastList.dat", If(lijstinstelling, {"ListVersion-1", "KLBand"}))
         File.WriteAllLines(Instellingen & "Klein-Band.dat", spelers)
         For Each marker In {"WedstrijdNotEnded", "FileNotSaved", "SetSerieNotEnded", "MatchData.dat"}
             If File.Exists(Instellingen & "Temp/" & marker) Then File.Delete(Instellingen & "Temp/" & marker)
@@ -26,6 +26,18 @@ Public Class ScorebordTests
         Application.DoEvents()
         GetType(Control).GetMethod("OnKeyUp", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(scherm, {New KeyEventArgs(toets)})
         Application.DoEvents()
+    End Sub
+
+    ''' <summary>Keys held down together (a modifier first), then released in reverse order.</summary>
+    Friend Shared Sub Toetsen(scherm As Form, ParamArray toetsen() As Keys)
+        For Each t In toetsen
+            GetType(Control).GetMethod("OnKeyDown", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(scherm, {New KeyEventArgs(t)})
+            Application.DoEvents()
+        Next
+        For Each t In toetsen.Reverse()
+            GetType(Control).GetMethod("OnKeyUp", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(scherm, {New KeyEventArgs(t)})
+            Application.DoEvents()
+        Next
     End Sub
 
     Friend Shared Sub Wacht(ms As Integer)
@@ -54,6 +66,60 @@ Public Class ScorebordTests
     Sub DubbeleNamenInDeLijstWordenGemeld()
         MetSpelers({"Anna", "30", "Bert", "20", "anna ", "25"}, Sub(lijst) Assert.Equal("anna", lijst.TextBox3.Text))
         Assert.Contains(Meldingen, Function(m) m.Contains("Identieke spelersnamen"))
+    End Sub
+
+    <Fact>
+    Sub ScorenWisselenEnCorrigeren()
+        MetSpelers({"Anna", "10", "Bert", "10"},
+            Sub(lijst)
+                Dim bord = WedstrijdStarten(lijst, 1, 2)
+                ' Before the first point the players can change places.
+                Toetsen(bord, Keys.ControlKey, Keys.O)
+                Assert.Equal({"Bert", "Anna"}, {bord.SPA.Text, bord.SPB.Text})
+                Toets(bord, Keys.Add)
+                Toets(bord, Keys.Add)
+                Assert.Equal("2", bord.NPA.Text)
+                Toets(bord, Keys.B)
+                Assert.Equal({"2", "1", "2", "2,000"}, {bord.BPA.Text, bord.BRT.Text, bord.HSA.Text, bord.GemA.Text})
+                Assert.True(bord.NPB.Visible)
+                Toets(bord, Keys.Add)
+                Toets(bord, Keys.B)
+                Assert.Equal("1", bord.BPB.Text)
+                Assert.True(bord.NPA.Visible)
+                ' A correction reopens the last turn: B's point goes back into B's run.
+                Toets(bord, Keys.Divide)
+                Assert.Equal({"0", "1"}, {bord.BPB.Text, bord.NPB.Text})
+                Assert.True(bord.NPB.Visible)
+                ' A second one goes back to A's turn of the first inning.
+                Toets(bord, Keys.Divide)
+                Assert.Equal({"0", "2", "0"}, {bord.BPA.Text, bord.NPA.Text, bord.BRT.Text})
+            End Sub)
+    End Sub
+
+    <Fact>
+    Sub WedstrijdEindigtBijHetMaximumAantalBeurten()
+        ' List Klein-Band with at most 3 innings (LastList.dat: list, 10 innings limits, sets, unequal innings, 10 flags).
+        Dim lijstInstelling = {"ListVersion-1", "KLBand", "0", "3", "0", "0", "0", "0", "0", "0", "0", "0", "1", "Gelijk"}.
+            Concat(Enumerable.Repeat("TSP", 10)).ToArray()
+        MetSpelers({"Anna", "50", "Bert", "50"},
+            Sub(lijst)
+                Dim bord = WedstrijdStarten(lijst, 1, 2)
+                Assert.True(bord.MaximumBrt)
+                For beurt = 1 To 3
+                    Toets(bord, Keys.Add)
+                    Toets(bord, Keys.B)
+                    Assert.False(bord.BeginKnop.Visible)
+                    Toets(bord, Keys.B)
+                    ' B confirms at most twice in a row, until the board's BeurtenTimer has passed.
+                    Wacht(800)
+                Next
+                Assert.Equal("3", bord.BRT.Text)
+                Assert.True(bord.BeginKnop.Visible)
+                bord.BeginKnop.PerformClick()
+                Wacht(500)
+            End Sub, lijstInstelling)
+        Dim dag = File.ReadAllText(Uitslagen & "Klein-Band/" & Date.Today.ToString("dd-MM-yyyy") & ".txt")
+        Assert.Contains("Anna" & ChrW(160) & "- Bert" & ChrW(160) & "  2 - 0", dag)
     End Sub
 
     <Fact>
