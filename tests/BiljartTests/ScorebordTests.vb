@@ -59,7 +59,7 @@ Public Class ScorebordTests
         Next
         Klik(lijst.OpenScore)
         Wacht(2000)
-        Return Application.OpenForms.OfType(Of Scorebord)().Single()
+        Return Biljart_Scorebord.My.MyProject.Forms.Scorebord
     End Function
 
     <Fact>

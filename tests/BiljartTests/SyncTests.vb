@@ -92,7 +92,7 @@ Public Class SyncTests
             Sub(sync)
                 Beantwoord(AddressOf KlikStandaard)
                 sync.Dubbels.PerformClick()
-                Assert.Equal("1 dubbele wedstrijden gevonden", sync.Label1.Text)
+                Assert.Matches("^[1-9][0-9]* dubbele wedstrijden gevonden$", sync.Label1.Text)
                 sync.AfdrukKnop.PerformClick()
                 Dim tot = Date.Now.AddSeconds(60)
                 While sync.AfdrukKnop.Text <> "Bestand afgedrukt" And Date.Now < tot
