@@ -383,6 +383,26 @@ Partial Class Scorebord
         Me.Label1.Text = ""
         Me.Label1.Font = New System.Drawing.Font("Microsoft Sans Serif", 24.0!)
         Me.Label1.TextAlign = System.Drawing.ContentAlignment.MiddleCenter
+        Me.BRTL.AutoSize = True
+        Me.PNTLB.AutoSize = True
+        Me.TSPLB.AutoSize = True
+        Me.TSPLA.AutoSize = True
+        Me.HSA.AutoSize = True
+        Me.HSB.AutoSize = True
+        Me.HSLA.AutoSize = True
+        Me.HSLB.AutoSize = True
+        Me.NPA.AutoSize = True
+        Me.NPB.AutoSize = True
+        Me.GemLA.AutoSize = True
+        Me.GemLB.AutoSize = True
+        Me.GemA.AutoSize = True
+        Me.GemB.AutoSize = True
+        Me.NTMA.AutoSize = True
+        Me.NTMB.AutoSize = True
+        Me.PNTLA.AutoSize = True
+        Me.SetP.AutoSize = True
+        Me.SetPuntenA.AutoSize = True
+        Me.SetpuntenB.AutoSize = True
         Me.Label1.AutoSize = True
         Me.Label1.Visible = False
         Me.BeginKnop.Name = "BeginKnop"
@@ -426,6 +446,7 @@ Partial Class Scorebord
         Me.TussenTimer.Interval = 1000
         Me.AutoScaleMode = System.Windows.Forms.AutoScaleMode.None
         Me.BackColor = System.Drawing.Color.Black
+        Me.ForeColor = System.Drawing.Color.White
         Me.ClientSize = New System.Drawing.Size(1600, 900)
         Me.Controls.Add(Me.BeginKnop)
         Me.Controls.Add(Me.AfdrukKnop)
