@@ -32,7 +32,7 @@ Partial Class Dialog3
         Me.Label1.Font = New System.Drawing.Font("Microsoft Sans Serif", 24.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
         Me.Label1.Location = New System.Drawing.Point(4, 20)
         Me.Label1.Size = New System.Drawing.Size(640, 54)
-        Me.Label1.Text = "Vraag"
+        Me.Label1.Text = "Er is een onafgewerkte wedstrijd"
         Me.Label1.TextAlign = System.Drawing.ContentAlignment.MiddleCenter
         Me.Label1.Name = "Label1"
         '
@@ -42,7 +42,7 @@ Partial Class Dialog3
         Me.Label2.Font = New System.Drawing.Font("Microsoft Sans Serif", 24.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
         Me.Label2.Location = New System.Drawing.Point(4, 74)
         Me.Label2.Size = New System.Drawing.Size(640, 54)
-        Me.Label2.Text = ""
+        Me.Label2.Text = "Deze wedstrijd openen?"
         Me.Label2.TextAlign = System.Drawing.ContentAlignment.MiddleCenter
         Me.Label2.Name = "Label2"
         '

@@ -13,6 +13,11 @@ Public Class ScorebordTests
         For Each marker In {"WedstrijdNotEnded", "FileNotSaved", "SetSerieNotEnded", "MatchData.dat"}
             If File.Exists(Instellingen & "Temp/" & marker) Then File.Delete(Instellingen & "Temp/" & marker)
         Next
+        Opnieuw(check)
+    End Sub
+
+    ''' <summary>Starts 001 again on the files the last run left, then closes it as its restart does.</summary>
+    Friend Shared Sub Opnieuw(check As Action(Of Spelers))
         Start(Of Spelers)(check, Sub(lijst)
                                      GetType(Spelers).GetField("ProgrammaRestart", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).SetValue(lijst, True)
                                      lijst.Close()
@@ -120,6 +125,26 @@ Public Class ScorebordTests
             End Sub, lijstInstelling)
         Dim dag = File.ReadAllText(Uitslagen & "Klein-Band/" & Date.Today.ToString("dd-MM-yyyy") & ".txt")
         Assert.Contains("Anna" & ChrW(160) & "- Bert" & ChrW(160) & "  2 - 0", dag)
+    End Sub
+
+    <Fact>
+    Sub OnderbrokenWedstrijdWordtHersteld()
+        MetSpelers({"Anna", "10", "Bert", "10"},
+            Sub(lijst)
+                Dim bord = WedstrijdStarten(lijst, 1, 2)
+                Toets(bord, Keys.Add)
+                Toets(bord, Keys.Add)
+                Toets(bord, Keys.B)
+                Toets(bord, Keys.Add)
+            End Sub)
+        ' The program stopped with the match unfinished; at its next start the match is offered back (answered Ja).
+        Opnieuw(Sub(lijst)
+                    Wacht(2500)
+                    Dim bord = Biljart_Scorebord.My.MyProject.Forms.Scorebord
+                    Assert.True(bord.Visible)
+                    Assert.Equal({"Anna", "Bert", "2", "1"}, {bord.SPA.Text, bord.SPB.Text, bord.BPA.Text, bord.BRT.Text})
+                End Sub)
+        Assert.Contains(Meldingen, Function(m) m.Contains("Deze wedstrijd openen?"))
     End Sub
 
     <Fact>
