@@ -18,13 +18,12 @@ Public Class AfdrukkenDialog
             .Font = New Font(Label1.Font.Name, Label1.Font.Size * Spelers.Verhh)
         End With
         Dim rij As Integer = Label1.Bottom + 15 * Spelers.Verhh
+        ' Every button keeps its place; the printer choice that the board hides leaves its row empty.
         For Each knop In {LaatsteWedstrijd, WedstrijdKiezen, Printer, Sluiten}
-            If knop.Visible Or knop IsNot Printer Then
-                knop.Width *= Spelers.Verhh : knop.Height *= Spelers.Verhh
-                knop.Left = Width / 2 - knop.Width / 2 : knop.Top = rij
-                knop.Font = New Font(knop.Font.Name, knop.Font.Size * Spelers.Verhh)
-                rij = knop.Bottom + 10 * Spelers.Verhh
-            End If
+            knop.Width *= Spelers.Verhh : knop.Height *= Spelers.Verhh
+            knop.Left = Width / 2 - knop.Width / 2 : knop.Top = rij
+            knop.Font = New Font(knop.Font.Name, knop.Font.Size * Spelers.Verhh)
+            rij = knop.Bottom + 10 * Spelers.Verhh
         Next
         Height = rij + 15 * Spelers.Verhh
         Top = Spelers.ResV / 2 - Height / 2
