@@ -389,14 +389,18 @@ Partial Public Class Form1
         Dim map As String = Usermap & "Documenten\"
         Directory.CreateDirectory(map)
         Try
-            ' The folder opens in the desktop's file manager: Explorer on Windows, xdg-open elsewhere.
-            If Path.DirectorySeparatorChar = "\"c Then
-                Process.Start("explorer.exe", String.Format("/n, /e, {0}", map))
-            Else
-                Process.Start("xdg-open", """" & map.Replace("\"c, "/"c) & """")
-            End If
+            OpenMap(map)
         Catch
         End Try
+    End Sub
+
+    ''' <summary>Opens a folder in the desktop's file manager: Explorer on Windows, xdg-open elsewhere.</summary>
+    Friend Sub OpenMap(map As String)
+        If Path.DirectorySeparatorChar = "\"c Then
+            Process.Start("explorer.exe", String.Format("/n, /e, {0}", map))
+        Else
+            Process.Start("xdg-open", """" & map.Replace("\"c, "/"c) & """")
+        End If
     End Sub
 
     Private Sub HelpToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles HelpToolStripMenuItem.Click

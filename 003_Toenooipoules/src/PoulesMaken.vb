@@ -402,7 +402,7 @@ Partial Public Class PoulesMaken
             ' A result of 1 is DialogResult.OK.
             If Vraag.DialogResult = 1 Then
                 ' Opens the folder in a new Explorer window.
-                Process.Start("explorer.exe", String.Format("/n, /e, {0}", ExcelMap))
+                Form1.OpenMap(ExcelMap)
             End If
             Vraag.Dispose()
         Catch
@@ -471,7 +471,8 @@ Partial Public Class PoulesMaken
         End Try
         ' Below 10 the PDF route is refused with a message. This check runs before the Printing
         ' guard.
-        If VersieNr < 10 Then
+        ' Off Windows there is no Windows version: the PDF printer there is CUPS-PDF.
+        If VersieNr < 10 And Path.DirectorySeparatorChar = "\"c Then
             Melding.Width = 650
             Melding.Label1.Width = Melding.Width - Melding.Label1.Left * 2
             Melding.Label1.Text = WindowsNaam
@@ -545,7 +546,9 @@ Partial Public Class PoulesMaken
         End If
         Try
             ' Both the dialog and the document are pointed at Microsoft Print to PDF with
-            ' PrintFileName set, so the output goes to PDFfile.
+            ' PrintFileName set, so the output goes to PDFfile. Off Windows the document goes to the
+            ' default printer, CUPS-PDF, which writes the PDF into its own folder.
+            If Path.DirectorySeparatorChar = "\"c Then
             PrintDialog2.PrinterSettings.PrinterName = "Microsoft Print to PDF"
             PrintDialog2.PrinterSettings.PrintFileName = PDFfile
             PrintDocument2.PrinterSettings.PrintFileName = PDFfile
@@ -553,6 +556,7 @@ Partial Public Class PoulesMaken
             PrintDialog2.PrinterSettings.PrintToFile = True
             PrintDocument2.PrinterSettings.PrinterName = "Microsoft Print to PDF"
             PrintDocument2.PrinterSettings.PrintToFile = True
+            End If
 
             PrintFilename = True
 
@@ -566,7 +570,7 @@ Partial Public Class PoulesMaken
             Vraag.Label1.Text = "PDF map openen?"
             Vraag.ShowDialog()
             If Vraag.DialogResult = 1 Then
-                Process.Start("explorer.exe", String.Format("/n, /e, {0}", PDFmap))
+                Form1.OpenMap(PDFmap)
             End If
             Vraag.Dispose()
 

@@ -155,6 +155,16 @@ Public Class ToenooipoulesTests
                     Threading.Thread.Sleep(100)
                 End While
                 Assert.Contains("Poule 3", PdfTekst(Assert.Single(PdfBestanden().Except(pdfs))))
+                ' The PDF button, without contacts: here the PDF printer makes it.
+                pdfs = PdfBestanden()
+                Beantwoord(Knop("Zonder contactgegevens"), Knop("Nee"))
+                Toenooipoules.My.MyProject.Forms.PoulesMaken.PDF.PerformClick()
+                tot = Date.Now.AddSeconds(30)
+                While Not PdfBestanden().Except(pdfs).Any() And Date.Now < tot
+                    Application.DoEvents()
+                    Threading.Thread.Sleep(100)
+                End While
+                Assert.Contains("Poule 3", PdfTekst(Assert.Single(PdfBestanden().Except(pdfs))))
                 Toenooipoules.My.MyProject.Forms.PoulesMaken.Close()
             End Sub)
     End Sub
