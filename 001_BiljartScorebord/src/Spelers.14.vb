@@ -250,6 +250,7 @@ Partial Public Class Spelers
                     Directory.Delete(OpslagmapU, True)
                     Application.DoEvents()
 
+                    MeMail.Attachments.Dispose()
                     MeMail.Dispose()
                     Exit Sub
                 Catch ex As Exception
@@ -306,6 +307,7 @@ Partial Public Class Spelers
                 Dialog2.Dispose()
                 SmtpMail.Credentials = Nothing
                 SmtpMail.Dispose()
+                MeMail.Attachments.Dispose()
                 MeMail.Dispose()
                 Application.DoEvents()
                 If Directory.Exists(OpslagmapU) = True Then Directory.Delete(OpslagmapU, True)
@@ -315,6 +317,7 @@ Partial Public Class Spelers
 
             SmtpMail.Credentials = Nothing
             SmtpMail.Dispose()
+            MeMail.Attachments.Dispose()
             MeMail.Dispose()
             System.Threading.Thread.Sleep(2000)
             Popup.Dispose()

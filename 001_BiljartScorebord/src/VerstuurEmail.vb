@@ -421,6 +421,7 @@ Public Class VerstuurEmail
                     Versturen.BackColor = Color.Yellow
                     Noclick = False
                     SmtpMail.Dispose()
+                    mail.Attachments.Dispose()
                     mail.Dispose()
                     Exit Sub
                 ElseIf Poort = 25 Then
@@ -434,6 +435,7 @@ Public Class VerstuurEmail
                     Versturen.BackColor = Color.Yellow
                     Noclick = False
                     SmtpMail.Dispose()
+                    mail.Attachments.Dispose()
                     mail.Dispose()
                     Exit Sub
                 Else
@@ -449,11 +451,13 @@ Public Class VerstuurEmail
                         Versturen.Text = "Uitslag versturen"
                     End If
                     UitslagVerzonden = False
+                    mail.Attachments.Dispose()
                     mail.Dispose()
                     Versturen.Text = "Uitslag versturen"
                     Versturen.BackColor = Color.Yellow
                     Noclick = False
                     SmtpMail.Dispose()
+                    mail.Attachments.Dispose()
                     mail.Dispose()
                     Exit Sub
                 End If
@@ -467,6 +471,7 @@ Public Class VerstuurEmail
                 Versturen.BackColor = Color.Yellow
                 Noclick = False
                 SmtpMail.Dispose()
+                mail.Attachments.Dispose()
                 mail.Dispose()
                 Exit Sub
             End If
@@ -486,6 +491,7 @@ Public Class VerstuurEmail
                 Versturen.BackColor = Color.Yellow
                 Noclick = False
                 SmtpMail.Dispose()
+                mail.Attachments.Dispose()
                 mail.Dispose()
                 Exit Sub
             End If
@@ -500,6 +506,7 @@ Public Class VerstuurEmail
                     Versturen.BackColor = Color.Yellow
                     Noclick = False
                     SmtpMail.Dispose()
+                    mail.Attachments.Dispose()
                     mail.Dispose()
                     Exit Sub
                 Else
@@ -510,6 +517,7 @@ Public Class VerstuurEmail
                     Versturen.BackColor = Color.Yellow
                     Noclick = False
                     SmtpMail.Dispose()
+                    mail.Attachments.Dispose()
                     mail.Dispose()
                     Exit Sub
                 End If
@@ -523,6 +531,7 @@ Public Class VerstuurEmail
         ' Disposing the message releases the attachment files so the deletes that follow can
         ' succeed.
         SmtpMail.Dispose()
+        mail.Attachments.Dispose()
         mail.Dispose()
         '---------
 
