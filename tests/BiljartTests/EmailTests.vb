@@ -56,4 +56,42 @@ Public Class EmailTests
         Assert.Contains("filename=" & Vandaag & ".csv", mail)
         Assert.Contains("filename=""Klein-Band " & Vandaag & ".txt""", mail)
     End Sub
+
+    ''' <summary>Opens Emailsettings from Settings on the player list; instellen does its work there.</summary>
+    Private Shared Sub EmailInstellingen(lijst As Spelers, instellen As Action(Of Emailsettings))
+        Beantwoord(Sub(scherm)
+                       Beantwoord(Sub(email) instellen(CType(email, Emailsettings)))
+                       Klik(CType(scherm, Settings).Emailsetting)
+                       CType(scherm, Settings).Cancel_Button.PerformClick()
+                   End Sub)
+        Klik(lijst.SettingsKnop)
+    End Sub
+
+    <Fact>
+    Sub EmailInstellingenBewarenEnTeruglezen()
+        ScorebordTests.MetSpelers({"Anna", "30", "Bert", "20"},
+            Sub(lijst)
+                EmailInstellingen(lijst, Sub(email)
+                                             email.SMTP.Text = "127.0.0.1"
+                                             email.Afzender.Text = "scorebord@example.org"
+                                             email.SSL.Checked = True
+                                             email.Poort.Text = "587"
+                                             email.WWoord.Text = "geheim"
+                                             email.MailAdres1.Text = "leden@example.org"
+                                             email.OpslaanKnop.PerformClick()
+                                         End Sub)
+            End Sub)
+        Assert.Equal({"V3", "127.0.0.1", "scorebord@example.org", "587", "SSL", "leden@example.org"}, File.ReadAllLines(Instellingen & "Email_Settings.dat").Take(6))
+        ' At the next start the form shows them again, the password as one star per character, decrypted with this machine's key.
+        Dim gelezen As String() = Nothing
+        ScorebordTests.Opnieuw(
+            Sub(lijst)
+                EmailInstellingen(lijst, Sub(email)
+                                             gelezen = {email.SMTP.Text, email.Afzender.Text, email.Poort.Text, email.SSL.Checked.ToString(), email.MailAdres1.Text, email.WWoord.Text,
+                                                        email.AES_Decrypt(File.ReadAllText(Environment.GetFolderPath(Environment.SpecialFolder.LocalApplicationData) & "/Storage/cpstsb/4kxfkfh6xn"), email.Dnr)}
+                                             Knop("Annuleren")(email)
+                                         End Sub)
+            End Sub)
+        Assert.Equal({"127.0.0.1", "scorebord@example.org", "587", "True", "leden@example.org", "******", "geheim"}, gelezen)
+    End Sub
 End Class

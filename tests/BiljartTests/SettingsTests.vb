@@ -57,16 +57,11 @@ Public Class SettingsTests
     End Sub
 
     <Fact>
-    Sub EmailInstellingenEnAfstandsbedieningOpenen()
+    Sub AfstandsbedieningOpenen()
         Dim geopend As New List(Of String)
         ScorebordTests.MetSpelers(Spelers,
             Sub(lijst)
                 Instellen(lijst, Sub(scherm)
-                                     Beantwoord(Sub(email)
-                                                    geopend.Add(email.Name)
-                                                    Knop("Annuleren")(email)
-                                                End Sub)
-                                     Klik(scherm.Emailsetting)
                                      Beantwoord(Sub(remote)
                                                     geopend.Add(remote.Name)
                                                     Knop("Sluiten")(remote)
@@ -75,7 +70,7 @@ Public Class SettingsTests
                                      scherm.Cancel_Button.PerformClick()
                                  End Sub)
             End Sub)
-        Assert.Equal({"Emailsettings", "RemoteSetting"}, geopend)
+        Assert.Equal({"RemoteSetting"}, geopend)
     End Sub
 
     <Fact>
