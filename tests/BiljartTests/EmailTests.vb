@@ -94,4 +94,41 @@ Public Class EmailTests
             End Sub)
         Assert.Equal({"127.0.0.1", "scorebord@example.org", "587", "True", "leden@example.org", "******", "geheim"}, gelezen)
     End Sub
+
+    ''' <summary>The attachment with this file name in a mail the SMTP server printed (base64 lines as b'...').</summary>
+    Private Shared Function Bijlage(mail As String, naam As String) As Byte()
+        Dim regels = mail.Split({vbLf}, StringSplitOptions.None).Select(Function(r) r.Trim().TrimStart("b"c).Trim("'"c)).ToList()
+        Dim start = regels.FindIndex(Function(r) r.Contains("filename=" & naam) Or r.Contains("filename=""" & naam & """")) + 1
+        While regels(start) <> "" : start += 1 : End While
+        Dim data = String.Concat(regels.Skip(start + 1).TakeWhile(Function(r) r <> "" And Not r.StartsWith("--")))
+        Return Convert.FromBase64String(data)
+    End Function
+
+    <Fact>
+    Sub UitslagenEnBackupBijHetAfsluitenVerstuurd()
+        ServerInstellen()
+        File.WriteAllText(Instellingen & "Settings.dat", String.Join(vbCrLf, {"<AutomatischeEmail>", "ON", "<SendBackup>", "ON", ""}))
+        Dim eerder = Ontvangen().Length
+        ' A match is played, then the program is closed through the bottom-left corner, as a user does.
+        ScorebordTests.MetSpelers({"Anna", "1", "Bert", "1"},
+            Sub(lijst)
+                Dim bord = ScorebordTests.WedstrijdStarten(lijst, 1, 2)
+                ScorebordTests.Toets(bord, Keys.Add)
+                ScorebordTests.Toets(bord, Keys.B)
+                ScorebordTests.Toets(bord, Keys.B)
+                ScorebordTests.Wacht(500)
+                bord.BeginKnop.PerformClick()
+                ScorebordTests.Wacht(500)
+            End Sub, sluit:=Sub(lijst) Klik(lijst.Afsluiten))
+        Dim mail = Ontvangen().Substring(eerder)
+        Assert.Contains("Subject: Automatisch verstuurde scorebord uitslagen Testclub", mail)
+        Assert.Contains("Anna" & ChrW(160) & "- Bert", Text.Encoding.UTF8.GetString(Bijlage(mail, "Klein-Band - " & Vandaag & ".txt")))
+        ' The backup: settings and results, as 002 and the restore read them.
+        Using zip As New IO.Compression.ZipArchive(New MemoryStream(Bijlage(mail, "BiljartScorebord-Backup.zip")))
+            Dim namen = zip.Entries.Select(Function(z) z.FullName.Replace("\", "/")).ToList()
+            Assert.Contains("Settings/Clubnaam.dat", namen)
+            Assert.Contains("Settings/BackupDate", namen)
+            Assert.Contains("WedstrijdData/Klein-Band/" & Vandaag & ".txt", namen)
+        End Using
+    End Sub
 End Class

@@ -5,7 +5,7 @@ Public Class ScorebordTests
     Private Shared ReadOnly Uitslagen As String = Environment.GetFolderPath(Environment.SpecialFolder.UserProfile) & "/Biljart Scorebord Uitslagen/"
 
     ''' <summary>Starts 001 on list Klein-Band with the given players (name, points to play).</summary>
-    Friend Shared Sub MetSpelers(spelers As String(), check As Action(Of Spelers), Optional lijstinstelling As String() = Nothing)
+    Friend Shared Sub MetSpelers(spelers As String(), check As Action(Of Spelers), Optional lijstinstelling As String() = Nothing, Optional sluit As Action(Of Spelers) = Nothing)
         Directory.CreateDirectory(Instellingen)
         File.WriteAllText(Instellingen & "Clubnaam.dat", "Testclub")
         File.WriteAllLines(Instellingen & "LastList.dat", If(lijstinstelling, {"ListVersion-1", "KLBand"}))
@@ -13,7 +13,7 @@ Public Class ScorebordTests
         For Each marker In {"WedstrijdNotEnded", "FileNotSaved", "SetSerieNotEnded", "MatchData.dat"}
             If File.Exists(Instellingen & "Temp/" & marker) Then File.Delete(Instellingen & "Temp/" & marker)
         Next
-        Opnieuw(check)
+        If sluit Is Nothing Then Opnieuw(check) Else Start(Of Spelers)(check, sluit)
     End Sub
 
     ''' <summary>Starts 001 again on the files the last run left, then closes it as its restart does.</summary>
