@@ -131,4 +131,24 @@ Public Class EmailTests
             Assert.Contains("WedstrijdData/Klein-Band/" & Vandaag & ".txt", namen)
         End Using
     End Sub
+
+    <Fact>
+    Sub TotalenPerEmailVersturen()
+        ServerInstellen()
+        Dim eerder = Ontvangen().Length
+        Dim melding As String = Nothing
+        UitslagenTests.Totalen(Sub(scherm)
+                                   Beantwoord(Sub(verstuur)
+                                                  Klik(CType(verstuur, VerstuurEmail).Versturen)
+                                                  melding = CType(verstuur, VerstuurEmail).Versturen.Text
+                                                  verstuur.Close()
+                                              End Sub)
+                                   Klik(scherm.Versturen)
+                               End Sub)
+        Assert.Equal("Email is verzonden", melding)
+        Dim mail = Ontvangen().Substring(eerder)
+        Assert.Contains("Subject: Uitslagen totaal wedstrijden Testclub van " & Vandaag, mail)
+        Assert.Contains("Carla;25;35;20;5;1,750;2;0;1;1;;", Text.Encoding.UTF8.GetString(Bijlage(mail, Vandaag & ".csv")))
+        Assert.Contains("Carla     2 wedstrijden gespeeld", Text.Encoding.UTF8.GetString(Bijlage(mail, "Klein-Band totalen " & Vandaag & ".txt")))
+    End Sub
 End Class

@@ -1,0 +1,58 @@
+Imports Biljart_Scorebord
+
+Public Class UitslagenTests
+    Friend Shared ReadOnly Map As String = Environment.GetFolderPath(Environment.SpecialFolder.UserProfile) & "/Biljart Scorebord Uitslagen/"
+    Friend Shared ReadOnly Vandaag As String = Date.Today.ToString("dd-MM-yyyy")
+
+    ''' <summary>One match block as the board saves it: header, names and score, titles, A's and B's totals.</summary>
+    Private Shared Function Wedstrijd(nr As Integer, a As String, b As String, stand As String, tspA As Integer, pntA As Integer, tspB As Integer, pntB As Integer) As String
+        Dim regel = Function(tsp As Integer, pnt As Integer) vbTab & CStr(tsp).PadRight(8) & vbTab & CStr(pnt).PadRight(8) & vbTab & "10      " & vbTab & "5       " & vbTab & (pnt / 10).ToString("0.000").PadRight(8)
+        Return String.Join(vbCrLf, New String() {vbTab & "Wedstrijd" & ChrW(160) & " " & nr & "   ", vbTab & a & ChrW(160) & "- " & b & ChrW(160) & "  " & stand,
+                                     vbTab & "TSP    " & vbTab & "Pnt    " & vbTab & "Brt    " & vbTab & "HR     " & vbTab & "Gem    ", regel(tspA, pntA), regel(tspB, pntB)})
+    End Function
+
+    ''' <summary>
+    ''' Today's results of list Klein-Band: Anna beats Bert, Bert and Carla draw, Anna beats Carla. Bert and Carla both
+    ''' have one point; Carla made 35 of her 50 points to play, Bert 27 of his 40.
+    ''' </summary>
+    Friend Shared Sub DrieWedstrijden()
+        Directory.CreateDirectory(Map & "Klein-Band")
+        File.WriteAllText(Map & "Klein-Band/" & Vandaag & ".txt", String.Join(vbCrLf & vbCrLf, {
+            Wedstrijd(1, "Anna", "Bert", "2 - 0", 30, 30, 20, 12),
+            Wedstrijd(2, "Bert", "Carla", "1 - 1", 20, 15, 25, 25),
+            Wedstrijd(3, "Anna", "Carla", "2 - 0", 30, 30, 25, 10)}))
+    End Sub
+
+    ''' <summary>Starts 001 on the three players, opens the day's results and their totals; totalen works there.</summary>
+    Friend Shared Sub Totalen(totalen As Action(Of TotalenScherm))
+        DrieWedstrijden()
+        ScorebordTests.MetSpelers({"Anna", "30", "Bert", "20", "Carla", "25"},
+            Sub(lijst)
+                Beantwoord(Sub(uitslagen)
+                               Beantwoord(Sub(scherm)
+                                              totalen(CType(scherm, TotalenScherm))
+                                              Klik(CType(scherm, TotalenScherm).NaarUitslagen)
+                                          End Sub)
+                               Klik(CType(uitslagen, Uitslagen).Totalen)
+                               Knop("Sluiten")(uitslagen)
+                           End Sub)
+                Klik(lijst.UitslagenKnop)
+            End Sub)
+    End Sub
+
+    <Fact>
+    Sub TotalenEnRangschikking()
+        Dim tekst As String = Nothing
+        Dim csv As String = Nothing
+        Totalen(Sub(scherm)
+                    tekst = scherm.TextBox1.Text
+                    csv = File.ReadAllText(Map & "Excel/Totalen/Klein-Band/" & Vandaag & ".csv")
+                End Sub)
+        ' Two wins first; on equal points (a draw each) the share of the points to play decides.
+        Dim plaats = {"Anna", "Carla", "Bert"}.Select(Function(n) tekst.IndexOf(n & "     2 wedstrijden gespeeld")).ToArray()
+        Assert.True(plaats(0) >= 0 And plaats(0) < plaats(1) And plaats(1) < plaats(2), tekst)
+        Assert.Contains("Anna;30;60;20;5;3,000;2;2;0;0;;", csv)
+        Assert.Contains("Bert;20;27;20;5;1,350;2;0;1;1;;", csv)
+        Assert.Contains("Carla;25;35;20;5;1,750;2;0;1;1;;", csv)
+    End Sub
+End Class
