@@ -69,19 +69,22 @@ Public Class EmailTests
 
     <Fact>
     Sub EmailInstellingenBewarenEnTeruglezen()
+        Dim eerder = Ontvangen().Length
         ScorebordTests.MetSpelers({"Anna", "30", "Bert", "20"},
             Sub(lijst)
                 EmailInstellingen(lijst, Sub(email)
                                              email.SMTP.Text = "127.0.0.1"
                                              email.Afzender.Text = "scorebord@example.org"
-                                             email.SSL.Checked = True
-                                             email.Poort.Text = "587"
+                                             email.Poort.Text = "25"
                                              email.WWoord.Text = "geheim"
                                              email.MailAdres1.Text = "leden@example.org"
+                                             email.TestEmail.PerformClick()
                                              email.OpslaanKnop.PerformClick()
                                          End Sub)
             End Sub)
-        Assert.Equal({"V3", "127.0.0.1", "scorebord@example.org", "587", "SSL", "leden@example.org"}, File.ReadAllLines(Instellingen & "Email_Settings.dat").Take(6))
+        ' The test mail went to the sender through the local server.
+        Assert.Contains("Subject: Testmail van het Biljart Scorebord", Ontvangen().Substring(eerder))
+        Assert.Equal({"V3", "127.0.0.1", "scorebord@example.org", "25", "NoSSL", "leden@example.org"}, File.ReadAllLines(Instellingen & "Email_Settings.dat").Take(6))
         ' At the next start the form shows them again, the password as one star per character, decrypted with this machine's key.
         Dim gelezen As String() = Nothing
         ScorebordTests.Opnieuw(
@@ -92,7 +95,7 @@ Public Class EmailTests
                                              Knop("Annuleren")(email)
                                          End Sub)
             End Sub)
-        Assert.Equal({"127.0.0.1", "scorebord@example.org", "587", "True", "leden@example.org", "******", "geheim"}, gelezen)
+        Assert.Equal({"127.0.0.1", "scorebord@example.org", "25", "False", "leden@example.org", "******", "geheim"}, gelezen)
     End Sub
 
     ''' <summary>The attachment with this file name in a mail the SMTP server printed (base64 lines as b'...').</summary>
