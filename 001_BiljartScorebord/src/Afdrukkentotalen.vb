@@ -268,6 +268,8 @@ Public Class Afdrukkentotalen
         End If
     End Sub
     Private Sub PrintDocument1_PrintPage(sender As Object, e As Printing.PrintPageEventArgs) Handles PrintDocument1.PrintPage
+        ' Mono draws a printer's 1/100 inch as a point: scaled back to the page, as on Windows.
+        If Type.GetType("Mono.Runtime") IsNot Nothing Then e.Graphics.Transform = New Drawing2D.Matrix(0.72F, 0, 0, 0.72F, 0, 0)
         Dim printFont As Font
         Dim Afdrukstring As String
         Dim BladNr As String

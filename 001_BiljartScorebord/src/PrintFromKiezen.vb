@@ -255,13 +255,13 @@ Public Class PrintFromKiezen
                         While SPNTA1(teller).Length < LC
                             SPNTA1(teller) = " " & SPNTA1(teller)
                         End While
-                        If OngelijkeBRT = False Or (OngelijkeBRT And (PNTB(teller) <> "")) Then
+                        If OngelijkeBRT = False Or (OngelijkeBRT And (PNTB(teller + Pointer) <> "")) Then
                             PNTB1(teller) = Str(PNTB(teller + Pointer))
                             LC = lengte - PNTB1(teller).Length
                             While PNTB1(teller).Length < LC
                                 PNTB1(teller) = " " & PNTB1(teller)
                             End While
-                            TotB += Spelers.ResultB(teller + Pointer)
+                            TotB += PNTB(teller + Pointer)
                             SPNTB1(teller) = TotB.ToString
                             LC = lengte - SPNTB1(teller).Length
                             While SPNTB1(teller).Length < LC
@@ -294,7 +294,7 @@ Public Class PrintFromKiezen
                         While SPNTA2(teller - 50).Length < LC
                             SPNTA2(teller - 50) = " " & SPNTA2(teller - 50)
                         End While
-                        If OngelijkeBRT = False Or (OngelijkeBRT And (teller - 50) < GespeeldeBRT) Then
+                        If OngelijkeBRT = False Or (OngelijkeBRT And (PNTB(teller + Pointer) <> "")) Then
                             PNTB2(teller - 50) = PNTB(teller + Pointer)
                             LC = lengte - PNTB2(teller - 50).Length
                             While PNTB2(teller - 50).Length < LC
@@ -332,7 +332,7 @@ Public Class PrintFromKiezen
                         While SPNTA3(teller - 100).Length < LC
                             SPNTA3(teller - 100) = " " & SPNTA3(teller - 100)
                         End While
-                        If OngelijkeBRT = False Or (OngelijkeBRT And (teller - 100) < GespeeldeBRT) Then
+                        If OngelijkeBRT = False Or (OngelijkeBRT And (PNTB(teller + Pointer) <> "")) Then
                             PNTB3(teller - 100) = PNTB(teller + Pointer)
                             LC = lengte - PNTB3(teller - 100).Length
                             While PNTB3(teller - 100).Length < LC
@@ -349,7 +349,7 @@ Public Class PrintFromKiezen
                 Next
                 Info = ""
                 ' A single page always prints all 50 rows. On multi-page sheets the row count is
-                ' the turns on the page divided by the blocks in use, rounded up, and PageVar
+                ' the turns on the page, at most 50 (the rows of the first block), and PageVar
                 ' records how many blocks are used.
                 Select Case NumberOfPages
                     Case 1
@@ -362,13 +362,13 @@ Public Class PrintFromKiezen
                         PageVar(1) = Math.Ceiling(PaginaTeller(Afdrukbladen) / 50)
                     Case Is > 1
                         If PaginaTeller(Afdrukbladen) > 100 Then
-                            Dim rij As Integer = Math.Ceiling(PaginaTeller(Afdrukbladen) / 3)
+                            Dim rij As Integer = Math.Min(PaginaTeller(Afdrukbladen), 50)
                             For teller As Integer = 1 To rij
                                 Info += vbCrLf & Brt(teller) & PNTA1(teller) & SPNTA1(teller) & "     " & PNTB1(teller) & SPNTB1(teller) & "     " & Brt2(teller) & PNTA2(teller) & SPNTA2(teller) & "    " & PNTB2(teller) & SPNTB2(teller) & "     " & Brt3(teller) & PNTA3(teller) & SPNTA3(teller) & "    " & PNTB3(teller) & SPNTB3(teller)
                             Next
                             PageVar(Afdrukbladen) = 3
                         ElseIf PaginaTeller(Afdrukbladen) > 50 Then
-                            Dim rij As Integer = Math.Ceiling(PaginaTeller(Afdrukbladen) / 2)
+                            Dim rij As Integer = Math.Min(PaginaTeller(Afdrukbladen), 50)
                             For teller As Integer = 1 To rij
                                 Info += vbCrLf & Brt(teller) & PNTA1(teller) & SPNTA1(teller) & "     " & PNTB1(teller) & SPNTB1(teller) & "     " & Brt2(teller) & PNTA2(teller) & SPNTA2(teller) & "    " & PNTB2(teller) & SPNTB2(teller) & "     " & Brt3(teller) & PNTA3(teller) & SPNTA3(teller) & "    " & PNTB3(teller) & SPNTB3(teller)
                             Next
@@ -492,6 +492,8 @@ Public Class PrintFromKiezen
     End Sub
 
     Private Sub PrintDocument1_PrintPage(sender As System.Object, e As System.Drawing.Printing.PrintPageEventArgs) Handles PrintDocument1.PrintPage
+        ' Mono draws a printer's 1/100 inch as a point: scaled back to the page, as on Windows.
+        If Type.GetType("Mono.Runtime") IsNot Nothing Then e.Graphics.Transform = New Drawing2D.Matrix(0.72F, 0, 0, 0.72F, 0, 0)
         ' The job-watch timer starts with the first page. DoEvents at the end of each page lets
         ' its ticks run between pages.
         PrintTimer.Start()

@@ -1394,13 +1394,14 @@ Public Class Uitslagen
                                             End If
                                         End While
                                     End Using
-                                    ' Beurten gets the larger of Count and the stored beurten
-                                    ' value. Old-format sheets use Count only.
+                                    ' Beurten gets the larger of the innings read (full groups of
+                                    ' 25 plus Count) and the stored beurten value. Old-format
+                                    ' sheets use the innings read only.
                                     If Oldbestand = True Then
-                                        Wedstrijdblad.Beurten = Count.ToString
+                                        Wedstrijdblad.Beurten = ((Parcous - 1) * 25 + Count).ToString
                                     Else
-                                        If Count > Val(GetBeurten) Then
-                                            Wedstrijdblad.Beurten = Count.ToString
+                                        If (Parcous - 1) * 25 + Count > Val(GetBeurten) Then
+                                            Wedstrijdblad.Beurten = ((Parcous - 1) * 25 + Count).ToString
                                         Else
                                             Wedstrijdblad.Beurten = GetBeurten
                                         End If

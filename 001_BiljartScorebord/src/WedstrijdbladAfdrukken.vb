@@ -344,9 +344,8 @@ Public Class WedstrijdbladAfdrukken
                             TotA1(k) = " " & TotA1(k)
                         End While
 
-                        ' This compares Numberline with k, not with k + x. On pages after the
-                        ' first it is always True, so the OB rule below only affects page 1.
-                        If Numberline > k Then
+                        ' Every innings but the last one of the match prints B's score.
+                        If Numberline > k + x Then
 
                             BBeurtuit1(k) = Str(Spelers.ResultB(k + x))
                             aanvul = Aufstand - BBeurtuit1(k).Length
@@ -365,7 +364,7 @@ Public Class WedstrijdbladAfdrukken
                             ' Without OB, B's innings is always printed. With OB, B's final
                             ' innings is printed only when B scored more than zero; otherwise the
                             ' cell stays blank and B's total is not advanced.
-                            If Not OB Or (OB And Numberline = k And Spelers.ResultB(k + x) > 0) Then
+                            If Not OB Or (OB And Numberline = k + x And Spelers.ResultB(k + x) > 0) Then
                                 BBeurtuit1(k) = Str(Spelers.ResultB(k + x))
                                 aanvul = Aufstand - BBeurtuit1(k).Length
                                 While BBeurtuit1(k).Length < aanvul
@@ -408,28 +407,15 @@ Public Class WedstrijdbladAfdrukken
                             Att2(k - 50) = " " & Att2(k - 50)
                         End While
 
-                        B2uit(k - 50) = Str(Spelers.ResultB(k + x))
-                        aanvul = Aufstand - B2uit(k - 50).Length
-                        While B2uit(k - 50).Length < aanvul
-                            B2uit(k - 50) = " " & B2uit(k - 50)
-                        End While
-
-                        ' In the second and third blocks, B's score and total are filled in
-                        ' whatever OB is. The conditional block below writes the same text again.
-                        teller2 += Spelers.ResultB(k + x)
-                        Tot2B(k - 50) = teller2.ToString
-                        aanvul = Aufstand - Tot2B(k - 50).Length
-                        While Tot2B(k - 50).Length < aanvul
-                            Tot2B(k - 50) = " " & Tot2B(k - 50)
-                        End While
-
-                        If Not OB Or (OB And Numberline - 50 = k And Spelers.ResultB(k + x) > 0) Then
+                        ' B's innings as in the first block: with OB the match's last one only when B scored.
+                        If Not OB Or Numberline > k + x Or Spelers.ResultB(k + x) > 0 Then
 
                             B2uit(k - 50) = Str(Spelers.ResultB(k + x))
                             aanvul = Aufstand - B2uit(k - 50).Length
                             While B2uit(k - 50).Length < aanvul
                                 B2uit(k - 50) = " " & B2uit(k - 50)
                             End While
+                            teller2 += Spelers.ResultB(k + x)
                             Tot2B(k - 50) = teller2.ToString
                             aanvul = Aufstand - Tot2B(k - 50).Length
                             While Tot2B(k - 50).Length < aanvul
@@ -462,27 +448,15 @@ Public Class WedstrijdbladAfdrukken
                             Att3(k - 100) = " " & Att3(k - 100)
                         End While
 
-
-                        B3uit(k - 100) = Str(Spelers.ResultB(k + x))
-                        aanvul = Aufstand - B3uit(k - 100).Length
-                        While B3uit(k - 100).Length < aanvul
-                            B3uit(k - 100) = " " & B3uit(k - 100)
-                        End While
-
-                        teller2 += Spelers.ResultB(k + x)
-                        Tot3B(k - 100) = teller2.ToString
-                        aanvul = Aufstand - Tot3B(k - 100).Length
-                        While Tot3B(k - 100).Length < aanvul
-                            Tot3B(k - 100) = " " & Tot3B(k - 100)
-                        End While
-
-                        If Not OB Or OB And Numberline - 100 = k And Spelers.ResultB(k + x) > 0 Then
+                        ' B's innings as in the first block: with OB the match's last one only when B scored.
+                        If Not OB Or Numberline > k + x Or Spelers.ResultB(k + x) > 0 Then
 
                             B3uit(k - 100) = Str(Spelers.ResultB(k + x))
                             aanvul = Aufstand - B3uit(k - 100).Length
                             While B3uit(k - 100).Length < aanvul
                                 B3uit(k - 100) = " " & B3uit(k - 100)
                             End While
+                            teller2 += Spelers.ResultB(k + x)
                             Tot3B(k - 100) = teller2.ToString
                             aanvul = Aufstand - Tot3B(k - 100).Length
                             While Tot3B(k - 100).Length < aanvul
@@ -496,9 +470,8 @@ Public Class WedstrijdbladAfdrukken
                 Next
 
                 Beurtenblad = ""
-                ' Page 1 always emits 50 rows. Other pages emit one row per innings when the page
-                ' has 50 or fewer, and otherwise ceil(innings / 2) or ceil(innings / 3) rows. For
-                ' example, 40 innings gives 40 rows.
+                ' Page 1 always emits 50 rows. Other pages emit one row per innings, at most 50
+                ' (the rows of the first block). For example, 40 innings gives 40 rows.
                 Select Case GespeeldeBeurtenTeller
                     Case 1
                         For k As Integer = 1 To 50
@@ -510,14 +483,14 @@ Public Class WedstrijdbladAfdrukken
                         NumberOfLines(1) = Math.Ceiling(BeurtenGespeeld(GespeeldeBeurtenTeller) / 50)
                     Case Is > 1
                         If BeurtenGespeeld(GespeeldeBeurtenTeller) > 100 Then
-                            Dim x1 As Double = Math.Ceiling(BeurtenGespeeld(GespeeldeBeurtenTeller) / 3)
+                            Dim x1 As Double = Math.Min(BeurtenGespeeld(GespeeldeBeurtenTeller), 50)
 
                             For k As Double = 1 To x1
                                 Beurtenblad = Beurtenblad & vbCrLf & ABeurtuit(k) & Auit1(k) & TotA1(k) & "     " & BBeurtuit1(k) & TotB1(k) & "     " & A2beurt(k) & A2uit(k) & Att2(k) & "     " & B2uit(k) & Tot2B(k) & "     " & A3beurt(k) & A3uit(k) & Att3(k) & "     " & B3uit(k) & Tot3B(k)
                             Next
                             NumberOfLines(GespeeldeBeurtenTeller) = 3
                         ElseIf BeurtenGespeeld(GespeeldeBeurtenTeller) > 50 Then
-                            Dim x1 As Double = Math.Ceiling(BeurtenGespeeld(GespeeldeBeurtenTeller) / 2)
+                            Dim x1 As Double = Math.Min(BeurtenGespeeld(GespeeldeBeurtenTeller), 50)
 
                             For k As Double = 1 To x1
                                 Beurtenblad = Beurtenblad & vbCrLf & ABeurtuit(k) & Auit1(k) & TotA1(k) & "     " & BBeurtuit1(k) & TotB1(k) & "     " & A2beurt(k) & A2uit(k) & Att2(k) & "     " & B2uit(k) & Tot2B(k) & "     " & A3beurt(k) & A3uit(k) & Att3(k) & "     " & B3uit(k) & Tot3B(k)
@@ -679,6 +652,8 @@ Public Class WedstrijdbladAfdrukken
     ''' </summary>
     Private Sub PrintDocument1_PrintPage(ByVal sender As Object,
             ByVal e As PrintPageEventArgs) Handles PrintDocument1.PrintPage
+        ' Mono draws a printer's 1/100 inch as a point: scaled back to the page, as on Windows.
+        If Type.GetType("Mono.Runtime") IsNot Nothing Then e.Graphics.Transform = New Drawing2D.Matrix(0.72F, 0, 0, 0.72F, 0, 0)
 
 
         PrintTimer.Start()

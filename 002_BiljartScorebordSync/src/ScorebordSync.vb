@@ -1089,6 +1089,8 @@ Public Class ScorebordSync
     End Sub
 
     Private Sub PrintDocument1_PrintPage(sender As Object, e As System.Drawing.Printing.PrintPageEventArgs) Handles PrintDocument1.PrintPage
+        ' Mono draws a printer's 1/100 inch as a point: scaled back to the page, as on Windows.
+        If Type.GetType("Mono.Runtime") IsNot Nothing Then e.Graphics.Transform = New Drawing2D.Matrix(0.72F, 0, 0, 0.72F, 0, 0)
         ' This starts the once-per-second queue polling in PrinterTimer_Tick.
         PrintTimer.Start()
         AfdrukTeller += 1

@@ -376,6 +376,8 @@ Partial Public Class Form1
     End Sub
 
     Private Sub PrintDocument1_PrintPage(sender As Object, e As Printing.PrintPageEventArgs) Handles PrintDocument1.PrintPage
+        ' Mono draws a printer's 1/100 inch as a point: scaled back to the page, as on Windows.
+        If Type.GetType("Mono.Runtime") IsNot Nothing Then e.Graphics.Transform = New Drawing2D.Matrix(0.72F, 0, 0, 0.72F, 0, 0)
         Dim tekst As String = " Spelerslijstnaam  " & Openbestand.Text & vbCrLf & vbCrLf
         tekst &= String.Join(vbCrLf, Afdruktext.Skip(PrintNr * 41).Take(41))
         Using drawFont As New Font(ListBox1.Font.Name, 15.75, FontStyle.Regular, GraphicsUnit.Point)

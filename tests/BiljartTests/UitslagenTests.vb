@@ -55,4 +55,79 @@ Public Class UitslagenTests
         Assert.Contains("Bert;20;27;20;5;1,350;2;0;1;1;;", csv)
         Assert.Contains("Carla;25;35;20;5;1,750;2;0;1;1;;", csv)
     End Sub
+
+    ''' <summary>A match sheet as the board stores it: Anna makes 1 and Bert 2 in each innings, Bert's last as given.</summary>
+    Private Shared Function Wedstrijdblad(naam As String, beurten As Integer, soort As String, laatsteB As String) As String
+        Dim bladen = Map & "Wedstrijdbladen/Klein-Band/" & Vandaag & "/"
+        Directory.CreateDirectory(bladen)
+        Dim regels As New List(Of String) From {"Klein-Band", "SetTSP;0;" & soort & ";0;0;0", Vandaag, "Anna", "300", "Bert", "500"}
+        For i = 1 To beurten
+            regels.Add("1")
+            regels.Add(If(i = beurten, laatsteB, "2"))
+        Next
+        File.WriteAllText(bladen & naam & ".dat", String.Join(vbCrLf, regels))
+        Return bladen & naam & ".dat"
+    End Function
+
+    ''' <summary>Opens the print menu from the day's results; kies chooses there. Gives back the text of the printed PDF.</summary>
+    Private Shared Function Afdrukken(kies As Action(Of Form)) As String
+        Dim pdfs = PdfBestanden()
+        ScorebordTests.MetSpelers({"Anna", "30", "Bert", "20", "Carla", "25"},
+            Sub(lijst)
+                Beantwoord(Sub(uitslagen)
+                               Beantwoord(kies)
+                               Klik(CType(uitslagen, Uitslagen).Afdrukken)
+                               Knop("Sluiten")(uitslagen)
+                           End Sub)
+                Klik(lijst.UitslagenKnop)
+            End Sub)
+        Dim tot = Date.Now.AddSeconds(30)
+        While Not PdfBestanden().Except(pdfs).Any() And Date.Now < tot
+            Threading.Thread.Sleep(100)
+        End While
+        Return PdfTekst(Assert.Single(PdfBestanden().Except(pdfs)))
+    End Function
+
+    <Fact>
+    Sub GekozenWedstrijdbladAfdrukken()
+        DrieWedstrijden()
+        Wedstrijdblad("Anna - Bert", 210, "GB", "2")
+        Dim tekst = Afdrukken(Sub(menu)
+                                  Beantwoord(Sub(keuze)
+                                                 Dim lijst = CType(keuze, ListboxWedstrijdAfdrukken)
+                                                 lijst.ListBox1.SelectedItem = "Anna - Bert"
+                                                 Beantwoord(Knop("Ja"))
+                                                 ScorebordTests.Toets(lijst, Keys.Return)
+                                                 Knop("Sluiten")(lijst)
+                                             End Sub)
+                                  Knop("Wedstrijd kiezen")(menu)
+                              End Sub)
+        ' Innings, A's run and total, B's run and total, from the chosen sheet; page 2 keeps all its 60 innings.
+        Assert.Matches("\b10\s+1\s+10\s+2\s+20\b", tekst)
+        Assert.Matches("\b200\s+1\s+200\s+2\s+400\b", tekst)
+        Assert.Matches("\b210\s+1\s+210\s+2\s+420\b", tekst)
+    End Sub
+
+    <Fact>
+    Sub LaatsteWedstrijdAfdrukken()
+        DrieWedstrijden()
+        ' Unequal innings (OB): Bert's last innings, without a point, stays blank, also on the second page.
+        Dim instellingen = Directory.CreateDirectory(Environment.GetFolderPath(Environment.SpecialFolder.LocalApplicationData) & "/Biljartscorebord").FullName
+        File.WriteAllText(instellingen & "/Laatstewedstrijd.dat", Wedstrijdblad("Anna - Bert(2)", 160, "OB", "0"))
+        Dim tekst = Afdrukken(Sub(menu)
+                                  ' The sheet prints at once; the form stays until it is closed, once the queue is empty.
+                                  Beantwoord(Sub(blad)
+                                                 Dim afdruk = CType(blad, WedstrijdbladAfdrukken)
+                                                 Dim klok As New Timer With {.Interval = 200, .Enabled = True}
+                                                 AddHandler klok.Tick, Sub()
+                                                                           If afdruk.Afdrukknop.Text <> "Uitslag afgedrukt" Then Return
+                                                                           klok.Stop()
+                                                                           Klik(afdruk.Sluiten)
+                                                                       End Sub
+                                             End Sub)
+                                  Knop("Laatste wedstrijd")(menu)
+                              End Sub)
+        Assert.Matches("\b159\s+1\s+159\s+2\s+318\b", tekst)
+        Assert.Matches("(?m)\b160\s+1\s+160\s*$", tekst)
+    End Sub
 End Class
