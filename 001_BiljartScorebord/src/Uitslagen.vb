@@ -743,8 +743,10 @@ Public Class Uitslagen
                         ' first, which keeps slot 0 empty as in Load.
                         ReDim Dates(ComboBox1.Items.Count)
                         Dim max As Integer = ComboBox1.Items.Count - 1
+                        ' Stored as yyyy/MM/dd, as Load stores them, so the sort is by date.
                         For i = 0 To max
-                            Dates(i) = (ComboBox1.Items(i).ToString)
+                            Dim D As String() = ComboBox1.Items(i).ToString.Split("-")
+                            Dates(i) = D(2) & "/" & D(1) & "/" & D(0)
                         Next
                         Array.Sort(Dates)
                         If ComboBox1.Items.Count = 0 Then

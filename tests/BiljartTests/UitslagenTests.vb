@@ -130,4 +130,47 @@ Public Class UitslagenTests
         Assert.Matches("\b159\s+1\s+159\s+2\s+318\b", tekst)
         Assert.Matches("(?m)\b160\s+1\s+160\s*$", tekst)
     End Sub
+
+    <Fact>
+    Sub TotalenAfdrukken()
+        Dim pdfs = PdfBestanden()
+        Totalen(Sub(scherm) Klik(scherm.Afdrukken))
+        Dim tot = Date.Now.AddSeconds(30)
+        While Not PdfBestanden().Except(pdfs).Any() And Date.Now < tot
+            Threading.Thread.Sleep(100)
+        End While
+        Dim tekst = PdfTekst(Assert.Single(PdfBestanden().Except(pdfs)))
+        Assert.Contains("Wedstrijddatum: " & Vandaag, tekst)
+        Assert.True(tekst.IndexOf("Anna") < tekst.IndexOf("Carla") And tekst.IndexOf("Carla") < tekst.IndexOf("Bert"), tekst)
+    End Sub
+
+    <Fact>
+    Sub DagUitslagenCsvEnDatumVerwijderen()
+        DrieWedstrijden()
+        Dim gisteren = Date.Today.AddDays(-1)
+        File.Copy(Map & "Klein-Band/" & Vandaag & ".txt", Map & "Klein-Band/" & gisteren.ToString("dd-MM-yyyy") & ".txt", True)
+        Wedstrijdblad("Anna - Bert", 3, "GB", "2")
+        Dim csv = Map & "Excel/Uitslagen/Klein-Band/" & Vandaag & ".csv"
+        Dim datums As String() = Nothing
+        ScorebordTests.MetSpelers({"Anna", "30", "Bert", "20", "Carla", "25"},
+            Sub(lijst)
+                Beantwoord(Sub(scherm)
+                               Dim uitslagen = CType(scherm, Uitslagen)
+                               ' The day shown is written as CSV.
+                               Assert.Contains("Carla;25;10;10;5;1,000;0;", File.ReadAllText(csv))
+                               ' A right click on the date deletes it, after two questions.
+                               Beantwoord(Knop("Ja"), Knop("Ja"))
+                               GetType(Control).GetMethod("OnMouseDown", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).
+                                   Invoke(uitslagen.ComboBox1, {New MouseEventArgs(MouseButtons.Right, 1, 5, 5, 0)})
+                               datums = uitslagen.Dates.Skip(1).ToArray()
+                               Knop("Sluiten")(scherm)
+                           End Sub)
+                Klik(lijst.UitslagenKnop)
+            End Sub)
+        Assert.False(File.Exists(Map & "Klein-Band/" & Vandaag & ".txt"))
+        Assert.False(File.Exists(csv))
+        Assert.False(Directory.Exists(Map & "Wedstrijdbladen/Klein-Band/" & Vandaag))
+        Assert.Contains(gisteren.ToString("yyyy/MM/dd"), datums)
+        Assert.DoesNotContain(Date.Today.ToString("yyyy/MM/dd"), datums)
+    End Sub
 End Class
