@@ -1087,7 +1087,8 @@ Public Class Uitslagen
 
             'Bekijk de lijn
             Dim charIndex As Integer = TextBox1.GetCharIndexFromPosition(e.Location)
-            Dim line As Integer = TextBox1.GetLineFromCharIndex(charIndex)
+            ' Counted from the first line's number, which Mono gives as 1 where Windows gives 0.
+            Dim line As Integer = TextBox1.GetLineFromCharIndex(charIndex) - TextBox1.GetLineFromCharIndex(0)
             ' A match can only be chosen on a line that has a non-empty line below it.
             If line + 1 >= TextBox1.Lines.Length OrElse TextBox1.Lines(line + 1) = "" Then Exit Sub
             Dim lijn As String = TextBox1.Lines(line)

@@ -173,4 +173,30 @@ Public Class UitslagenTests
         Assert.Contains(gisteren.ToString("yyyy/MM/dd"), datums)
         Assert.DoesNotContain(Date.Today.ToString("yyyy/MM/dd"), datums)
     End Sub
+
+    <Fact>
+    Sub WedstrijdbladBekijken()
+        DrieWedstrijden()
+        Wedstrijdblad("Anna - Bert", 30, "GB", "2")
+        Dim blad As String() = Nothing
+        ScorebordTests.MetSpelers({"Anna", "30", "Bert", "20", "Carla", "25"},
+            Sub(lijst)
+                Beantwoord(Sub(scherm)
+                               Dim uitslagen = CType(scherm, Uitslagen)
+                               ' A right click on the first match's header line, then "Wedstrijdblad bekijken".
+                               Beantwoord(Sub(keuze) Klik(CType(keuze, WatTeDoen).Label2),
+                                          Sub(getoond)
+                                              Dim w = CType(getoond, Wedstrijdblad)
+                                              blad = {w.Spelersnamen.Text, w.Datum.Text, w.TextBox1.Lines.Last(), w.TextBox5.Lines.Last(), w.TextBox6.Lines.Last(), w.TextBox10.Lines.Last()}
+                                              Knop("Sluiten")(getoond)
+                                          End Sub)
+                               GetType(Control).GetMethod("OnMouseDown", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).
+                                   Invoke(uitslagen.TextBox1, {New MouseEventArgs(MouseButtons.Right, 1, 5, uitslagen.TextBox1.GetPositionFromCharIndex(0).Y, 0)})
+                               Knop("Sluiten")(scherm)
+                           End Sub)
+                Klik(lijst.UitslagenKnop)
+            End Sub)
+        ' Innings 25 ends the first group of 25, 30 the second; B's total runs on.
+        Assert.Equal({"Anna (300) - Bert (500)", Vandaag & "   30 beurten", "25", "50", "30", "60"}, blad)
+    End Sub
 End Class
