@@ -288,7 +288,8 @@ Partial Public Class Spelers
         Catch ex As Exception
 
         End Try
-        If ClosewindowsWhenClosed Then PCAfsluiten.Show()
+        ' Shown modal: the program ends with this form, so its timer must run the shutdown before Spelers closes.
+        If ClosewindowsWhenClosed Then PCAfsluiten.ShowDialog()
 EndFormClose:
     End Sub
     ''' <summary>

@@ -134,6 +134,55 @@ Partial Public Class Spelers
         Openscorebord()
     End Sub
 
+    ''' <summary>
+    ''' The keys of the keyboard and the remote that ProcessCmdKey passes on. Held keys latch the flags that Me_keyUp
+    ''' clears: Ctrl (CoKey: Ctrl+F6 or Ctrl+6 closes, Ctrl+1 is help), the keypad dot or Delete (Skey: then Up gets the
+    ''' last match back, Right closes), minus (SBClose: then Left closes without shutting the PC down) and B (Key66: up,
+    ''' done on release through NoUp). Enter starts the match of the two chosen players; pressed twice within
+    ''' DubbelClickTime on a name it shows that player's history. Nothing is done while NoAction, NoClikOnList or
+    ''' EnterTimer hold the keys back, or while the list is edited.
+    ''' </summary>
+    Private Sub Me_KeyDown(ByVal sender As Object, ByVal e As KeyEventArgs) Handles Me.KeyDown
+        If e.KeyCode = Keys.F5 Or NoAction Or NoClikOnList Or EnterTimer.Enabled Or TextMode Then Exit Sub
+        Select Case e.KeyCode
+            Case Keys.ControlKey
+                CoKey = True
+            Case Keys.Decimal, Keys.Delete
+                Skey = True
+                SetAttribNormal(TempMap & "GetLastMatchBack")
+                File.WriteAllText(TempMap & "GetLastMatchBack", "")
+            Case Keys.Subtract, Keys.OemMinus
+                SBClose = True
+            Case Keys.F6, Keys.D6
+                If CoKey Or e.Control Then AfsluitenClick()
+            Case Keys.F1, Keys.D1
+                If e.KeyCode = Keys.F1 Or CoKey Then HelpButton_Click(Help_Button, EventArgs.Empty)
+            Case Keys.B, Keys.NumPad8
+                Key66 = True
+                NoUp = True
+            Case Keys.NumPad2, Keys.Escape, Keys.ShiftKey
+                GoDown()
+            Case Keys.PageDown, Keys.NumPad6
+                GoRight()
+            Case Keys.PageUp, Keys.NumPad4
+                GoLeft()
+            Case Keys.Enter
+                If Nr = 2 And Not BlockScoreStart Then
+                    BlockScoreStart = True
+                    NoEnter = True
+                    Scorebord.FirstKeyDown = True
+                    ScorebordOpenen()
+                ElseIf SingleKeyPressed Then
+                    DubbelClickTime.Stop()
+                    SingleKeyPressed = False
+                    WieNogTegenWie()
+                Else
+                    SingleKeyPressed = True
+                    DubbelClickTime.Start()
+                End If
+        End Select
+    End Sub
+
     Private Sub Me_keyUp(ByVal sender As Object, ByVal e As KeyEventArgs) Handles Me.KeyUp
         ' Releasing any key except F5 clears the held-key flags. Releasing F5 leaves them set.
         If Not e.KeyCode = Keys.F5 Then

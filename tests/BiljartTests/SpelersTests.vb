@@ -1,0 +1,123 @@
+Imports Biljart_Scorebord
+
+Public Class SpelersTests
+    Private Shared ReadOnly Instellingen As String = Environment.GetFolderPath(Environment.SpecialFolder.LocalApplicationData) & "/Biljartscorebord/"
+    Private Shared ReadOnly Spelerslijst As String() = {"Anna", "30", "Bert", "20", "Carla", "25"}
+
+    ''' <summary>The text of the next dialog, which is then closed with its default button.</summary>
+    Private Shared Function Melding(tekst As Action(Of String)) As Action(Of Form)
+        Return Sub(dialoog)
+                   tekst(String.Join(" ", Alle(dialoog).OfType(Of Label)().Select(Function(l) l.Text)))
+                   KlikStandaard(dialoog)
+               End Sub
+    End Function
+
+    Private Shared Sub RechtsKlik(naam As Control)
+        naam.Focus()
+        GetType(Control).GetMethod("OnMouseDown", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).
+            Invoke(naam, {New MouseEventArgs(MouseButtons.Right, 1, 5, 5, 0)})
+    End Sub
+
+    <Fact>
+    Sub LijstBewerkenEnBewaren()
+        Dim gemeld As String = ""
+        ScorebordTests.MetSpelers({"Anna", "30", "Bert", "20"},
+            Sub(lijst)
+                Klik(lijst.TextModeKnop)
+                lijst.TextBox3.Text = "Carla"
+                lijst.TSP3.Text = "2,5"
+                ' Points with a comma are refused: the list stays in edit mode.
+                Beantwoord(Melding(Sub(t) gemeld = t))
+                Klik(lijst.TextModeKnop)
+                Assert.Equal("Lijst bewerken uitschakelen", lijst.TextModeKnop.Text)
+                lijst.TSP3.Text = "25"
+                Klik(lijst.TextModeKnop)
+                Assert.Equal("Lijst bewerken inschakelen", lijst.TextModeKnop.Text)
+            End Sub)
+        Assert.Contains("Te spelen punten fout!", gemeld)
+        Assert.Equal({"Anna", "30", "Bert", "20", "Carla", "25", ""}, File.ReadAllLines(Instellingen & "Klein-Band.dat").Take(7))
+        Assert.Equal(60, File.ReadAllLines(Instellingen & "Klein-Band.dat").Length)
+    End Sub
+
+    <Fact>
+    Sub BeheerWachtwoordFoutGeweigerd()
+        Dim gemeld As String = ""
+        ScorebordTests.MetSpelers(Spelerslijst,
+            Sub(lijst)
+                ' The management password as BeheerToegang puts it in force.
+                lijst.UserPW = True
+                lijst.UserCode = "1234"
+                Beantwoord(Sub(vraag)
+                               CType(vraag, UserPasw).PWText.Text = "4321"
+                               CType(vraag, UserPasw).Okay.PerformClick()
+                           End Sub, Melding(Sub(t) gemeld = t))
+                Klik(lijst.TextModeKnop)
+                Assert.Equal("Lijst bewerken inschakelen", lijst.TextModeKnop.Text)
+            End Sub)
+        Assert.Contains("Fout wachtwoord", gemeld)
+    End Sub
+
+    <Fact>
+    Sub GeschiedenisVanEenSpeler()
+        UitslagenTests.DrieWedstrijden()
+        Dim regels As String() = Nothing
+        ScorebordTests.MetSpelers(Spelerslijst,
+            Sub(lijst)
+                ' Anna is chosen with a click, then a right click on her row shows her matches.
+                lijst.TextBox1.Focus()
+                GetType(Control).GetMethod("OnMouseDown", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).
+                    Invoke(lijst.TextBox1, {New MouseEventArgs(MouseButtons.Left, 1, 5, 5, 0)})
+                Beantwoord(Sub(scherm)
+                               regels = CType(scherm, WieTegenWie).Uitslagen.Items.Cast(Of String)().ToArray()
+                               Knop("Sluiten")(scherm)
+                           End Sub)
+                RechtsKlik(lijst.TextBox1)
+            End Sub)
+        Assert.Equal(2, regels.Length)
+        Assert.Contains(regels, Function(r) r.Contains("Bert"))
+        Assert.Contains(regels, Function(r) r.Contains("Carla"))
+    End Sub
+
+    <Fact>
+    Sub EnterStartDeWedstrijdVanDeGekozenSpelers()
+        ScorebordTests.MetSpelers(Spelerslijst,
+            Sub(lijst)
+                For Each naam In {lijst.TextBox2, lijst.TextBox3}
+                    naam.Focus()
+                    GetType(Control).GetMethod("OnMouseDown", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).
+                        Invoke(naam, {New MouseEventArgs(MouseButtons.Left, 1, 5, 5, 0)})
+                Next
+                ScorebordTests.Toets(lijst, Keys.Enter)
+                ScorebordTests.Wacht(2000)
+                Dim bord = Biljart_Scorebord.My.MyProject.Forms.Scorebord
+                Assert.True(bord.Visible)
+                Assert.Equal({"Bert", "Carla", "20", "25"}, {bord.SPA.Text, bord.SPB.Text, bord.TSPA.Text, bord.TSPB.Text})
+            End Sub)
+    End Sub
+
+    <Fact>
+    Sub AfsluitenMetCtrlF6()
+        UitslagenTests.DrieWedstrijden()
+        Dim csv = UitslagenTests.Map & "Excel/Uitslagen/Klein-Band/" & UitslagenTests.Vandaag & ".csv"
+        If File.Exists(csv) Then File.SetAttributes(csv, FileAttributes.Normal) : File.Delete(csv)
+        Directory.CreateDirectory(Instellingen)
+        File.WriteAllText(Instellingen & "Settings.dat", String.Join(vbCrLf, {"<WindowsSluiten>", "ON", ""}))
+        Dim log = Environment.GetEnvironmentVariable("HOME") & "/Powershell.log"
+        If File.Exists(log) Then File.Delete(log)
+        Dim gemeld As String = ""
+        ScorebordTests.MetSpelers(Spelerslijst, Sub(lijst) Assert.True(lijst.ClosewindowsWhenClosed),
+            sluit:=Sub(lijst)
+                       ' Any other close is refused with the way to close.
+                       Beantwoord(Melding(Sub(t) gemeld = t))
+                       lijst.Close()
+                       ' Ctrl held, then F6 (no messages are handled after it: the program has ended).
+                       For Each toets In {Keys.ControlKey, Keys.F6}
+                           GetType(Control).GetMethod("OnKeyDown", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(lijst, {New KeyEventArgs(toets)})
+                       Next
+                   End Sub)
+        Assert.Contains("linkeronderhoek", gemeld)
+        ' The day's results are exported, and the PC shutdown is asked for (here the stand-in records it).
+        Assert.Contains("Wedstrijd;1", File.ReadAllText(csv))
+        Assert.Contains("-Command shutdown -s -t 00", File.ReadAllText(log))
+    End Sub
+End Class
