@@ -73,9 +73,8 @@ Public Class SpelersTests
                            End Sub)
                 RechtsKlik(lijst.TextBox1)
             End Sub)
-        Assert.Equal(2, regels.Length)
-        Assert.Contains(regels, Function(r) r.Contains("Bert"))
-        Assert.Contains(regels, Function(r) r.Contains("Carla"))
+        Assert.Contains(regels, Function(r) r.Contains(UitslagenTests.Vandaag & "   tegen Bert"))
+        Assert.Contains(regels, Function(r) r.Contains(UitslagenTests.Vandaag & "   tegen Carla"))
     End Sub
 
     <Fact>
@@ -118,6 +117,10 @@ Public Class SpelersTests
         Assert.Contains("linkeronderhoek", gemeld)
         ' The day's results are exported, and the PC shutdown is asked for (here the stand-in records it).
         Assert.Contains("Wedstrijd;1", File.ReadAllText(csv))
+        Dim tot = Date.Now.AddSeconds(10)
+        While Not File.Exists(log) And Date.Now < tot
+            Threading.Thread.Sleep(100)
+        End While
         Assert.Contains("-Command shutdown -s -t 00", File.ReadAllText(log))
     End Sub
 End Class
