@@ -199,4 +199,25 @@ Public Class UitslagenTests
         ' Innings 25 ends the first group of 25, 30 the second; B's total runs on.
         Assert.Equal({"Anna (300) - Bert (500)", Vandaag & "   30 beurten", "25", "50", "30", "60"}, blad)
     End Sub
+
+    <Fact>
+    Sub WedstrijdVerwijderen()
+        DrieWedstrijden()
+        ScorebordTests.MetSpelers({"Anna", "30", "Bert", "20", "Carla", "25"},
+            Sub(lijst)
+                Beantwoord(Sub(scherm)
+                               Dim tekst = CType(scherm, Uitslagen).TextBox1
+                               ' A right click on the second match's header line, then "Wedstrijd wissen" and Ja.
+                               Beantwoord(Sub(keuze) Klik(CType(keuze, WatTeDoen).Label1), Knop("Ja"))
+                               GetType(Control).GetMethod("OnMouseDown", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).
+                                   Invoke(tekst, {New MouseEventArgs(MouseButtons.Right, 1, 5, tekst.GetPositionFromCharIndex(tekst.GetFirstCharIndexFromLine(6)).Y, 0)})
+                               Knop("Sluiten")(scherm)
+                           End Sub)
+                Klik(lijst.UitslagenKnop)
+            End Sub)
+        Dim dag = File.ReadAllText(Map & "Klein-Band/" & Vandaag & ".txt")
+        Assert.DoesNotContain("Bert" & ChrW(160) & "- Carla", dag)
+        Assert.Contains("Anna" & ChrW(160) & "- Bert", dag)
+        Assert.Contains("Anna" & ChrW(160) & "- Carla", dag)
+    End Sub
 End Class
