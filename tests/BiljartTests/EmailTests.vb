@@ -10,6 +10,15 @@ Public Class EmailTests
         Return File.ReadAllText(Environment.GetEnvironmentVariable("HOME") & "/smtp.log")
     End Function
 
+    ''' <summary>The answer to VerstuurEmail: send, keep the text it ends with, close.</summary>
+    Private Shared Function Versturen(melding As Action(Of String)) As Action(Of Form)
+        Return Sub(verstuur)
+                   Klik(CType(verstuur, VerstuurEmail).Versturen)
+                   melding(CType(verstuur, VerstuurEmail).Versturen.Text)
+                   verstuur.Close()
+               End Sub
+    End Function
+
     ''' <summary>Email_Settings.dat in the layout Emailsettings writes: the local server, SSL off, one more recipient.</summary>
     Private Shared Sub ServerInstellen()
         Directory.CreateDirectory(Instellingen)
@@ -36,11 +45,7 @@ Public Class EmailTests
         ScorebordTests.MetSpelers({"Carla", "30", "Dirk", "20"},
             Sub(lijst)
                 Beantwoord(Sub(uitslagen)
-                               Beantwoord(Sub(verstuur)
-                                              Klik(CType(verstuur, VerstuurEmail).Versturen)
-                                              melding = CType(verstuur, VerstuurEmail).Versturen.Text
-                                              verstuur.Close()
-                                          End Sub)
+                               Beantwoord(Versturen(Sub(t) melding = t))
                                Klik(CType(uitslagen, Biljart_Scorebord.Uitslagen).UitslagVersturen)
                                ' The attached CSV is free again: reloading the day rewrites it.
                                CType(uitslagen, Biljart_Scorebord.Uitslagen).DochangeComBoBox()
@@ -141,11 +146,7 @@ Public Class EmailTests
         Dim eerder = Ontvangen().Length
         Dim melding As String = Nothing
         UitslagenTests.Totalen(Sub(scherm)
-                                   Beantwoord(Sub(verstuur)
-                                                  Klik(CType(verstuur, VerstuurEmail).Versturen)
-                                                  melding = CType(verstuur, VerstuurEmail).Versturen.Text
-                                                  verstuur.Close()
-                                              End Sub)
+                                   Beantwoord(Versturen(Sub(t) melding = t))
                                    Klik(scherm.Versturen)
                                End Sub)
         Assert.Equal("Email is verzonden", melding)

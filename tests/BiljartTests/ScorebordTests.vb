@@ -58,8 +58,7 @@ Public Class ScorebordTests
         For Each rij In {rijA, rijB}
             Dim naam = lijst.Controls("TextBox" & rij)
             naam.Focus()
-            GetType(Control).GetMethod("OnMouseDown", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).
-                Invoke(naam, {New MouseEventArgs(MouseButtons.Left, 1, 5, 5, 0)})
+            Muis(naam, MouseButtons.Left)
             Application.DoEvents()
         Next
         Klik(lijst.OpenScore)

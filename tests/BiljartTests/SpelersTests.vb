@@ -14,8 +14,7 @@ Public Class SpelersTests
 
     Private Shared Sub RechtsKlik(naam As Control)
         naam.Focus()
-        GetType(Control).GetMethod("OnMouseDown", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).
-            Invoke(naam, {New MouseEventArgs(MouseButtons.Right, 1, 5, 5, 0)})
+        Muis(naam, MouseButtons.Right)
     End Sub
 
     <Fact>
@@ -65,8 +64,7 @@ Public Class SpelersTests
             Sub(lijst)
                 ' Anna is chosen with a click, then a right click on her row shows her matches.
                 lijst.TextBox1.Focus()
-                GetType(Control).GetMethod("OnMouseDown", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).
-                    Invoke(lijst.TextBox1, {New MouseEventArgs(MouseButtons.Left, 1, 5, 5, 0)})
+                Muis(lijst.TextBox1, MouseButtons.Left)
                 Beantwoord(Sub(scherm)
                                regels = CType(scherm, WieTegenWie).Uitslagen.Items.Cast(Of String)().ToArray()
                                Knop("Sluiten")(scherm)
@@ -83,8 +81,7 @@ Public Class SpelersTests
             Sub(lijst)
                 For Each naam In {lijst.TextBox2, lijst.TextBox3}
                     naam.Focus()
-                    GetType(Control).GetMethod("OnMouseDown", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).
-                        Invoke(naam, {New MouseEventArgs(MouseButtons.Left, 1, 5, 5, 0)})
+                    Muis(naam, MouseButtons.Left)
                 Next
                 ScorebordTests.Toets(lijst, Keys.Enter)
                 ScorebordTests.Wacht(2000)

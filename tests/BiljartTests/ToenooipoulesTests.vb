@@ -149,22 +149,12 @@ Public Class ToenooipoulesTests
                 ' The pools go to the printer, here the PDF printer.
                 Dim pdfs = PdfBestanden()
                 Toenooipoules.My.MyProject.Forms.PoulesMaken.Button1.PerformClick()
-                Dim tot = Date.Now.AddSeconds(30)
-                While Not PdfBestanden().Except(pdfs).Any() And Date.Now < tot
-                    Application.DoEvents()
-                    Threading.Thread.Sleep(100)
-                End While
-                Assert.Contains("Poule 3", PdfTekst(Assert.Single(PdfBestanden().Except(pdfs))))
+                Assert.Contains("Poule 3", NieuwePdfTekst(pdfs))
                 ' The PDF button, without contacts: here the PDF printer makes it.
                 pdfs = PdfBestanden()
                 Beantwoord(Knop("Zonder contactgegevens"), Knop("Nee"))
                 Toenooipoules.My.MyProject.Forms.PoulesMaken.PDF.PerformClick()
-                tot = Date.Now.AddSeconds(30)
-                While Not PdfBestanden().Except(pdfs).Any() And Date.Now < tot
-                    Application.DoEvents()
-                    Threading.Thread.Sleep(100)
-                End While
-                Assert.Contains("Poule 3", PdfTekst(Assert.Single(PdfBestanden().Except(pdfs))))
+                Assert.Contains("Poule 3", NieuwePdfTekst(pdfs))
                 Toenooipoules.My.MyProject.Forms.PoulesMaken.Close()
             End Sub)
     End Sub
@@ -172,16 +162,12 @@ Public Class ToenooipoulesTests
     <Fact>
     Sub SpelerslijstAfdrukken()
         Dim pdfs = PdfBestanden()
+        Dim tekst As String = Nothing
         MetLijst("Afdruk.dat", {"4", "Anna;30;tel 5", "Bert;20;"},
             Sub(lijst)
                 lijst.AfdrukkenToolStripMenuItem.PerformClick()
-                Dim tot = Date.Now.AddSeconds(30)
-                While Not PdfBestanden().Except(pdfs).Any() And Date.Now < tot
-                    Application.DoEvents()
-                    Threading.Thread.Sleep(100)
-                End While
+                tekst = NieuwePdfTekst(pdfs)
             End Sub)
-        Dim tekst = PdfTekst(Assert.Single(PdfBestanden().Except(pdfs)))
         Assert.Contains("Spelerslijstnaam Afdruk", tekst)
         Assert.Contains("tel 5", tekst)
     End Sub

@@ -150,6 +150,22 @@ Friend Module Ui
         End Using
     End Function
 
+    ''' <summary>The text of the PDF that the printer writes after the PDFs in eerder (waited for at most 30 s).</summary>
+    Function NieuwePdfTekst(eerder As List(Of String)) As String
+        Dim tot = Date.Now.AddSeconds(30)
+        While Not PdfBestanden().Except(eerder).Any() And Date.Now < tot
+            ' Messages are handled on the programs' own (STA) threads only.
+            If Thread.CurrentThread.GetApartmentState() = ApartmentState.STA Then Application.DoEvents()
+            Thread.Sleep(100)
+        End While
+        Return PdfTekst(Assert.Single(PdfBestanden().Except(eerder)))
+    End Function
+
+    ''' <summary>A mouse button pressed on a control, as the mouse gives it (at height y in the control).</summary>
+    Sub Muis(c As Control, knop As MouseButtons, Optional y As Integer = 5)
+        GetType(Control).GetMethod("OnMouseDown", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(c, {New MouseEventArgs(knop, 1, 5, y, 0)})
+    End Sub
+
     ''' <summary>A click on a control that has no PerformClick (a label), as the mouse gives it.</summary>
     Sub Klik(c As Control)
         GetType(Control).GetMethod("OnClick", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(c, {EventArgs.Empty})

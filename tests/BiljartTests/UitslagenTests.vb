@@ -81,11 +81,7 @@ Public Class UitslagenTests
                            End Sub)
                 Klik(lijst.UitslagenKnop)
             End Sub)
-        Dim tot = Date.Now.AddSeconds(30)
-        While Not PdfBestanden().Except(pdfs).Any() And Date.Now < tot
-            Threading.Thread.Sleep(100)
-        End While
-        Return PdfTekst(Assert.Single(PdfBestanden().Except(pdfs)))
+        Return NieuwePdfTekst(pdfs)
     End Function
 
     <Fact>
@@ -135,11 +131,7 @@ Public Class UitslagenTests
     Sub TotalenAfdrukken()
         Dim pdfs = PdfBestanden()
         Totalen(Sub(scherm) Klik(scherm.Afdrukken))
-        Dim tot = Date.Now.AddSeconds(30)
-        While Not PdfBestanden().Except(pdfs).Any() And Date.Now < tot
-            Threading.Thread.Sleep(100)
-        End While
-        Dim tekst = PdfTekst(Assert.Single(PdfBestanden().Except(pdfs)))
+        Dim tekst = NieuwePdfTekst(pdfs)
         Assert.Contains("Wedstrijddatum: " & Vandaag, tekst)
         Assert.True(tekst.IndexOf("Anna") < tekst.IndexOf("Carla") And tekst.IndexOf("Carla") < tekst.IndexOf("Bert"), tekst)
     End Sub
@@ -160,8 +152,7 @@ Public Class UitslagenTests
                                Assert.Contains("Carla;25;10;10;5;1,000;0;", File.ReadAllText(csv))
                                ' A right click on the date deletes it, after two questions.
                                Beantwoord(Knop("Ja"), Knop("Ja"))
-                               GetType(Control).GetMethod("OnMouseDown", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).
-                                   Invoke(uitslagen.ComboBox1, {New MouseEventArgs(MouseButtons.Right, 1, 5, 5, 0)})
+                               Muis(uitslagen.ComboBox1, MouseButtons.Right)
                                datums = uitslagen.Dates.Skip(1).ToArray()
                                Knop("Sluiten")(scherm)
                            End Sub)
@@ -190,8 +181,7 @@ Public Class UitslagenTests
                                               blad = {w.Spelersnamen.Text, w.Datum.Text, w.TextBox1.Lines.Last(), w.TextBox5.Lines.Last(), w.TextBox6.Lines.Last(), w.TextBox10.Lines.Last()}
                                               Knop("Sluiten")(getoond)
                                           End Sub)
-                               GetType(Control).GetMethod("OnMouseDown", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).
-                                   Invoke(uitslagen.TextBox1, {New MouseEventArgs(MouseButtons.Right, 1, 5, uitslagen.TextBox1.GetPositionFromCharIndex(0).Y, 0)})
+                               Muis(uitslagen.TextBox1, MouseButtons.Right, uitslagen.TextBox1.GetPositionFromCharIndex(0).Y)
                                Knop("Sluiten")(scherm)
                            End Sub)
                 Klik(lijst.UitslagenKnop)
@@ -209,8 +199,7 @@ Public Class UitslagenTests
                                Dim tekst = CType(scherm, Uitslagen).TextBox1
                                ' A right click on the second match's header line, then "Wedstrijd wissen" and Ja.
                                Beantwoord(Sub(keuze) Klik(CType(keuze, WatTeDoen).Label1), Knop("Ja"))
-                               GetType(Control).GetMethod("OnMouseDown", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).
-                                   Invoke(tekst, {New MouseEventArgs(MouseButtons.Right, 1, 5, tekst.GetPositionFromCharIndex(tekst.GetFirstCharIndexFromLine(6)).Y, 0)})
+                               Muis(tekst, MouseButtons.Right, tekst.GetPositionFromCharIndex(tekst.GetFirstCharIndexFromLine(6)).Y)
                                Knop("Sluiten")(scherm)
                            End Sub)
                 Klik(lijst.UitslagenKnop)
