@@ -1,6 +1,6 @@
 ''' <summary>
-''' The print menu: the sheet of the last match (named in Laatstewedstrijd.dat), a match chosen from the stored sheets,
-''' and the printer choice (hidden when the board opens it). FromScorebord keeps it above the board; WaitToClick makes
+''' The print menu: the sheet of the last match (named in Laatstewedstrijd.dat; from the board, the match on it), a match
+''' chosen from the stored sheets, and the printer choice (hidden when the board opens it). FromScorebord keeps it above the board; WaitToClick makes
 ''' it ignore the keyboard until it is clicked, so the key that opened it does not choose as well.
 ''' </summary>
 Public Class AfdrukkenDialog
@@ -29,7 +29,7 @@ Public Class AfdrukkenDialog
         Top = Spelers.ResV / 2 - Height / 2
         Left = Spelers.ResH / 2 - Width / 2
         TopMost = FromScorebord
-        LaatsteWedstrijd.Enabled = IO.File.Exists(Spelers.SettingMap & "Laatstewedstrijd.dat")
+        LaatsteWedstrijd.Enabled = FromScorebord OrElse IO.File.Exists(Spelers.SettingMap & "Laatstewedstrijd.dat")
     End Sub
 
     Protected Overrides Function ProcessCmdKey(ByRef msg As Message, ByVal keyData As Keys) As Boolean
@@ -42,7 +42,8 @@ Public Class AfdrukkenDialog
     End Sub
 
     Private Sub LaatsteWedstrijd_Click(sender As Object, e As EventArgs) Handles LaatsteWedstrijd.Click
-        WedstrijdbladAfdrukken.Bestand = IO.File.ReadAllText(Spelers.SettingMap & "Laatstewedstrijd.dat").Trim()
+        ' The board saves its match only when it is left, so its print takes the running match's data.
+        WedstrijdbladAfdrukken.Bestand = If(FromScorebord, Spelers.LastMatchData, IO.File.ReadAllText(Spelers.SettingMap & "Laatstewedstrijd.dat").Trim())
         WedstrijdbladAfdrukken.ShowDialog()
         WedstrijdbladAfdrukken.Dispose()
         Close()

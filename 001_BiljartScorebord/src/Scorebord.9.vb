@@ -369,8 +369,8 @@ Partial Public Class Scorebord
                         Spelers.WinSpA = True
                         Spelers.WinSpB = False
                     Else
-                        Spelers.WinSpA = True
-                        Spelers.WinSpB = False
+                        Spelers.WinSpA = False
+                        Spelers.WinSpB = True
                     End If
                 End If
             Else

@@ -105,6 +105,7 @@ Public Class ScorebordTests
         ' List Klein-Band with at most 3 innings (LastList.dat: list, 10 innings limits, sets, unequal innings, 10 flags).
         Dim lijstInstelling = {"ListVersion-1", "KLBand", "0", "3", "0", "0", "0", "0", "0", "0", "0", "0", "1", "Gelijk"}.
             Concat(Enumerable.Repeat("TSP", 10)).ToArray()
+        Dim meldingen As New List(Of String)
         MetSpelers({"Anna", "50", "Bert", "50"},
             Sub(lijst)
                 Dim bord = WedstrijdStarten(lijst, 1, 2)
@@ -116,7 +117,10 @@ Public Class ScorebordTests
                     Toets(bord, Keys.B)
                     ' B confirms at most twice in a row, until the board's BeurtenTimer has passed.
                     Wacht(800)
+                    meldingen.AddRange(Application.OpenForms.OfType(Of LaatsteBeurten)().Select(Function(f) f.Label1.Text))
                 Next
+                ' Two innings before the end and one before it, the board warns.
+                Assert.Equal({"Voorlaatste beurt", "Laatste beurt"}, meldingen.Distinct())
                 Assert.Equal("3", bord.BRT.Text)
                 Assert.True(bord.BeginKnop.Visible)
                 bord.BeginKnop.PerformClick()
@@ -175,5 +179,133 @@ Public Class ScorebordTests
         Dim dag = Uitslagen & "Klein-Band/" & Date.Today.ToString("dd-MM-yyyy") & ".txt"
         Assert.True(File.Exists(dag), dag)
         Assert.Contains("Anna" & ChrW(160) & "- Bert", File.ReadAllText(dag))
+    End Sub
+
+    <Fact>
+    Sub SetsWordenGewonnenOpVerhoudingTotEenWinnaarGekendIs()
+        ' List 10 (Sets): 5 sets of at most 3 innings, with the after-turn (LastList.dat: list, 10 innings limits, sets,
+        ' unequal innings, 10 flags).
+        Dim lijstInstelling = {"ListVersion-1", "Sets", "0", "0", "0", "0", "0", "0", "0", "0", "0", "3", " 5", "Gelijk"}.
+            Concat(Enumerable.Repeat("TSP", 10)).ToArray()
+        Directory.CreateDirectory(Instellingen)
+        File.WriteAllLines(Instellingen & "Sets.dat", {"Anna", "4", "Bert", "2"})
+        MetSpelers({},
+            Sub(lijst)
+                Dim bord = WedstrijdStarten(lijst, 1, 2)
+                Assert.Equal("Set 1", bord.SetNr.Text)
+                ' Before the first point: a click on the set number changes the innings limit, one on the set score
+                ' the number of sets.
+                Beantwoord(Sub(scherm)
+                               CType(scherm, MaximumBeurten).Beurten.Value = 1
+                               CType(scherm, MaximumBeurten).Okay.PerformClick()
+                           End Sub)
+                Klik(bord.SetNr)
+                Beantwoord(Sub(scherm)
+                               CType(scherm, AantalTespelenSets).NumericUpDown1.Value = 3
+                               CType(scherm, AantalTespelenSets).OK_Button.PerformClick()
+                           End Sub)
+                Klik(bord.SetStand)
+                Assert.Equal("3", File.ReadAllLines(Instellingen & "LastList.dat")(12))
+                Assert.Equal("3 Sets naar 1 beurt met nabeurt", lijst.CurrentList.Text)
+                ' Each set one point each: Bert's 1 of 2 beats Anna's 1 of 4 on the ratio.
+                For speler = 1 To 2
+                    Toets(bord, Keys.Add)
+                    Toets(bord, Keys.B)
+                Next
+                Wacht(800)
+                Assert.Equal({"0", "1"}, {bord.SetPuntenA.Text, bord.SetpuntenB.Text})
+                Assert.True(bord.VolgendeSetKnop.Visible)
+                ' The next set asks for the reset, saves the set and changes sides.
+                Beantwoord(AddressOf KlikStandaard)
+                bord.VolgendeSetKnop.PerformClick()
+                Wacht(500)
+                Assert.Equal({"Bert", "Anna", "0"}, {bord.SPA.Text, bord.SPB.Text, bord.BRT.Text})
+                For speler = 1 To 2
+                    Toets(bord, Keys.Add)
+                    Toets(bord, Keys.B)
+                Next
+                Wacht(500)
+                ' Two of three sets: the winner is known.
+                Assert.Equal("Winnaar" & vbCrLf & "gekend", bord.VolgendeSetKnop.Text)
+                bord.BeginKnop.PerformClick()
+                Wacht(500)
+            End Sub, lijstInstelling)
+        Dim dag = File.ReadAllText(Uitslagen & "Sets/" & Date.Today.ToString("dd-MM-yyyy") & ".txt")
+        Assert.Contains("Anna" & ChrW(160) & "- Bert" & ChrW(160) & "  0 - 2", dag)
+        Assert.Contains("Bert" & ChrW(160) & "- Anna" & ChrW(160) & "  2 - 0", dag)
+    End Sub
+
+    <Fact>
+    Sub AftelklokEnAfstootklokLopen()
+        Directory.CreateDirectory(Instellingen)
+        File.WriteAllText(Instellingen & "Settings.dat", String.Join(vbCrLf, {"<Afstoottimer>", "ON", ""}))
+        Dim aftelklok As String = ""
+        MetSpelers({"Anna", "30", "Bert", "20"},
+            Sub(lijst)
+                Dim bord = WedstrijdStarten(lijst, 1, 2)
+                ' K at 0-0: the 5-minute countdown; B starts it, a click on the clock closes it (read after 2.5 s).
+                Beantwoord(Sub(scherm)
+                               Dim klok = CType(scherm, Aftelklok)
+                               Toets(klok, Keys.B)
+                               Dim later As New Timer With {.Interval = 2500}
+                               AddHandler later.Tick, Sub()
+                                                          later.Stop()
+                                                          aftelklok = klok.Klok.Text
+                                                          Klik(klok.Klok)
+                                                      End Sub
+                               later.Start()
+                           End Sub)
+                Toets(bord, Keys.K)
+                Assert.Contains(aftelklok, {"4:58", "4:57"})
+                ' Space starts the shot clock of 40 s; Space on the running clock gives 40 s extra.
+                Assert.Equal("40", bord.Tijd.Text)
+                Toets(bord, Keys.Space)
+                Wacht(2500)
+                Assert.Contains(bord.Tijd.Text, {"38", "37"})
+                Toets(bord, Keys.Space)
+                Assert.True(Val(bord.Tijd.Text) > 76, bord.Tijd.Text)
+            End Sub)
+    End Sub
+
+    <Fact>
+    Sub RechtsklikEnAfdrukknop()
+        Dim pdfs = PdfBestanden()
+        MetSpelers({"Bert", "2", "Anna", "2"},
+            Sub(lijst)
+                Dim bord = WedstrijdStarten(lijst, 1, 2)
+                ' A right click before the first point asks to switch the players (answered Ja).
+                Beantwoord(AddressOf KlikStandaard)
+                Muis(bord, MouseButtons.Right)
+                Assert.Equal({"Anna", "Bert"}, {bord.SPA.Text, bord.SPB.Text})
+                Toets(bord, Keys.Add)
+                Toets(bord, Keys.Add)
+                Toets(bord, Keys.B)
+                Toets(bord, Keys.Add)
+                Toets(bord, Keys.B)
+                Wacht(500)
+                ' The print menu of the ended match: its sheet prints, and the form closes once the queue is empty.
+                Beantwoord(Sub(menu)
+                               Beantwoord(Sub(blad)
+                                              Dim afdruk = CType(blad, WedstrijdbladAfdrukken)
+                                              Dim klok As New Timer With {.Interval = 200, .Enabled = True}
+                                              AddHandler klok.Tick, Sub()
+                                                                        If afdruk.Afdrukknop.Text <> "Uitslag afgedrukt" Then Return
+                                                                        klok.Stop()
+                                                                        Klik(afdruk.Sluiten)
+                                                                    End Sub
+                                          End Sub)
+                               Knop("Laatste wedstrijd")(menu)
+                           End Sub)
+                bord.AfdrukKnop.PerformClick()
+                ' A right click on the ended match starts a new one: the result is saved and the board cleared.
+                Beantwoord(AddressOf KlikStandaard)
+                Muis(bord, MouseButtons.Right)
+                Assert.Equal({"0", "0", "Bert", "Anna"}, {bord.BRT.Text, bord.BPA.Text, bord.SPA.Text, bord.SPB.Text})
+            End Sub)
+        Dim tekst = NieuwePdfTekst(pdfs)
+        ' The sheet of the match on the board (not yet saved): inning 1, A's run and total, B's run and total.
+        Assert.Matches("Speler A : Anna \(2\)\s+Speler B : Bert \(2\)", tekst)
+        Assert.Matches("(?m)^\s*1\s+2\s+2\s+1\s+1\s*$", tekst)
+        Assert.Contains("Anna" & ChrW(160) & "- Bert", File.ReadAllText(Uitslagen & "Klein-Band/" & Date.Today.ToString("dd-MM-yyyy") & ".txt"))
     End Sub
 End Class
