@@ -547,7 +547,7 @@ Partial Public Class LijstInstellingen
         Spelers.Laadlijst()
         ' Runs after Laadlijst, so the reset works on the list that was just loaded.
         Spelers.resetLijst()
-        MyBase.Dispose()
+        ' Closed, not disposed: under Mono a modal dialog that disposes itself leaves the list disabled; the caller disposes it.
         Me.Close()
         Spelers.CheckDoubleNames()
 

@@ -358,7 +358,7 @@ EndFormClose:
         Application.DoEvents()
         Me.Close()
         Me.Dispose()
-        Application.DoEvents()
+        ' No DoEvents here: under Mono it takes the end of the message loop, and the old program would stay open.
         Application.Restart()
     End Sub
 

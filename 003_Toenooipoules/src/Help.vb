@@ -147,7 +147,6 @@ Public Class Help
                     End If
 
                     If SearchMode = False Then
-                        Me.Dispose()
                         Me.Close()
 
                     End If
@@ -165,7 +164,8 @@ Public Class Help
     End Sub
 
     Private Sub Sluiten_Click(sender As Object, e As EventArgs) Handles Sluiten.Click
-        Me.Dispose()
+        ' Closed, not disposed: under Mono a dialog that disposes itself leaves its owner disabled; its callers dispose it.
+        Me.Close()
 
     End Sub
 
@@ -231,7 +231,6 @@ Public Class Help
             Me.Close()
         End If
         If VScrollPos = ScrolMax And e.KeyCode <> Keys.Enter Then
-            Me.Dispose()
             Me.Close()
         Else
             If e.KeyCode = Keys.Enter Then

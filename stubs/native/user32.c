@@ -1,7 +1,7 @@
 /* Stand-in for user32.dll (Windows window, keyboard and mouse calls), loaded by Mono as libuser32.so.
  * Only the functions the programs declare. Window calls succeed and do nothing; ShowCursor keeps its display
  * counter; keybd_event presses of NumLock toggle the state that GetKeyState reports; RegisterWindowMessage gives
- * the same number for the same string; FindWindow finds no window. */
+ * the same number for the same string; FindWindow finds no window; scroll positions are 0. */
 #include <stdint.h>
 #include <wchar.h>
 
@@ -38,6 +38,8 @@ int ShowCaret(intptr_t h) { return 1; }
 int HideCaret(intptr_t h) { return 1; }
 int LockWindowUpdate(intptr_t h) { return 1; }
 int ShowScrollBar(intptr_t h, int bar, int show) { return 1; }
+/* Windows that the stand-in does not scroll are at position 0. */
+int GetScrollPos(intptr_t h, int bar) { return 0; }
 int SetCursorPos(int x, int y) { return 1; }
 void mouse_event(intptr_t flags, intptr_t dx, intptr_t dy, intptr_t buttons, intptr_t extra) {}
 intptr_t SendMessage(intptr_t h, int msg, intptr_t w, intptr_t l) { return 0; }

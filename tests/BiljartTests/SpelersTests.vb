@@ -120,4 +120,46 @@ Public Class SpelersTests
         End While
         Assert.Contains("-Command shutdown -s -t 00", File.ReadAllText(log))
     End Sub
+
+    <Fact>
+    Sub LijstKiezenInDeLijstinstellingen()
+        Directory.CreateDirectory(Instellingen)
+        File.WriteAllLines(Instellingen & "Andere-spelsoort.dat", {"Dirk", "40", "Els", "35"})
+        ScorebordTests.MetSpelers(Spelerslijst,
+            Sub(lijst)
+                ' The list's name opens its settings; list 9 is named (right click on it) and chosen there, and saved.
+                Beantwoord(Sub(scherm)
+                               Dim instellingen = CType(scherm, LijstInstellingen)
+                               Beantwoord(Sub(namen)
+                                              CType(namen, Lijstnamen).TextBox1.Text = "Pool"
+                                              CType(namen, Lijstnamen).Button1.PerformClick()
+                                              CType(namen, Lijstnamen).OK_Button.PerformClick()
+                                          End Sub)
+                               Muis(instellingen.Andere, MouseButtons.Right)
+                               Klik(instellingen.Andere)
+                               Klik(instellingen.Sluiten)
+                           End Sub)
+                Klik(lijst.CurrentList)
+                Assert.Equal({"Dirk", "Els"}, {lijst.TextBox1.Text, lijst.TextBox2.Text})
+                Assert.Contains("Pool", lijst.CurrentList.Text)
+            End Sub)
+        Assert.Equal("Andere", File.ReadAllLines(Instellingen & "LastList.dat")(1))
+        Assert.Equal("Pool", File.ReadAllText(Instellingen & "ListName.dat"))
+        ' The next start loads the saved list.
+        ScorebordTests.Opnieuw(Sub(lijst) Assert.Equal("Dirk", lijst.TextBox1.Text))
+    End Sub
+
+    <Fact>
+    Sub F1ToontDeHulp()
+        Dim tekst As String = ""
+        ScorebordTests.MetSpelers(Spelerslijst,
+            Sub(lijst)
+                Beantwoord(Sub(scherm)
+                               tekst = CType(scherm, Biljart_Scorebord.Help).TextBox1.Text
+                               Klik(CType(scherm, Biljart_Scorebord.Help).Sluiten)
+                           End Sub)
+                ScorebordTests.Toets(lijst, Keys.F1)
+            End Sub)
+        Assert.StartsWith("BILJART SCOREBORD - HULP", tekst)
+    End Sub
 End Class
