@@ -373,9 +373,9 @@ Partial Public Class Scorebord
             NTMA.Text = Val(TSPA.Text) - Val(NPA.Text) - Val(BPA.Text)
             NTMB.Text = Val(TSPB.Text) - Val(NPB.Text) - Val(BPB.Text)
 
-            ' With RingOn5 the hint shows when fewer than 6 points remain, otherwise when fewer
+            ' With Ring5 the hint shows when fewer than 6 points remain, otherwise when fewer
             ' than 4 remain.
-            If RingOn5 Then
+            If Spelers.Ring5 Then
                 If NPA.Visible Then
                     If Val(BPA.Text) > 0 Then
                         If Val(TSPA.Text) - Val(NPA.Text) < 6 Then

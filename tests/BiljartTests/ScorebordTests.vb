@@ -308,4 +308,56 @@ Public Class ScorebordTests
         Assert.Matches("(?m)^\s*1\s+2\s+2\s+1\s+1\s*$", tekst)
         Assert.Contains("Anna" & ChrW(160) & "- Bert", File.ReadAllText(Uitslagen & "Klein-Band/" & Date.Today.ToString("dd-MM-yyyy") & ".txt"))
     End Sub
+
+    <Fact>
+    Sub ScorenPerTotaal()
+        ' The switch between per point and total entry is blocked by default; the setting allows it here.
+        Directory.CreateDirectory(Instellingen)
+        File.WriteAllText(Instellingen & "Settings.dat", String.Join(vbCrLf, {"<BlokkeerOmschakelen>", "OFF", ""}))
+        MetSpelers({"Anna", "30", "Bert", "20"},
+            Sub(lijst)
+                Dim bord = WedstrijdStarten(lijst, 1, 2)
+                ' Ctrl+F2 switches to entering a run as a number (NumLock on): 1 and 2 make a run of 12.
+                Beantwoord(AddressOf KlikStandaard)
+                Toetsen(bord, Keys.ControlKey, Keys.F2)
+                Assert.True(lijst.MultiInput)
+                Toets(bord, Keys.NumPad1)
+                Toets(bord, Keys.NumPad2)
+                Assert.Equal("12", bord.NPA.Text)
+                Toets(bord, Keys.B)
+                Assert.Equal("12", bord.BPA.Text)
+                ' A run above the points still to make is capped: Bert needs 20.
+                Toets(bord, Keys.NumPad2)
+                Toets(bord, Keys.NumPad5)
+                Assert.Equal("20", bord.NPB.Text)
+            End Sub)
+        Assert.Equal("ON", File.ReadAllText(Instellingen & "Input.dat"))
+    End Sub
+
+    <Fact>
+    Sub OnafgewerkteWedstrijdSluitenViaDeHoek()
+        Dim vraag As String = ""
+        Dim dagbestand = Uitslagen & "Klein-Band/" & Date.Today.ToString("dd-MM-yyyy") & ".txt"
+        Dim dag = If(File.Exists(dagbestand), File.ReadAllText(dagbestand), "")
+        MetSpelers({"Anna", "30", "Bert", "20"},
+            Sub(lijst)
+                Dim bord = WedstrijdStarten(lijst, 1, 2)
+                Toets(bord, Keys.Add)
+                Toets(bord, Keys.B)
+                ' The mouse in the bottom-left corner shows Afsluiten; its click asks first (answered Ja).
+                GetType(Control).GetMethod("OnMouseEnter", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(bord.Hoek, {EventArgs.Empty})
+                Assert.True(bord.Afsluiten.Visible)
+                Beantwoord(Sub(scherm)
+                               vraag = CType(scherm, VraagAfsluiten).Label1.Text
+                               KlikStandaard(scherm)
+                           End Sub)
+                Klik(bord.Afsluiten)
+                Wacht(500)
+                Assert.False(bord.Visible)
+                Assert.True(lijst.Visible)
+            End Sub)
+        Assert.Equal("Wedstrijd afsluiten?", vraag)
+        ' The unfinished match is not saved as a result.
+        Assert.Equal(dag, If(File.Exists(dagbestand), File.ReadAllText(dagbestand), ""))
+    End Sub
 End Class
