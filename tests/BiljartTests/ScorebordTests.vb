@@ -285,15 +285,7 @@ Public Class ScorebordTests
                 Wacht(500)
                 ' The print menu of the ended match: its sheet prints, and the form closes once the queue is empty.
                 Beantwoord(Sub(menu)
-                               Beantwoord(Sub(blad)
-                                              Dim afdruk = CType(blad, WedstrijdbladAfdrukken)
-                                              Dim klok As New Timer With {.Interval = 200, .Enabled = True}
-                                              AddHandler klok.Tick, Sub()
-                                                                        If afdruk.Afdrukknop.Text <> "Uitslag afgedrukt" Then Return
-                                                                        klok.Stop()
-                                                                        Klik(afdruk.Sluiten)
-                                                                    End Sub
-                                          End Sub)
+                               Beantwoord(AddressOf UitslagenTests.SluitNaAfdruk)
                                Knop("Laatste wedstrijd")(menu)
                            End Sub)
                 bord.AfdrukKnop.PerformClick()

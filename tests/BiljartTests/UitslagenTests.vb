@@ -104,6 +104,17 @@ Public Class UitslagenTests
         Assert.Matches("\b210\s+1\s+210\s+2\s+420\b", tekst)
     End Sub
 
+    ''' <summary>The answer to the match sheet's print form: it closes once its sheet is printed and the queue is empty.</summary>
+    Friend Shared Sub SluitNaAfdruk(blad As Form)
+        Dim afdruk = CType(blad, WedstrijdbladAfdrukken)
+        Dim klok As New Timer With {.Interval = 200, .Enabled = True}
+        AddHandler klok.Tick, Sub()
+                                  If afdruk.Afdrukknop.Text <> "Uitslag afgedrukt" Then Return
+                                  klok.Stop()
+                                  Klik(afdruk.Sluiten)
+                              End Sub
+    End Sub
+
     <Fact>
     Sub LaatsteWedstrijdAfdrukken()
         DrieWedstrijden()
@@ -112,15 +123,7 @@ Public Class UitslagenTests
         File.WriteAllText(instellingen & "/Laatstewedstrijd.dat", Wedstrijdblad("Anna - Bert(2)", 160, "OB", "0"))
         Dim tekst = Afdrukken(Sub(menu)
                                   ' The sheet prints at once; the form stays until it is closed, once the queue is empty.
-                                  Beantwoord(Sub(blad)
-                                                 Dim afdruk = CType(blad, WedstrijdbladAfdrukken)
-                                                 Dim klok As New Timer With {.Interval = 200, .Enabled = True}
-                                                 AddHandler klok.Tick, Sub()
-                                                                           If afdruk.Afdrukknop.Text <> "Uitslag afgedrukt" Then Return
-                                                                           klok.Stop()
-                                                                           Klik(afdruk.Sluiten)
-                                                                       End Sub
-                                             End Sub)
+                                  Beantwoord(AddressOf SluitNaAfdruk)
                                   Knop("Laatste wedstrijd")(menu)
                               End Sub)
         Assert.Matches("\b159\s+1\s+159\s+2\s+318\b", tekst)
