@@ -1,7 +1,8 @@
 ''' <summary>
-''' The print menu: the sheet of the last match (named in Laatstewedstrijd.dat; from the board, the match on it), a match
-''' chosen from the stored sheets, and the printer choice (hidden when the board opens it). FromScorebord keeps it above the board; WaitToClick makes
-''' it ignore the keyboard until it is clicked, so the key that opened it does not choose as well.
+''' The print menu: the sheet of the last match (named in Laatstewedstrijd.dat; from the board, the match on it), a
+''' match chosen from the stored sheets, and the printer choice (hidden when the board opens it). FromScorebord keeps it
+''' above the board; WaitToClick makes it ignore the keyboard until it is clicked, so the key that opened it does not
+''' choose as well.
 ''' </summary>
 Public Class AfdrukkenDialog
     Friend FromScorebord As Boolean = False

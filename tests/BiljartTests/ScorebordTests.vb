@@ -358,16 +358,17 @@ Public Class ScorebordTests
         ' On list Vrijspel the bell, and the points-to-go hint, come at 5 points before the end.
         Directory.CreateDirectory(Instellingen)
         File.WriteAllLines(Instellingen & "Klein-Vrijspel.dat", {"Anna", "5", "Bert", "9"})
-        MetSpelers({}, Sub(lijst)
-                           Dim bord = WedstrijdStarten(lijst, 2, 1)
-                           Toetsen(bord, Keys.ControlKey, Keys.O)
-                           Assert.Equal({"Anna", "5"}, {bord.SPA.Text, bord.NTMA.Text})
-                           Assert.True(bord.NTMA.Visible)
-                           ' I shows or hides the match info (the list) on the board.
-                           Dim info = lijst.WedstrijdInfo
-                           Toets(bord, Keys.I)
-                           Assert.Equal({Not info, Not info}, {lijst.WedstrijdInfo, bord.SetStand.Visible})
-                           If Not info Then Assert.Contains("Vrijspel", bord.SetStand.Text)
-                       End Sub, {"ListVersion-1", "KLVrijspel"})
+        MetSpelers({},
+            Sub(lijst)
+                Dim bord = WedstrijdStarten(lijst, 2, 1)
+                Toetsen(bord, Keys.ControlKey, Keys.O)
+                Assert.Equal({"Anna", "5"}, {bord.SPA.Text, bord.NTMA.Text})
+                Assert.True(bord.NTMA.Visible)
+                ' I shows or hides the match info (the list) on the board.
+                Dim info = lijst.WedstrijdInfo
+                Toets(bord, Keys.I)
+                Assert.Equal({Not info, Not info}, {lijst.WedstrijdInfo, bord.SetStand.Visible})
+                If Not info Then Assert.Contains("Vrijspel", bord.SetStand.Text)
+            End Sub, {"ListVersion-1", "KLVrijspel"})
     End Sub
 End Class
