@@ -97,7 +97,7 @@ Partial Public Class Spelers
                                         ' FirstTime turns true after the first line read, so the
                                         ' club, game type and date block is written only if the
                                         ' very first line is a match header.
-                                        If Not FirstTime Then ExcelfileString &= "Clubnaam;" & Club & vbNewLine & "Speelwijze;" & SpelsoortNaam & vbNewLine & "Wedstrijddatum;" & BestandsDatum & ";" & vbNewLine & vbNewLine
+                                        If Not FirstTime Then ExcelfileString &= "Clubnaam;" & Club & vbNewLine & "Speelwijze;" & Disiplines(DisiplineNr) & vbNewLine & "Wedstrijddatum;" & BestandsDatum & ";" & vbNewLine & vbNewLine
                                         Dim LineS() As String
 
                                         LineS = FileText.Split(ChrW(160))

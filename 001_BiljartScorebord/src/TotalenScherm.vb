@@ -648,7 +648,7 @@ Public Class TotalenScherm
     ''' </summary>
     Private Sub Spelerslijst_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles Spelerslijst.Click
         If DataLoaded = True Then
-            Spelers.TopMost = True : Application.DoEvents() : Spelers.TopMost = False : Spelers.NoHideCarret = True : Uitslagen.Dispose() : Application.DoEvents()
+            Spelers.TopMost = True : Application.DoEvents() : Spelers.TopMost = False : Spelers.NoHideCarret = True : Uitslagen.DialogResult = Windows.Forms.DialogResult.Cancel : Application.DoEvents()
             Spelers.NoClikOnList = True : Spelers.BoardActionTimer.Start() : Me.Close()
         End If
     End Sub
@@ -932,7 +932,7 @@ Public Class TotalenScherm
                     Application.DoEvents() : Exit Sub
                 End If
             ElseIf (e.KeyCode = Keys.Subtract Or e.KeyCode = Keys.OemMinus Or e.KeyCode = Keys.OemCloseBrackets) Then
-                Uitslagen.Dispose() : MyBase.Dispose() : Application.DoEvents() : Exit Sub
+                Uitslagen.DialogResult = Windows.Forms.DialogResult.Cancel : Me.Close() : Application.DoEvents() : Exit Sub
             ElseIf e.KeyCode = Keys.Back Or e.KeyCode = Keys.F6 Or e.KeyCode = Keys.D6 Then
                 If ComboBox1.SelectedIndex < ComboBox1.Items.Count - 1 Then
                     Uitslagen.ComboBox1.SelectedIndex = ComboBox1.SelectedIndex

@@ -127,14 +127,12 @@ Public Class ScorebordSync
         Next
 
         Try
-
+            'Bewaren laatste selekcie folder
+            Using writer As StreamWriter = New StreamWriter(WedstrijdOpslagMap & "LastFolder.dat")
+                writer.Write(backupteksten)
+            End Using
 
             If Directory.Exists(BackupZip) Then 'En bestand
-                'Bewaren laatste selekcie folder
-
-                Using writer As StreamWriter = New StreamWriter(WedstrijdOpslagMap & "LastFolder.dat")
-                    writer.Write(backupteksten)
-                End Using
                 Application.DoEvents()
 
                 Dim fii As System.IO.FileInfo = My.Computer.FileSystem.GetFileInfo(BackupZip)

@@ -94,8 +94,14 @@ Public Class SpelersTests
     <Fact>
     Sub AfsluitenMetCtrlF6()
         UitslagenTests.DrieWedstrijden()
+        ' The same day in a second discipline than the list's own.
+        Directory.CreateDirectory(UitslagenTests.Map & "Klein-Vrijspel")
+        File.Copy(UitslagenTests.Map & "Klein-Band/" & UitslagenTests.Vandaag & ".txt", UitslagenTests.Map & "Klein-Vrijspel/" & UitslagenTests.Vandaag & ".txt", True)
         Dim csv = UitslagenTests.Map & "Excel/Uitslagen/Klein-Band/" & UitslagenTests.Vandaag & ".csv"
-        If File.Exists(csv) Then File.SetAttributes(csv, FileAttributes.Normal) : File.Delete(csv)
+        Dim csvVrijspel = csv.Replace("Klein-Band", "Klein-Vrijspel")
+        For Each uitvoer In {csv, csvVrijspel}
+            If File.Exists(uitvoer) Then File.SetAttributes(uitvoer, FileAttributes.Normal) : File.Delete(uitvoer)
+        Next
         Directory.CreateDirectory(Instellingen)
         File.WriteAllText(Instellingen & "Settings.dat", String.Join(vbCrLf, {"<WindowsSluiten>", "ON", ""}))
         Dim log = Environment.GetEnvironmentVariable("HOME") & "/Powershell.log"
@@ -114,6 +120,7 @@ Public Class SpelersTests
         Assert.Contains("linkeronderhoek", gemeld)
         ' The day's results are exported, and the PC shutdown is asked for (here the stand-in records it).
         Assert.Contains("Wedstrijd;1", File.ReadAllText(csv))
+        Assert.Contains("Speelwijze;Klein-Vrijspel", File.ReadAllText(csvVrijspel))
         Dim tot = Date.Now.AddSeconds(10)
         While Not File.Exists(log) And Date.Now < tot
             Threading.Thread.Sleep(100)

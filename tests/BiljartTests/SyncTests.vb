@@ -40,6 +40,8 @@ Public Class SyncTests
         Dim zip = Backup("Club Noord", New Dictionary(Of String, String) From {
             {"Klein-Kader/01-11-2026.txt", Blok(1, "Anders", "Ginder")},
             {"Klein-Kader/02-11-2026.txt", Blok(1, "Jan", "Piet")}})
+        ' A first import: no unpacked backup of an earlier one is left.
+        If Directory.Exists(Path.GetTempPath() & "BiljartScorebord-Backup") Then Directory.Delete(Path.GetTempPath() & "BiljartScorebord-Backup", True)
         Start(Of ScorebordSync)(
             Sub(sync)
                 Selecteer(sync, zip)
@@ -51,6 +53,7 @@ Public Class SyncTests
             End Sub)
         Assert.Equal(Blok(1, "Hier", "Thuis"), File.ReadAllText(Uitslagen & "Klein-Kader/01-11-2026.txt"))
         Assert.Equal(Blok(1, "Jan", "Piet"), File.ReadAllText(Uitslagen & "Klein-Kader/02-11-2026.txt"))
+        Assert.Equal(zip, File.ReadAllText(Uitslagen & "LastFolder.dat"))
     End Sub
 
     <Fact>

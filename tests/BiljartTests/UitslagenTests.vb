@@ -56,6 +56,23 @@ Public Class UitslagenTests
         Assert.Contains("Carla;25;35;20;5;1,750;2;0;1;1;;", csv)
     End Sub
 
+    <Fact>
+    Sub VanDeTotalenTerugNaarDeSpelerslijst()
+        DrieWedstrijden()
+        Dim terug As Boolean
+        ScorebordTests.MetSpelers({"Anna", "30", "Bert", "20", "Carla", "25"},
+            Sub(lijst)
+                Beantwoord(Sub(uitslagen)
+                               Beantwoord(Sub(scherm) Klik(CType(scherm, TotalenScherm).Spelerslijst))
+                               Klik(CType(uitslagen, Uitslagen).Totalen)
+                           End Sub)
+                Klik(lijst.UitslagenKnop)
+                ' The list takes the mouse and keys again (Mono's own window state).
+                terug = Type.GetType("System.Windows.Forms.XplatUI, System.Windows.Forms").GetMethod("IsEnabled", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Static).Invoke(Nothing, {lijst.Handle})
+            End Sub)
+        Assert.True(terug)
+    End Sub
+
     ''' <summary>A match sheet as the board stores it: Anna makes 1 and Bert 2 in each innings, Bert's last as given.</summary>
     Private Shared Function Wedstrijdblad(naam As String, beurten As Integer, soort As String, laatsteB As String) As String
         Dim bladen = Map & "Wedstrijdbladen/Klein-Band/" & Vandaag & "/"
