@@ -395,4 +395,12 @@ Partial Public Class Scorebord
         Return False
     End Function
 
+    ''' <summary>
+    ''' Under Mono a dialog disables the board while it is open (Windows leaves Enabled alone) and takes the keyboard
+    ''' with it when it closes; the board takes the keys back as soon as the dialog enables it again.
+    ''' </summary>
+    Private Sub Scorebord_EnabledChanged(sender As Object, e As EventArgs) Handles Me.EnabledChanged
+        If Enabled And Visible Then Focus()
+    End Sub
+
 End Class

@@ -664,4 +664,12 @@ Partial Public Class Spelers
 
     End Sub
 
+    ''' <summary>
+    ''' A match that Part2 restored is on the board before the list is shown; under Mono the list gives the keyboard
+    ''' to its own control once it is shown (after this event), so the board takes it back after that.
+    ''' </summary>
+    Private Sub Spelers_Shown(sender As Object, e As EventArgs) Handles Me.Shown
+        If ScorebordIsOpening Then BeginInvoke(New MethodInvoker(Sub() Scorebord.Focus()))
+    End Sub
+
 End Class

@@ -101,6 +101,21 @@ Public Class ScorebordTests
     End Sub
 
     <Fact>
+    Sub ToetsenWerkenNaEenVraagVanHetBord()
+        MetSpelers({"Anna", "10", "Bert", "10"},
+            Sub(lijst)
+                Dim bord = WedstrijdStarten(lijst, 1, 2)
+                ' The right click asks "Spelers omwisselen?"; after Nee the next key the user presses scores. The key goes
+                ' through the X server (xdotool) to the control that has the keyboard, as a real key press does.
+                Beantwoord(Knop("Nee"))
+                Muis(bord, MouseButtons.Right)
+                Process.Start(New ProcessStartInfo("xdotool", "key KP_Add") With {.UseShellExecute = False}).WaitForExit()
+                Wacht(800)
+                Assert.Equal("1", bord.NPA.Text)
+            End Sub)
+    End Sub
+
+    <Fact>
     Sub WedstrijdEindigtBijHetMaximumAantalBeurten()
         ' List Klein-Band with at most 3 innings (LastList.dat: list, 10 innings limits, sets, unequal innings, 10 flags).
         Dim lijstInstelling = {"ListVersion-1", "KLBand", "0", "3", "0", "0", "0", "0", "0", "0", "0", "0", "1", "Gelijk"}.
