@@ -8,6 +8,8 @@ Public Class Aftelklok
     Dim BlockKey As Boolean = False
 
     Private Sub Aftelklok_Load(sender As Object, e As EventArgs) Handles MyBase.Load
+        ' Mono has no window manager here to maximize the form: it gets the screen's size before it is laid out.
+        If Type.GetType("Mono.Runtime") IsNot Nothing Then Bounds = Screen.PrimaryScreen.Bounds
 
 
         ' Sizes scale with Spelers.Verhh. At 1.5 the font is 375 points and the icon is 150 pixels

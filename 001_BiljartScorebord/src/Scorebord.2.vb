@@ -22,6 +22,8 @@ Partial Public Class Scorebord
 
         Me.FormBorderStyle = Windows.Forms.FormBorderStyle.None
         Me.WindowState = Windows.Forms.FormWindowState.Maximized
+        ' Mono has no window manager here to maximize the form: it gets the screen's size before it is laid out.
+        If Type.GetType("Mono.Runtime") IsNot Nothing Then Bounds = Screen.PrimaryScreen.Bounds
 
         If Not InPutFromF8 Then
             AdjustBackColorsBlack()

@@ -36,9 +36,11 @@ Partial Public Class Settings
         Next
         ' The picture of the automatic mail stands beside its label.
         AutoEm.Top = AutoEmail.Top
-        Scale(New SizeF(Spelers.Verhh, Spelers.Verhh))
+        ' Scaled to the screen's width, and less where the form would be taller than the screen.
+        Dim schaal As Single = Math.Min(Spelers.Verhh, Spelers.ResV / Height)
+        Scale(New SizeF(schaal, schaal))
         For Each c As Control In Controls
-            c.Font = New Font(c.Font.Name, c.Font.Size * Spelers.Verhh)
+            c.Font = New Font(c.Font.Name, c.Font.Size * schaal)
         Next
         Left = Spelers.ResH / 2 - Width / 2
         Top = Spelers.ResV / 2 - Height / 2

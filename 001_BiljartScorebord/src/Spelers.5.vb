@@ -86,6 +86,8 @@ Partial Public Class Spelers
         End If
         FormBorderStyle = Windows.Forms.FormBorderStyle.None
         WindowState = System.Windows.Forms.FormWindowState.Maximized
+        ' Mono has no window manager here to maximize the form: it gets the screen's size before it is laid out.
+        If Type.GetType("Mono.Runtime") IsNot Nothing Then Bounds = Screen.PrimaryScreen.Bounds
         ' Purging needs administrative print rights and a default printer. Any failure is ignored
         ' so start-up continues.
         Try

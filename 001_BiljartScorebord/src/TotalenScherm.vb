@@ -71,6 +71,8 @@ Public Class TotalenScherm
     ''' unreadable data first, then missing data, then no known players.
     ''' </summary>
     Private Sub TotalenScherm_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+        ' Mono has no window manager here to maximize the form: it gets the screen's size before it is laid out.
+        If Type.GetType("Mono.Runtime") IsNot Nothing Then Bounds = Screen.PrimaryScreen.Bounds
         Dim VersFontSize As Integer, FontString As String, FoodEnd As Integer
         Dim SpeelText As String, WedstrijdDatumStr As String
         Dim IncorrectFile As Boolean, RegelTeller As Integer

@@ -285,6 +285,8 @@ Public Class Uitslagen
     ''' date. The empty ContextMenu set above keeps right-click free for deleting a date.
     ''' </summary>
     Private Sub Uitslagen_Load(sender As Object, e As EventArgs) Handles MyBase.Load
+        ' Mono has no window manager here to maximize the form: it gets the screen's size before it is laid out.
+        If Type.GetType("Mono.Runtime") IsNot Nothing Then Bounds = Screen.PrimaryScreen.Bounds
 
         'Load everything on screen
 

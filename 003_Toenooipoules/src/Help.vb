@@ -40,6 +40,8 @@ Public Class Help
     End Property
 
     Private Sub Help_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
+        ' Mono has no window manager here to maximize the form: it gets the screen's size before it is laid out.
+        If Type.GetType("Mono.Runtime") IsNot Nothing Then Bounds = Screen.PrimaryScreen.Bounds
         ' Painting stays frozen until LockWindowUpdate(0) below. The form also starts at opacity
         ' 0, so the relayout is not seen.
         LockWindowUpdate(Me.Handle)

@@ -49,6 +49,8 @@ Public Class Import
     End Sub
 
     Private Sub Import_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+        ' Mono has no window manager here to maximize the form: it gets the screen's size before it is laid out.
+        If Type.GetType("Mono.Runtime") IsNot Nothing Then Bounds = Screen.PrimaryScreen.Bounds
         Dim CT As Integer
         Dim TestTB As New TextBox
         TestTB.Font = New Font("Microsoft Sans Serif", CType(Math.Round(15.75 * Form1.Verhh), Single), FontStyle.Regular)

@@ -85,6 +85,8 @@ Public Class UitvoerenNaarScorebord
     End Sub
 
     Private Sub UitvoerenNaarScorebord_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+        ' Mono has no window manager here to maximize the form: it gets the screen's size before it is laid out.
+        If Type.GetType("Mono.Runtime") IsNot Nothing Then Bounds = Screen.PrimaryScreen.Bounds
         Dim TB As New TextBox
         Dim TB1 As TextBox
         Dim TB2 As TextBox

@@ -211,6 +211,29 @@ Public Class UitslagenTests
     End Sub
 
     <Fact>
+    Sub ElkeWedstrijdOpentZijnEigenKeuze()
+        DrieWedstrijden()
+        Dim keuzes As New List(Of String)
+        ScorebordTests.MetSpelers({"Anna", "30", "Bert", "20", "Carla", "25"},
+            Sub(lijst)
+                Beantwoord(Sub(scherm)
+                               Dim tekst = CType(scherm, Uitslagen).TextBox1
+                               ' A right click where each match's header line stands on the screen.
+                               For nr = 1 To 3
+                                   Beantwoord(Sub(keuze)
+                                                  keuzes.Add(CType(keuze, WatTeDoen).Label1.Text)
+                                                  Knop("Annuleren")(keuze)
+                                              End Sub)
+                                   Muis(tekst, MouseButtons.Right, tekst.GetPositionFromCharIndex(tekst.Text.IndexOf("Wedstrijd" & ChrW(160) & " " & nr)).Y + 5)
+                               Next
+                               Knop("Sluiten")(scherm)
+                           End Sub)
+                Klik(lijst.UitslagenKnop)
+            End Sub)
+        Assert.Equal({"Wedstrijd 1 wissen", "Wedstrijd 2 wissen", "Wedstrijd 3 wissen"}, keuzes)
+    End Sub
+
+    <Fact>
     Sub WedstrijdVerwijderen()
         DrieWedstrijden()
         ScorebordTests.MetSpelers({"Anna", "30", "Bert", "20", "Carla", "25"},
