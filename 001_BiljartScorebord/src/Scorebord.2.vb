@@ -150,6 +150,13 @@ Partial Public Class Scorebord
         BPB.Width = BPA.Width
         BPB.Height = BPA.Height
         BPB.Location = New Point(PNTLB.Location.X + PNTLB.Width / 2 - BPB.Width / 2, BPA.Top)
+        ' Mono draws no text in a label whose inside is not higher than its font's Height (Windows draws the line cut
+        ' off): there the totals and the innings get the largest font that their height holds.
+        If Type.GetType("Mono.Runtime") IsNot Nothing Then
+            BPA.Font = New Font(BPA.Font.Name, BPA.Font.Size * (BPA.Height - 1) / BPA.Font.Height, FontStyle.Bold)
+            BPB.Font = BPA.Font
+            BRT.Font = BPA.Font
+        End If
 
         ' These are reset even when coming from the list, so the widths used for centring below
         ' are measured with "0".

@@ -251,6 +251,7 @@ Partial Class Scorebord
         Me.PBS1.Text = ""
         Me.PBS1.Font = New System.Drawing.Font("Microsoft Sans Serif", 24.0!)
         Me.PBS1.TextAlign = System.Drawing.ContentAlignment.MiddleCenter
+        Me.PBS1.Size = New System.Drawing.Size(200, 90)
         Me.PBS2.Name = "PBS2"
         Me.PBS2.Text = ""
         Me.PBS2.Font = New System.Drawing.Font("Microsoft Sans Serif", 24.0!)

@@ -163,6 +163,14 @@ Partial Public Class Spelers
         OpenScore.Font = FontD
         Help_Button.Font = FontD
         UitslagenKnop.Font = FontD
+        ' Mono draws no text in a label whose inside is not higher than its font's Height, and sizes an AutoSize label
+        ' lower than that: there the buttons keep their width and get one pixel more than that height inside.
+        If Type.GetType("Mono.Runtime") IsNot Nothing Then
+            For Each knop In {Help_Button, OpenScore, UitslagenKnop}
+                knop.AutoSize = False
+                knop.Height += FontD.Height + 1 - knop.ClientSize.Height
+            Next
+        End If
         Help_Button.Left = 10 * Verhh
         Help_Button.Top = 12 * Verhv
         OpenScore.Left = 150 * Verhh
@@ -183,6 +191,9 @@ Partial Public Class Spelers
         With TextModeKnop
             .Width = 368 * Verhh
             .Font = FontD
+            ' The font that stands in for Microsoft Sans Serif under Mono is wider: there the button is as wide as its
+            ' longer text, which would otherwise break onto a second line that Mono does not draw.
+            If Type.GetType("Mono.Runtime") IsNot Nothing Then .Width = TextRenderer.MeasureText("Lijst bewerken uitschakelen", FontD).Width
             .Left = Screen.PrimaryScreen.Bounds.Width - TextModeKnop.Width - 10 * Verhh
             .Top = Help_Button.Top
             .Height = Help_Button.Height

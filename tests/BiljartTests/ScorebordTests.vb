@@ -116,6 +116,21 @@ Public Class ScorebordTests
     End Sub
 
     <Fact>
+    Sub TekstenPassenInHunVak()
+        ' Mono draws no text in a label whose inside is not higher than its font's Height: the list's buttons and the
+        ' board's totals and innings must be higher; B's newest run has the size of A's.
+        Dim teLaag As String() = Nothing
+        MetSpelers({"Anna", "10", "Bert", "10"},
+            Sub(lijst)
+                Dim bord = WedstrijdStarten(lijst, 1, 2)
+                Assert.Equal(bord.PTS1.Size, bord.PBS1.Size)
+                teLaag = {lijst.Help_Button, lijst.OpenScore, lijst.UitslagenKnop, lijst.CurrentList, lijst.TextModeKnop, bord.BPA, bord.BPB, bord.BRT}.
+                    Where(Function(vak) vak.ClientSize.Height <= vak.Font.Height).Select(Function(vak) vak.Name).ToArray()
+            End Sub)
+        Assert.Empty(teLaag)
+    End Sub
+
+    <Fact>
     Sub WedstrijdEindigtBijHetMaximumAantalBeurten()
         ' List Klein-Band with at most 3 innings (LastList.dat: list, 10 innings limits, sets, unequal innings, 10 flags).
         Dim lijstInstelling = {"ListVersion-1", "KLBand", "0", "3", "0", "0", "0", "0", "0", "0", "0", "0", "1", "Gelijk"}.
@@ -132,7 +147,11 @@ Public Class ScorebordTests
                     Toets(bord, Keys.B)
                     ' B confirms at most twice in a row, until the board's BeurtenTimer has passed.
                     Wacht(800)
-                    meldingen.AddRange(Application.OpenForms.OfType(Of LaatsteBeurten)().Select(Function(f) f.Label1.Text))
+                    For Each banier In Application.OpenForms.OfType(Of LaatsteBeurten)()
+                        meldingen.Add(banier.Label1.Text)
+                        ' On one line, as on Windows: Mono draws no second line that does not fit.
+                        Assert.True(TextRenderer.MeasureText(banier.Label1.Text, banier.Label1.Font).Width <= banier.Label1.Width, banier.Label1.Text)
+                    Next
                 Next
                 ' Two innings before the end and one before it, the board warns.
                 Assert.Equal({"Voorlaatste beurt", "Laatste beurt"}, meldingen.Distinct())
