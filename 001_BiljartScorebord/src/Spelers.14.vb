@@ -442,6 +442,8 @@ Partial Public Class Spelers
         TopMost = False
         ' The Scorebord form is disposed once this form has been brought forward.
         Scorebord.Dispose()
+        ' Under Mono no control has the keyboard once the board is gone: the list takes it back.
+        Focus()
 
     End Sub
 

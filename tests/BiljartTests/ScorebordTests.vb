@@ -100,18 +100,34 @@ Public Class ScorebordTests
             End Sub)
     End Sub
 
+    ''' <summary>A key pressed as the user presses it: through the X server (xdotool) to the control that has the keyboard.</summary>
+    Private Shared Sub EchteToets(toets As String)
+        Process.Start(New ProcessStartInfo("xdotool", "key " & toets) With {.UseShellExecute = False}).WaitForExit()
+        Wacht(800)
+    End Sub
+
     <Fact>
-    Sub ToetsenWerkenNaEenVraagVanHetBord()
+    Sub ToetsenWerkenNaEenVraagVanHetBordEnNaHetBord()
         MetSpelers({"Anna", "10", "Bert", "10"},
             Sub(lijst)
                 Dim bord = WedstrijdStarten(lijst, 1, 2)
-                ' The right click asks "Spelers omwisselen?"; after Nee the next key the user presses scores. The key goes
-                ' through the X server (xdotool) to the control that has the keyboard, as a real key press does.
+                ' The right click asks "Spelers omwisselen?"; after Nee the next key scores.
                 Beantwoord(Knop("Nee"))
                 Muis(bord, MouseButtons.Right)
-                Process.Start(New ProcessStartInfo("xdotool", "key KP_Add") With {.UseShellExecute = False}).WaitForExit()
-                Wacht(800)
+                EchteToets("KP_Add")
                 Assert.Equal("1", bord.NPA.Text)
+                ' Once the board is closed through its corner, the list takes the next key: F1 opens its help.
+                GetType(Control).GetMethod("OnMouseEnter", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(bord.Hoek, {EventArgs.Empty})
+                Beantwoord(AddressOf KlikStandaard)
+                Klik(bord.Afsluiten)
+                Wacht(1000)
+                Dim hulp As String = ""
+                Beantwoord(Sub(scherm)
+                               hulp = CType(scherm, Biljart_Scorebord.Help).TextBox1.Text
+                               Klik(CType(scherm, Biljart_Scorebord.Help).Sluiten)
+                           End Sub)
+                EchteToets("F1")
+                Assert.StartsWith("BILJART SCOREBORD - HULP", hulp)
             End Sub)
     End Sub
 

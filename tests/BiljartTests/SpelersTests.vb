@@ -128,6 +128,39 @@ Public Class SpelersTests
         Assert.Contains("-Command shutdown -s -t 00", File.ReadAllText(log))
     End Sub
 
+    ''' <summary>Sets up (a folder) or takes out (--weg) the USB drive of stubs/usb.sh; CI runs as root and can mount.</summary>
+    Private Shared Sub UsbSchijf(argument As String)
+        Dim script = Path.Combine(Application.StartupPath, "..", "stubs", "usb.sh")
+        Process.Start(New ProcessStartInfo("bash", """" & script & """ " & argument) With {.UseShellExecute = False}).WaitForExit()
+    End Sub
+
+    <Fact>
+    Sub BackupOpDeUsbSchijfBijHetAfsluiten()
+        Dim schijf = NieuweMap()
+        UsbSchijf(schijf)
+        Environment.SetEnvironmentVariable("BILJART_USB", "/mnt/usb\")
+        Try
+            ' A day with a match sheet, and the automatic backup on.
+            UitslagenTests.DrieWedstrijden()
+            Dim bladen = UitslagenTests.Map & "Wedstrijdbladen/Klein-Band/" & UitslagenTests.Vandaag & "/"
+            Directory.CreateDirectory(bladen)
+            File.WriteAllLines(bladen & "Anna - Bert.dat", {"Klein-Band", "SetTSP;0;GB;0;0;0", UitslagenTests.Vandaag, "Anna", "30", "Bert", "20", "1", "2"})
+            Directory.CreateDirectory(Instellingen)
+            File.WriteAllText(Instellingen & "Settings.dat", String.Join(vbCrLf, {"<AutomatischeBackup>", "ON", ""}))
+            ScorebordTests.MetSpelers(Spelerslijst, Sub(lijst) Assert.True(lijst.AutoMatischeBackup),
+                sluit:=Sub(lijst)
+                           For Each toets In {Keys.ControlKey, Keys.F6}
+                               GetType(Control).GetMethod("OnKeyDown", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(lijst, {New KeyEventArgs(toets)})
+                           Next
+                       End Sub)
+        Finally
+            Environment.SetEnvironmentVariable("BILJART_USB", Nothing)
+            UsbSchijf("--weg")
+        End Try
+        ' The backup of the day lands on the drive.
+        Assert.True(File.Exists(schijf & "/BiljartScorebord-Backup/BiljartScorebord-Backup-" & UitslagenTests.Vandaag & ".zip"))
+    End Sub
+
     <Fact>
     Sub LijstKiezenInDeLijstinstellingen()
         Directory.CreateDirectory(Instellingen)
