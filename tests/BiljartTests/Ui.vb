@@ -28,6 +28,25 @@ Friend Module Ui
     Friend ReadOnly Meldingen As New List(Of String)
 
     ''' <summary>
+    ''' The run (the runner's own AppDomain, -noappdomain) ends with the runner's exit code before Mono finalizes what is
+    ''' left: libgdiplus was seen to free a font family twice there, an abort after the summary on which Mono's crash
+    ''' report hung.
+    ''' </summary>
+    Private ReadOnly EindeIngesteld As Boolean = EindeZonderFinalizers()
+
+    <Runtime.InteropServices.DllImport("libc")>
+    Private Sub _exit(code As Integer)
+    End Sub
+
+    Private Function EindeZonderFinalizers() As Boolean
+        AddHandler AppDomain.CurrentDomain.ProcessExit, Sub()
+                                                            Console.Out.Flush()
+                                                            _exit(Environment.ExitCode)
+                                                        End Sub
+        Return True
+    End Function
+
+    ''' <summary>
     ''' Starts a program through its own entry point (My.MyApplication.Main). Every modal dialog that opens meanwhile is
     ''' answered with its default button (its text is kept in Meldingen); once the main form T is shown with no dialog
     ''' open, check runs on it, then sluit closes the program (by default the form's Close).
