@@ -100,6 +100,11 @@ Public Class ScorebordTests
             End Sub)
     End Sub
 
+    ''' <summary>The mouse in the board's bottom-left corner, which shows Afsluiten.</summary>
+    Private Shared Sub MuisInDeHoek(bord As Scorebord)
+        GetType(Control).GetMethod("OnMouseEnter", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(bord.Hoek, {EventArgs.Empty})
+    End Sub
+
     ''' <summary>A key pressed as the user presses it: through the X server (xdotool) to the control that has the keyboard.</summary>
     Private Shared Sub EchteToets(toets As String)
         Process.Start(New ProcessStartInfo("xdotool", "key " & toets) With {.UseShellExecute = False}).WaitForExit()
@@ -117,7 +122,7 @@ Public Class ScorebordTests
                 EchteToets("KP_Add")
                 Assert.Equal("1", bord.NPA.Text)
                 ' Once the board is closed through its corner, the list takes the next key: F1 opens its help.
-                GetType(Control).GetMethod("OnMouseEnter", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(bord.Hoek, {EventArgs.Empty})
+                MuisInDeHoek(bord)
                 Beantwoord(AddressOf KlikStandaard)
                 Klik(bord.Afsluiten)
                 Wacht(1000)
@@ -387,7 +392,7 @@ Public Class ScorebordTests
                 Toets(bord, Keys.Add)
                 Toets(bord, Keys.B)
                 ' The mouse in the bottom-left corner shows Afsluiten; its click asks first (answered Ja).
-                GetType(Control).GetMethod("OnMouseEnter", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(bord.Hoek, {EventArgs.Empty})
+                MuisInDeHoek(bord)
                 Assert.True(bord.Afsluiten.Visible)
                 Beantwoord(Sub(scherm)
                                vraag = CType(scherm, VraagAfsluiten).Label1.Text

@@ -17,6 +17,13 @@ Public Class SpelersTests
         Muis(naam, MouseButtons.Right)
     End Sub
 
+    ''' <summary>Ctrl held, then F6 (no messages are handled after it: the program has ended).</summary>
+    Private Shared Sub SluitMetCtrlF6(lijst As Spelers)
+        For Each toets In {Keys.ControlKey, Keys.F6}
+            GetType(Control).GetMethod("OnKeyDown", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(lijst, {New KeyEventArgs(toets)})
+        Next
+    End Sub
+
     <Fact>
     Sub LijstBewerkenEnBewaren()
         Dim gemeld As String = ""
@@ -112,10 +119,7 @@ Public Class SpelersTests
                        ' Any other close is refused with the way to close.
                        Beantwoord(Melding(Sub(t) gemeld = t))
                        lijst.Close()
-                       ' Ctrl held, then F6 (no messages are handled after it: the program has ended).
-                       For Each toets In {Keys.ControlKey, Keys.F6}
-                           GetType(Control).GetMethod("OnKeyDown", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(lijst, {New KeyEventArgs(toets)})
-                       Next
+                       SluitMetCtrlF6(lijst)
                    End Sub)
         Assert.Contains("linkeronderhoek", gemeld)
         ' The day's results are exported, and the PC shutdown is asked for (here the stand-in records it).
@@ -148,11 +152,7 @@ Public Class SpelersTests
             Directory.CreateDirectory(Instellingen)
             File.WriteAllText(Instellingen & "Settings.dat", String.Join(vbCrLf, {"<AutomatischeBackup>", "ON", ""}))
             ScorebordTests.MetSpelers(Spelerslijst, Sub(lijst) Assert.True(lijst.AutoMatischeBackup),
-                sluit:=Sub(lijst)
-                           For Each toets In {Keys.ControlKey, Keys.F6}
-                               GetType(Control).GetMethod("OnKeyDown", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(lijst, {New KeyEventArgs(toets)})
-                           Next
-                       End Sub)
+                sluit:=AddressOf SluitMetCtrlF6)
         Finally
             Environment.SetEnvironmentVariable("BILJART_USB", Nothing)
             UsbSchijf("--weg")
