@@ -9,7 +9,8 @@ Public Class Aftelklok
 
     Private Sub Aftelklok_Load(sender As Object, e As EventArgs) Handles MyBase.Load
         ' Mono has no window manager here to maximize the form: it gets the screen's size before it is laid out.
-        If Type.GetType("Mono.Runtime") IsNot Nothing Then Bounds = Screen.PrimaryScreen.Bounds
+        ' Mono also makes the window of a form without an icon 6 pixels smaller than the form; this one shows none.
+        If Type.GetType("Mono.Runtime") IsNot Nothing Then ShowIcon = True : Bounds = Screen.PrimaryScreen.Bounds
 
 
         ' Sizes scale with Spelers.Verhh. At 1.5 the font is 375 points and the icon is 150 pixels

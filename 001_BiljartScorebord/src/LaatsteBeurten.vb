@@ -12,6 +12,15 @@ Public Class LaatsteBeurten
             Return
         End If
     End Sub
+    ''' <summary>
+    ''' Under Mono the keyboard goes with the banner, which the board shows modeless: the board takes it back.
+    ''' </summary>
+    Private Sub LaatsteBeurten_FormClosed(sender As Object, e As FormClosedEventArgs) Handles Me.FormClosed
+        If Type.GetType("Mono.Runtime") Is Nothing Then Return
+        For Each bord In Application.OpenForms.OfType(Of Scorebord)()
+            bord.Focus()
+        Next
+    End Sub
     Private Sub LaatsteBeurten_Load(sender As Object, e As EventArgs) Handles MyBase.Load
         Me.Font = New Font(Me.Font.Name, Me.Font.Height * Spelers.Verhh)
         Dim locsng As Integer = Math.Floor(Label1.Font.Size * Spelers.Verhh)

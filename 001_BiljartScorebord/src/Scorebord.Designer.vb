@@ -408,6 +408,7 @@ Partial Class Scorebord
         Me.Label1.Visible = False
         Me.BeginKnop.Name = "BeginKnop"
         Me.BeginKnop.Text = "Begin"
+        Me.BeginKnop.Size = New System.Drawing.Size(200, 70)
         Me.BeginKnop.Font = New System.Drawing.Font("Microsoft Sans Serif", 24.0!)
         Me.BeginKnop.TabIndex = 0
         Me.BeginKnop.UseVisualStyleBackColor = False

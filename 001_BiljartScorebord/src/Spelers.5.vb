@@ -191,9 +191,6 @@ Partial Public Class Spelers
         With TextModeKnop
             .Width = 368 * Verhh
             .Font = FontD
-            ' The font that stands in for Microsoft Sans Serif under Mono is wider: there the button is as wide as its
-            ' longer text, which would otherwise break onto a second line that Mono does not draw.
-            If Type.GetType("Mono.Runtime") IsNot Nothing Then .Width = TextRenderer.MeasureText("Lijst bewerken uitschakelen", FontD).Width
             .Left = Screen.PrimaryScreen.Bounds.Width - TextModeKnop.Width - 10 * Verhh
             .Top = Help_Button.Top
             .Height = Help_Button.Height

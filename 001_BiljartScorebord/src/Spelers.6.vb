@@ -672,4 +672,15 @@ Partial Public Class Spelers
         If ScorebordIsOpening Then BeginInvoke(New MethodInvoker(Sub() Scorebord.Focus()))
     End Sub
 
+    ''' <summary>
+    ''' As on the board: a dialog of the list takes the keyboard with it under Mono; when it enables the list again, the
+    ''' control that had the keys takes them back (not while the board, which has them, is open). Posted, since Mono
+    ''' enables the list's controls only after this event.
+    ''' </summary>
+    Private Sub Spelers_EnabledChanged(sender As Object, e As EventArgs) Handles Me.EnabledChanged
+        If Enabled And Visible AndAlso Not Application.OpenForms.OfType(Of Scorebord)().Any() Then
+            BeginInvoke(New MethodInvoker(Sub() If ActiveControl IsNot Nothing Then ActiveControl.Focus() Else Focus()))
+        End If
+    End Sub
+
 End Class

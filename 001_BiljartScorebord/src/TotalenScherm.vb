@@ -964,6 +964,8 @@ Public Class TotalenScherm
     ''' end. Each wheel event moves one line whatever the Delta size.
     ''' </summary>
     Private Sub TextBox1_MouseWheel(sender As Object, e As MouseEventArgs) Handles TextBox1.MouseWheel
+        ' Windows' text box itself scrolls the lines of the mouse setting toward the wheel, Mono's 15 pixels.
+        If Type.GetType("Mono.Runtime") IsNot Nothing Then SendMessage(TextBox1.Handle, &HB6, 0, Math.Sign(-e.Delta) * SystemInformation.MouseWheelScrollLines)
         If e.Delta > 0 Then
             SendMessage(TextBox1.Handle, &HB6, 0, 1)
         Else

@@ -55,6 +55,7 @@ Public Class Uitslagen
     Private Declare Function SendMessage Lib "user32" Alias _
            "SendMessageA" (ByVal handle As IntPtr, ByVal wMsg As Integer,
            ByVal wParam As Integer, ByVal lParam As Integer) As Integer
+    Private Declare Function GetScrollPos Lib "user32" (ByVal hWnd As IntPtr, ByVal nBar As Integer) As Integer
 
     ''' <summary>
     ''' Measures on the screen device context, so no control handle is needed. The SizeF comes back
@@ -1029,6 +1030,8 @@ Public Class Uitslagen
     End Sub
 
     Private Sub TextBox1_MouseWheel(sender As Object, e As MouseEventArgs) Handles TextBox1.MouseWheel
+        ' Windows' text box itself scrolls the lines of the mouse setting toward the wheel, Mono's 15 pixels.
+        If Type.GetType("Mono.Runtime") IsNot Nothing Then SendMessage(TextBox1.Handle, 182, 0, Math.Sign(-e.Delta) * SystemInformation.MouseWheelScrollLines)
         If e.Delta > 0 Then
             SendMessage(TextBox1.Handle, 182, 0, 1)
         Else
@@ -1088,7 +1091,10 @@ Public Class Uitslagen
             TextBox1.SelectionLength = 0
 
             'Bekijk de lijn
-            Dim charIndex As Integer = TextBox1.GetCharIndexFromPosition(e.Location)
+            Dim Punt As Point = e.Location
+            ' Mono maps the point as if the text were not scrolled; its scroll position is in pixels.
+            If Type.GetType("Mono.Runtime") IsNot Nothing Then Punt.Y += GetScrollPos(TextBox1.Handle, 1)
+            Dim charIndex As Integer = TextBox1.GetCharIndexFromPosition(Punt)
             ' Counted from the first line's number, which Mono gives as 1 where Windows gives 0.
             Dim line As Integer = TextBox1.GetLineFromCharIndex(charIndex) - TextBox1.GetLineFromCharIndex(0)
             ' A match can only be chosen on a line that has a non-empty line below it.

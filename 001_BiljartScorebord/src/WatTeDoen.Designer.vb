@@ -59,7 +59,7 @@ Partial Class WatTeDoen
         'Annuleren
         '
         Me.Annuleren.BackColor = System.Drawing.Color.Red
-        Me.Annuleren.Font = New System.Drawing.Font("Microsoft Sans Serif", 24.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.Annuleren.Font = New System.Drawing.Font("Microsoft Sans Serif", 20.25!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
         Me.Annuleren.Location = New System.Drawing.Point(250, 220)
         Me.Annuleren.Size = New System.Drawing.Size(150, 50)
         Me.Annuleren.TabIndex = 0

@@ -41,7 +41,8 @@ Public Class Help
 
     Private Sub Help_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
         ' Mono has no window manager here to maximize the form: it gets the screen's size before it is laid out.
-        If Type.GetType("Mono.Runtime") IsNot Nothing Then Bounds = Screen.PrimaryScreen.Bounds
+        ' Mono also makes the window of a form without an icon 6 pixels smaller than the form; this one shows none.
+        If Type.GetType("Mono.Runtime") IsNot Nothing Then ShowIcon = True : Bounds = Screen.PrimaryScreen.Bounds
         ' Painting stays frozen until LockWindowUpdate(0) below. The form also starts at opacity
         ' 0, so the relayout is not seen.
         LockWindowUpdate(Me.Handle)
@@ -95,6 +96,8 @@ Public Class Help
 
         ' This goes after AchterTextBox.SendToBack, so ZoekenBack ends up behind it.
         ZoekenBack.SendToBack()
+        ' Mono leaves the search box and its button beneath ZoekenBack on the screen: they are brought forward.
+        If Type.GetType("Mono.Runtime") IsNot Nothing Then Zoeken.BringToFront() : TextBox2.BringToFront()
 
 
         TextBox1.Top = Sluiten.Bottom

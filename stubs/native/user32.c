@@ -1,7 +1,9 @@
 /* Stand-in for user32.dll (Windows window, keyboard and mouse calls), loaded by Mono as libuser32.so.
  * Only the functions the programs declare. Window calls succeed and do nothing; ShowCursor keeps its display
  * counter; keybd_event presses of NumLock toggle the state that GetKeyState reports; RegisterWindowMessage gives
- * the same number for the same string; FindWindow finds no window; scroll positions are 0. */
+ * the same number for the same string; FindWindow finds no window. A text box's vertical scroll position (GetScrollPos)
+ * and EM_LINESCROLL (SendMessage 182) act on the Mono control that the handle names, through Mono's embedding API in
+ * this same process: its vertical scroll bar, in pixels, a line being the height of its font. */
 #include <stdint.h>
 #include <wchar.h>
 
@@ -38,10 +40,70 @@ int ShowCaret(intptr_t h) { return 1; }
 int HideCaret(intptr_t h) { return 1; }
 int LockWindowUpdate(intptr_t h) { return 1; }
 int ShowScrollBar(intptr_t h, int bar, int show) { return 1; }
-/* Windows that the stand-in does not scroll are at position 0. */
-int GetScrollPos(intptr_t h, int bar) { return 0; }
 int SetCursorPos(int x, int y) { return 1; }
 void mouse_event(intptr_t flags, intptr_t dx, intptr_t dy, intptr_t buttons, intptr_t extra) {}
-intptr_t SendMessage(intptr_t h, int msg, intptr_t w, intptr_t l) { return 0; }
-intptr_t SendMessageA(intptr_t h, int msg, intptr_t w, intptr_t l) { return 0; }
-intptr_t SendMessageW(intptr_t h, int msg, intptr_t w, intptr_t l) { return 0; }
+
+/* Mono's embedding API, exported by the mono executable that loads this library. */
+typedef void MonoObject, MonoClass, MonoMethod, MonoImage, MonoDomain;
+extern MonoDomain *mono_get_root_domain(void) __attribute__((weak));
+extern void *mono_thread_attach(MonoDomain *domain) __attribute__((weak));
+extern MonoImage *mono_image_loaded(const char *name) __attribute__((weak));
+extern MonoClass *mono_class_from_name(MonoImage *image, const char *space, const char *name) __attribute__((weak));
+extern MonoMethod *mono_class_get_method_from_name(MonoClass *klass, const char *name, int args) __attribute__((weak));
+extern MonoMethod *mono_object_get_virtual_method(MonoObject *obj, MonoMethod *method) __attribute__((weak));
+extern MonoObject *mono_runtime_invoke(MonoMethod *method, void *obj, void **args, MonoObject **exc) __attribute__((weak));
+extern MonoObject *mono_object_isinst(MonoObject *obj, MonoClass *klass) __attribute__((weak));
+extern void *mono_object_unbox(MonoObject *obj) __attribute__((weak));
+
+static const char *forms = "System.Windows.Forms";
+static MonoClass *mono_type(const char *space, const char *name) { return mono_class_from_name(mono_image_loaded(space), space, name); }
+/* Calls a method of the class space.name (the namespace is also the assembly's name) on obj, or a static one. */
+static MonoObject *call(const char *space, const char *name, const char *method, MonoObject *obj, void **args, int count, int *failed)
+{
+    MonoMethod *m = mono_class_get_method_from_name(mono_type(space, name), method, count);
+    MonoObject *exc = 0, *result;
+    if (obj) m = mono_object_get_virtual_method(obj, m);
+    result = mono_runtime_invoke(m, obj, args, &exc);
+    if (exc) *failed = 1;
+    return result;
+}
+static int call_int(const char *space, const char *name, const char *method, MonoObject *obj, int *failed)
+{
+    MonoObject *box = call(space, name, method, obj, 0, 0, failed);
+    return *failed ? 0 : *(int *)mono_object_unbox(box);
+}
+
+/* The vertical position of the text box h in pixels; with scroll, first scrolls it that many lines from the line nearest its
+ * top (within its scroll range). */
+static int text_box_scroll(intptr_t h, int scroll, int lines)
+{
+    void *args[1] = { &h };
+    int failed = 0, value, lowest, highest, step;
+    MonoObject *box, *bar;
+    if (!mono_get_root_domain || !mono_image_loaded(forms)) return 0;
+    mono_thread_attach(mono_get_root_domain());
+    box = call(forms, "Control", "FromHandle", 0, args, 1, &failed);
+    if (failed || !box || !mono_object_isinst(box, mono_type(forms, "TextBoxBase"))) return 0;
+    bar = call(forms, "TextBoxBase", "get_UIAVScrollBar", box, 0, 0, &failed);
+    if (failed || !bar) return 0;
+    value = call_int(forms, "ScrollBar", "get_Value", bar, &failed);
+    if (!scroll || failed) return value;
+    step = call_int("System.Drawing", "Font", "get_Height", call(forms, "Control", "get_Font", box, 0, 0, &failed), &failed);
+    lowest = call_int(forms, "ScrollBar", "get_Minimum", bar, &failed);
+    highest = call_int(forms, "ScrollBar", "get_Maximum", bar, &failed) - call_int(forms, "ScrollBar", "get_LargeChange", bar, &failed) + 1;
+    if (failed) return 0;
+    if (step > 0) value = ((value + step / 2) / step + lines) * step; /* from the line nearest the top, whole lines */
+    if (value > highest) value = highest;
+    if (value < lowest) value = lowest;
+    args[0] = &value;
+    call(forms, "ScrollBar", "set_Value", bar, args, 1, &failed);
+    return !failed;
+}
+
+/* SB_VERT (1) of a text box; other windows and bars are at position 0. */
+int GetScrollPos(intptr_t h, int bar) { return bar == 1 ? text_box_scroll(h, 0, 0) : 0; }
+/* EM_LINESCROLL (182): lParam lines down (negative: up); other messages do nothing. */
+static intptr_t send_message(intptr_t h, int msg, intptr_t w, intptr_t l) { return msg == 182 ? text_box_scroll(h, 1, (int)l) : 0; }
+intptr_t SendMessage(intptr_t h, int msg, intptr_t w, intptr_t l) { return send_message(h, msg, w, l); }
+intptr_t SendMessageA(intptr_t h, int msg, intptr_t w, intptr_t l) { return send_message(h, msg, w, l); }
+intptr_t SendMessageW(intptr_t h, int msg, intptr_t w, intptr_t l) { return send_message(h, msg, w, l); }

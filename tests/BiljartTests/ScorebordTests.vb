@@ -113,7 +113,10 @@ Public Class ScorebordTests
 
     <Fact>
     Sub ToetsenWerkenNaEenVraagVanHetBordEnNaHetBord()
-        MetSpelers({"Anna", "10", "Bert", "10"},
+        ' At most 3 innings: after the first one the board shows the banner "Voorlaatste beurt" for five seconds.
+        Dim lijstInstelling = {"ListVersion-1", "KLBand", "0", "3", "0", "0", "0", "0", "0", "0", "0", "0", "1", "Gelijk"}.
+            Concat(Enumerable.Repeat("TSP", 10)).ToArray()
+        MetSpelers({"Anna", "50", "Bert", "50"},
             Sub(lijst)
                 Dim bord = WedstrijdStarten(lijst, 1, 2)
                 ' The right click asks "Spelers omwisselen?"; after Nee the next key scores.
@@ -121,32 +124,66 @@ Public Class ScorebordTests
                 Muis(bord, MouseButtons.Right)
                 EchteToets("KP_Add")
                 Assert.Equal("1", bord.NPA.Text)
-                ' Once the board is closed through its corner, the list takes the next key: F1 opens its help.
+                ' Once the banner has closed, the next key scores again.
+                EchteToets("b")
+                EchteToets("b")
+                Assert.True(bord.HidelaatseBeurten)
+                Wacht(5000)
+                Assert.Equal("0", bord.NPA.Text)
+                EchteToets("KP_Add")
+                Assert.Equal("1", bord.NPA.Text)
+                ' Once the board is closed through its corner, the list takes the next key: F1 opens its help, and
+                ' again once the help is closed.
                 MuisInDeHoek(bord)
                 Beantwoord(AddressOf KlikStandaard)
                 Klik(bord.Afsluiten)
                 Wacht(1000)
-                Dim hulp As String = ""
+                Dim hulp As New List(Of String)
+                Dim lezen As Action(Of Form) = Sub(scherm)
+                                                   hulp.Add(CType(scherm, Biljart_Scorebord.Help).TextBox1.Text)
+                                                   Klik(CType(scherm, Biljart_Scorebord.Help).Sluiten)
+                                               End Sub
+                Beantwoord(lezen, lezen)
+                EchteToets("F1")
+                EchteToets("F1")
+                Assert.Equal(2, hulp.Count)
+                Assert.StartsWith("BILJART SCOREBORD - HULP", hulp(0))
+            End Sub, lijstInstelling)
+    End Sub
+
+    <Fact>
+    Sub HulpZoektEenGetyptWoord()
+        ' F1 gives the help's search box the keyboard: a word typed and Enter select that word in the text, and the help
+        ' stays open (a key closes it only at the end of its text).
+        Dim gevonden As String = Nothing
+        MetSpelers({"Anna", "10", "Bert", "10"},
+            Sub(lijst)
                 Beantwoord(Sub(scherm)
-                               hulp = CType(scherm, Biljart_Scorebord.Help).TextBox1.Text
-                               Klik(CType(scherm, Biljart_Scorebord.Help).Sluiten)
+                               Dim hulp = CType(scherm, Biljart_Scorebord.Help)
+                               EchteToets("a f s t o o t Return")
+                               gevonden = If(hulp.Visible, hulp.TextBox1.SelectedText, "gesloten")
+                               Klik(hulp.Sluiten)
                            End Sub)
                 EchteToets("F1")
-                Assert.StartsWith("BILJART SCOREBORD - HULP", hulp)
             End Sub)
+        Assert.Equal("afstoot", gevonden)
     End Sub
 
     <Fact>
     Sub TekstenPassenInHunVak()
         ' Mono draws no text in a label whose inside is not higher than its font's Height: the list's buttons and the
-        ' board's totals and innings must be higher; B's newest run has the size of A's.
+        ' board's totals and innings must be higher; B's newest run has the size of A's; the board's end buttons and
+        ' set number hold their texts.
         Dim teLaag As String() = Nothing
         MetSpelers({"Anna", "10", "Bert", "10"},
             Sub(lijst)
                 Dim bord = WedstrijdStarten(lijst, 1, 2)
                 Assert.Equal(bord.PTS1.Size, bord.PBS1.Size)
                 teLaag = {lijst.Help_Button, lijst.OpenScore, lijst.UitslagenKnop, lijst.CurrentList, lijst.TextModeKnop, bord.BPA, bord.BPB, bord.BRT}.
-                    Where(Function(vak) vak.ClientSize.Height <= vak.Font.Height).Select(Function(vak) vak.Name).ToArray()
+                    Where(Function(vak) vak.ClientSize.Height <= vak.Font.Height).Select(Function(vak) vak.Name).
+                    Concat({(bord.BeginKnop, "Begin"), (bord.AfdrukKnop, "Afdrukken"), (bord.VolgendeSetKnop, "Volgende set" & vbCrLf & "Starten"), (bord.SetNr, "Set 1")}.
+                    Where(Function(k) TextRenderer.MeasureText(k.Item2, k.Item1.Font).Height >= k.Item1.ClientSize.Height OrElse
+                                      TextRenderer.MeasureText(k.Item2, k.Item1.Font).Width >= k.Item1.ClientSize.Width).Select(Function(k) k.Item1.Name)).ToArray()
             End Sub)
         Assert.Empty(teLaag)
     End Sub

@@ -234,6 +234,35 @@ Public Class UitslagenTests
     End Sub
 
     <Fact>
+    Sub NaHetScrollenKiestEenKlikDeWedstrijdOnderDeMuis()
+        ' Nine matches, more than the screen holds: scrolled down with the form's own GoDown, a right click where the
+        ' last match's header then stands chooses that match.
+        Directory.CreateDirectory(Map & "Klein-Band")
+        File.WriteAllText(Map & "Klein-Band/" & Vandaag & ".txt", String.Join(vbCrLf & vbCrLf,
+            Enumerable.Range(1, 9).Select(Function(nr) Wedstrijd(nr, "Anna", "Bert", "2 - 0", 30, 30, 20, 12))))
+        Dim keuze As String = Nothing
+        ScorebordTests.MetSpelers({"Anna", "30", "Bert", "20"},
+            Sub(lijst)
+                Beantwoord(Sub(scherm)
+                               Dim tekst = CType(scherm, Uitslagen).TextBox1
+                               Dim kop = tekst.GetPositionFromCharIndex(tekst.Text.IndexOf("Wedstrijd" & ChrW(160) & " 9")).Y
+                               Dim lijnen = tekst.Lines.Length - tekst.ClientSize.Height \ tekst.Font.Height - 1
+                               For i = 1 To lijnen
+                                   CType(scherm, Uitslagen).GoDown()
+                               Next
+                               Beantwoord(Sub(dialoog)
+                                              keuze = CType(dialoog, WatTeDoen).Label1.Text
+                                              Knop("Annuleren")(dialoog)
+                                          End Sub)
+                               Muis(tekst, MouseButtons.Right, kop - lijnen * tekst.Font.Height + 5)
+                               Knop("Sluiten")(scherm)
+                           End Sub)
+                Klik(lijst.UitslagenKnop)
+            End Sub)
+        Assert.Equal("Wedstrijd 9 wissen", keuze)
+    End Sub
+
+    <Fact>
     Sub WedstrijdVerwijderen()
         DrieWedstrijden()
         ScorebordTests.MetSpelers({"Anna", "30", "Bert", "20", "Carla", "25"},
