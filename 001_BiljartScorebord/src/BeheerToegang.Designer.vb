@@ -80,7 +80,7 @@ Partial Class BeheerToegang
         'Okay
         '
         Me.Okay.BackColor = System.Drawing.Color.Aqua
-        Me.Okay.Font = New System.Drawing.Font("Microsoft Sans Serif", 24.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.Okay.Font = New System.Drawing.Font("Microsoft Sans Serif", 20.25!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
         Me.Okay.Location = New System.Drawing.Point(150, 210)
         Me.Okay.Size = New System.Drawing.Size(150, 50)
         Me.Okay.TabIndex = 2
@@ -91,7 +91,7 @@ Partial Class BeheerToegang
         'Annuleren
         '
         Me.Annuleren.BackColor = System.Drawing.Color.Aqua
-        Me.Annuleren.Font = New System.Drawing.Font("Microsoft Sans Serif", 20.25!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.Annuleren.Font = New System.Drawing.Font("Microsoft Sans Serif", 24.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
         Me.Annuleren.Location = New System.Drawing.Point(350, 210)
         Me.Annuleren.Size = New System.Drawing.Size(150, 50)
         Me.Annuleren.TabIndex = 3

@@ -17,7 +17,7 @@ Public Class LaatsteBeurten
     ''' </summary>
     Private Sub LaatsteBeurten_FormClosed(sender As Object, e As FormClosedEventArgs) Handles Me.FormClosed
         If Type.GetType("Mono.Runtime") Is Nothing Then Return
-        For Each bord In Application.OpenForms.OfType(Of Scorebord)()
+        For Each bord In Application.OpenForms.OfType(Of Scorebord)().Where(Function(b) b.Visible)
             bord.Focus()
         Next
     End Sub

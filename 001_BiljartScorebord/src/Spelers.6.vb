@@ -678,7 +678,7 @@ Partial Public Class Spelers
     ''' enables the list's controls only after this event.
     ''' </summary>
     Private Sub Spelers_EnabledChanged(sender As Object, e As EventArgs) Handles Me.EnabledChanged
-        If Enabled And Visible AndAlso Not Application.OpenForms.OfType(Of Scorebord)().Any() Then
+        If Enabled And Visible AndAlso Not Application.OpenForms.OfType(Of Scorebord)().Any(Function(bord) bord.Visible) Then
             BeginInvoke(New MethodInvoker(Sub() If ActiveControl IsNot Nothing Then ActiveControl.Focus() Else Focus()))
         End If
     End Sub

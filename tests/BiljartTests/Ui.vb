@@ -83,6 +83,12 @@ Friend Module Ui
                      GetType(T).Assembly.EntryPoint.Invoke(Nothing, {New String() {}})
                  Catch ex As Exception
                      Throw New Exception("Meldingen: " & String.Join(" | ", Meldingen), ex)
+                 Finally
+                     ' What the run left open (a board that the test did not close) goes, so that the next run has
+                     ' only its own forms.
+                     For Each over In Application.OpenForms.Cast(Of Form)().ToArray()
+                         over.Dispose()
+                     Next
                  End Try
                  If fout IsNot Nothing Then Throw New Exception(fout.ToString(), fout)
              End Sub)
