@@ -308,7 +308,6 @@ Public Class Emailsettings
             .Width = StandaardButton.Width
             .Font = SMTPLB.Font
         End With
-        OpEenRegel(TestSMTP, "SMTP server niet gevonden")
         With TestEmail
             .Height = StandaardButton.Height
             .Width = StandaardButton.Width

@@ -29,7 +29,6 @@ Public Class LaatsteBeurten
             .Top = 0 : .Height = 300 * Spelers.Verhh
             .Font = New Font(Label1.Font.Name, locsng, FontStyle.Bold)
         End With
-        OpEenRegel(Label1, Label1.Text)
 
         Me.Width = 1400 * Spelers.Verhh
         Me.Left = Spelers.ResH / 2 - Label1.Width / 2
