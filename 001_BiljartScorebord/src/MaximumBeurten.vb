@@ -49,6 +49,7 @@ Public Class MaximumBeurten
     End Sub
 
     Private Sub Okay_Click(sender As Object, e As EventArgs) Handles Okay.Click
+        GetypteGetallen(Me)
         Spelers.BeurtenMaximum = CInt(Beurten.Value)
         Spelers.MaximumTSBeurten(Spelers.LijstNummer) = Spelers.BeurtenMaximum
         Scorebord.MaximumBrt = Spelers.BeurtenMaximum > 0

@@ -1037,4 +1037,11 @@ Public Class TotalenScherm
         HideCaret(TextBox1.Handle)
     End Sub
 
+    ''' <summary>
+    ''' Under Mono a dialog of the totals disables it while it is open and leaves the keyboard with no control when it
+    ''' closes: the control that had the keys takes them back (posted: Mono enables the controls after this event).
+    ''' </summary>
+    Private Sub TotalenScherm_EnabledChanged(sender As Object, e As EventArgs) Handles Me.EnabledChanged
+        If Enabled And Visible Then BeginInvoke(New MethodInvoker(Sub() If ActiveControl IsNot Nothing Then ActiveControl.Focus() Else Focus()))
+    End Sub
     End Class

@@ -276,4 +276,11 @@ Public Class Help
 
     End Function
 
+    ''' <summary>
+    ''' Under Mono a dialog of the help disables it while it is open and leaves the keyboard with no control when it
+    ''' closes: the control that had the keys takes them back (posted: Mono enables the controls after this event).
+    ''' </summary>
+    Private Sub Help_EnabledChanged(sender As Object, e As EventArgs) Handles Me.EnabledChanged
+        If Enabled And Visible Then BeginInvoke(New MethodInvoker(Sub() If ActiveControl IsNot Nothing Then ActiveControl.Focus() Else Focus()))
+    End Sub
 End Class

@@ -97,6 +97,7 @@ static int text_box_scroll(intptr_t h, int scroll, int lines)
     if (value < lowest) value = lowest;
     args[0] = &value;
     call(forms, "ScrollBar", "set_Value", bar, args, 1, &failed);
+    call(forms, "Control", "Invalidate", box, 0, 0, &failed); /* drawn whole: Mono moves the drawn lines, a half line with them */
     return !failed;
 }
 

@@ -154,13 +154,15 @@ Public Class ScorebordTests
     <Fact>
     Sub HulpZoektEenGetyptWoord()
         ' F1 gives the help's search box the keyboard: a word typed and Enter select that word in the text, and the help
-        ' stays open (a key closes it only at the end of its text).
+        ' stays open (a key closes it only at the end of its text); after "Niets gevonden" the box takes the keys again.
         Dim gevonden As String = Nothing
         MetSpelers({"Anna", "10", "Bert", "10"},
             Sub(lijst)
                 Beantwoord(Sub(scherm)
                                Dim hulp = CType(scherm, Biljart_Scorebord.Help)
-                               EchteToets("a f s t o o t Return")
+                               Beantwoord(Knop("OK"))
+                               EchteToets("x y z q Return")
+                               EchteToets("BackSpace BackSpace BackSpace BackSpace a f s t o o t Return")
                                gevonden = If(hulp.Visible, hulp.TextBox1.SelectedText, "gesloten")
                                Klik(hulp.Sluiten)
                            End Sub)
@@ -271,6 +273,23 @@ Public Class ScorebordTests
         Dim dag = Uitslagen & "Klein-Band/" & Date.Today.ToString("dd-MM-yyyy") & ".txt"
         Assert.True(File.Exists(dag), dag)
         Assert.Contains("Anna" & ChrW(160) & "- Bert", File.ReadAllText(dag))
+    End Sub
+
+    <Fact>
+    Sub EenGetyptMaximumAantalBeurtenTelt()
+        ' A click on the set number opens "Maximum aantal beurten": a number typed in its box (real keys) and Okay set
+        ' the board's innings limit.
+        MetSpelers({"Anna", "50", "Bert", "50"},
+            Sub(lijst)
+                Dim bord = WedstrijdStarten(lijst, 1, 2)
+                Beantwoord(Sub(scherm)
+                               EchteToets("ctrl+a 2")
+                               CType(scherm, MaximumBeurten).Okay.PerformClick()
+                           End Sub)
+                Klik(bord.SetNr)
+                Assert.Equal(2, lijst.BeurtenMaximum)
+                Assert.True(bord.MaximumBrt)
+            End Sub)
     End Sub
 
     <Fact>
