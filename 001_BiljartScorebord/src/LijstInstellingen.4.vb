@@ -8,7 +8,6 @@ Partial Public Class LijstInstellingen
     ''' list settings but still writes the file with the current Speeltype.
     ''' </summary>
     Private Sub CloseSettings()
-        GetypteGetallen(Me)
         ' Cleared first because only cases 1 and 5 set Ring5 to True and case 9 copies Bel5. Every
         ' other list is left with False.
         Spelers.Ring5 = False

@@ -49,7 +49,9 @@ Public Class MaximumBeurten
     End Sub
 
     Private Sub Okay_Click(sender As Object, e As EventArgs) Handles Okay.Click
-        GetypteGetallen(Me)
+        ' Mono's spin box does not count the first change of its text after it wrote that text itself as the user's, so a
+        ' typed number stayed out of Value: under Mono the number it shows is taken in, as Windows does when Value is read.
+        If Type.GetType("Mono.Runtime") IsNot Nothing AndAlso IsNumeric(Beurten.Text) Then Beurten.Value = Math.Min(Math.Max(CDec(Beurten.Text), Beurten.Minimum), Beurten.Maximum)
         Spelers.BeurtenMaximum = CInt(Beurten.Value)
         Spelers.MaximumTSBeurten(Spelers.LijstNummer) = Spelers.BeurtenMaximum
         Scorebord.MaximumBrt = Spelers.BeurtenMaximum > 0
