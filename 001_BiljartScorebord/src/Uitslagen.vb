@@ -55,7 +55,6 @@ Public Class Uitslagen
     Private Declare Function SendMessage Lib "user32" Alias _
            "SendMessageA" (ByVal handle As IntPtr, ByVal wMsg As Integer,
            ByVal wParam As Integer, ByVal lParam As Integer) As Integer
-    Private Declare Function GetScrollPos Lib "user32" (ByVal hWnd As IntPtr, ByVal nBar As Integer) As Integer
 
     ''' <summary>
     ''' Measures on the screen device context, so no control handle is needed. The SizeF comes back
@@ -1092,8 +1091,9 @@ Public Class Uitslagen
 
             'Bekijk de lijn
             Dim Punt As Point = e.Location
-            ' Mono maps the point as if the text were not scrolled; its scroll position is in pixels.
-            If Type.GetType("Mono.Runtime") IsNot Nothing Then Punt.Y += GetScrollPos(TextBox1.Handle, 1)
+            ' Mono maps the point as if the text were not scrolled, and gives the first character's position (a pixel
+            ' below the text's top) with the scroll added, in pixels.
+            If Type.GetType("Mono.Runtime") IsNot Nothing Then Punt.Y += TextBox1.GetPositionFromCharIndex(0).Y - 1
             Dim charIndex As Integer = TextBox1.GetCharIndexFromPosition(Punt)
             ' Counted from the first line's number, which Mono gives as 1 where Windows gives 0.
             Dim line As Integer = TextBox1.GetLineFromCharIndex(charIndex) - TextBox1.GetLineFromCharIndex(0)

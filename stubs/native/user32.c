@@ -3,7 +3,7 @@
  * counter; keybd_event presses of NumLock toggle the state that GetKeyState reports; RegisterWindowMessage gives
  * the same number for the same string; FindWindow finds no window. A text box's vertical scroll position (GetScrollPos)
  * and EM_LINESCROLL (SendMessage 182) act on the Mono control that the handle names, through Mono's embedding API in
- * this same process: its vertical scroll bar, in pixels, a line being the height of its font. */
+ * this same process: its vertical scroll bar, in pixels, and the tops of its lines. */
 #include <stdint.h>
 #include <wchar.h>
 
@@ -73,12 +73,25 @@ static int call_int(const char *space, const char *name, const char *method, Mon
     return *failed ? 0 : *(int *)mono_object_unbox(box);
 }
 
-/* The vertical position of the text box h in pixels; with scroll, first scrolls it that many lines from the line nearest its
- * top (within its scroll range). */
+/* The top of display line `line` of the text box, in pixels: Mono's GetPositionFromCharIndex gives it plus the scroll
+ * position. */
+static int line_top(MonoObject *box, int line, int *failed)
+{
+    void *args[1] = { &line };
+    MonoObject *index = call(forms, "TextBoxBase", "GetFirstCharIndexFromLine", box, args, 1, failed);
+    if (*failed) return 0;
+    args[0] = mono_object_unbox(index);
+    index = call(forms, "TextBoxBase", "GetPositionFromCharIndex", box, args, 1, failed);
+    return *failed ? 0 : ((int *)mono_object_unbox(index))[1];
+}
+
+/* The vertical position of the text box h, as Windows' edit control gives it: the first whole line in view. With scroll,
+ * first scrolls it that many lines from there as that control does: whole lines at the top, no further than the last
+ * line in view, and not a text that fits (Mono disables the bar of such a text and leaves it a range of its own). */
 static int text_box_scroll(intptr_t h, int scroll, int lines)
 {
     void *args[1] = { &h };
-    int failed = 0, value, lowest, highest, step;
+    int failed = 0, value, last, top, step, line;
     MonoObject *box, *bar;
     if (!mono_get_root_domain || !mono_image_loaded(forms)) return 0;
     mono_thread_attach(mono_get_root_domain());
@@ -87,14 +100,19 @@ static int text_box_scroll(intptr_t h, int scroll, int lines)
     bar = call(forms, "TextBoxBase", "get_UIAVScrollBar", box, 0, 0, &failed);
     if (failed || !bar) return 0;
     value = call_int(forms, "ScrollBar", "get_Value", bar, &failed);
-    if (!scroll || failed) return value;
-    step = call_int("System.Drawing", "Font", "get_Height", call(forms, "Control", "get_Font", box, 0, 0, &failed), &failed);
-    lowest = call_int(forms, "ScrollBar", "get_Minimum", bar, &failed);
-    highest = call_int(forms, "ScrollBar", "get_Maximum", bar, &failed) - call_int(forms, "ScrollBar", "get_LargeChange", bar, &failed) + 1;
-    if (failed) return 0;
-    if (step > 0) value = ((value + step / 2) / step + lines) * step; /* from the line nearest the top, whole lines */
-    if (value > highest) value = highest;
-    if (value < lowest) value = lowest;
+    if (failed || !*(char *)mono_object_unbox(call(forms, "Control", "get_Enabled", bar, 0, 0, &failed)) || failed) return 0;
+    /* In pixels: the bar's range is the text's height, its page the box's, so the last line is in view from Maximum -
+     * LargeChange on; the first line stands a margin below the text's top. */
+    last = call_int(forms, "ScrollBar", "get_Maximum", bar, &failed) - call_int(forms, "ScrollBar", "get_LargeChange", bar, &failed);
+    top = line_top(box, 0, &failed);
+    step = line_top(box, 1, &failed) - top;
+    top -= value;
+    if (failed || step <= 0) return 0;
+    /* A line is put one pixel above the box's top: Mono draws from the line at the pixel above, the line before would show. */
+    if (!scroll) return (value - top - 2 + step) / step; /* its top at most that pixel above the box */
+    line = (value - top - 1 + step / 2) / step + lines; /* from the line nearest the top (Mono's wheel moves 15 pixels) */
+    if (line > (last - top + step - 1) / step) line = (last - top + step - 1) / step;
+    value = line > 0 ? top + line * step + 1 : 0;
     args[0] = &value;
     call(forms, "ScrollBar", "set_Value", bar, args, 1, &failed);
     call(forms, "Control", "Invalidate", box, 0, 0, &failed); /* drawn whole: Mono moves the drawn lines, a half line with them */
