@@ -5,7 +5,7 @@ Imports System.IO
 ''' the descriptions on Spelers and Scorebord.
 ''' </summary>
 Public Class AantalTespelenSets
-    Private Declare Sub keybd_event Lib "user32" (ByVal bVk As Byte, ByVal bScan As Byte, ByVal dwFlags As Long, ByVal dwExtraInfo As Long)
+    Private Declare Sub keybd_event Lib "user32" (ByVal bVk As Byte, ByVal bScan As Byte, ByVal dwFlags As Integer, ByVal dwExtraInfo As IntPtr)
     Public Const MOUSEEVENTF_LEFTDOWN = &H2  ' left button down
     Public Const MOUSEEVENTF_LEFTUP = &H4    ' left button up
     Declare Function GetKeyState Lib "user32" (ByVal ByValnVirtKey As Integer) As Short
@@ -170,11 +170,13 @@ Public Class AantalTespelenSets
         Application.DoEvents()
         OnGel = Spelers.OngelijkeBeurten
         Me.Cursor = Spelers.cur
-        ' NV is filled only here and in ValueChanged. When AantalSets is 0 or less, NV stays 0
-        ' until the spinner value changes, and OK then stores 0.
+        ' NV is filled only here and in ValueChanged. When AantalSets is 0 or less, NV takes
+        ' the value the spinner shows.
         If Spelers.AantalSets > 0 Then
             NV = Spelers.AantalSets
             NumericUpDown1.Value = NV
+        Else
+            NV = NumericUpDown1.Value
         End If
         With Me
             ' All sizes scale with Verhh from a layout 1170 wide. At Verhh 1, the frame Label1
@@ -277,8 +279,8 @@ Public Class AantalTespelenSets
         ' on with the key held. A simulated press and release turns it off. KeyPreview is on, so
         ' this runs for keys typed in any control.
         If GetKeyState(VK_NUMLOCK) = 1 Or GetKeyState(VK_NUMLOCK) = -127 Then
-            keybd_event(VK_NUMLOCK, 0, 0, 0)
-            keybd_event(VK_NUMLOCK, 0, KEYEVENTF_KEYUP, 0)
+            keybd_event(VK_NUMLOCK, 0, 0, IntPtr.Zero)
+            keybd_event(VK_NUMLOCK, 0, KEYEVENTF_KEYUP, IntPtr.Zero)
         End If
     End Sub
 
