@@ -34,6 +34,7 @@ Public Class Afdrukkentotalen
 
         oSearcher = New ManagementObjectSearcher("SELECT * FROM Win32_Printer")
         oCollection = oSearcher.Get()
+        Try
 
         For Each oItem In oCollection
             ' Both sides are lower-cased, so the name match ignores case.
@@ -45,6 +46,10 @@ Public Class Afdrukkentotalen
                 End If
             End If
         Next
+        Finally
+            oCollection.Dispose()
+            oSearcher.Dispose()
+        End Try
 
         ' A Boolean function returning Nothing yields False, so a printer name not reported by
         ' Win32_Printer counts as offline.
@@ -54,12 +59,14 @@ Public Class Afdrukkentotalen
     End Function
     Private Sub Annuleren_Click(sender As Object, e As EventArgs) Handles Annuleren.Click
         Try
-            Dim localServer As New LocalPrintServer(PrintSystemDesiredAccess.AdministrateServer)
-            Dim localQueue As New PrintQueue(localServer, localServer.DefaultPrintQueue.FullName, PrintSystemDesiredAccess.AdministratePrinter)
+            Using localServer As New LocalPrintServer(PrintSystemDesiredAccess.AdministrateServer)
+            Using localQueue As New PrintQueue(localServer, localServer.DefaultPrintQueue.FullName, PrintSystemDesiredAccess.AdministratePrinter)
             ' Purge clears the whole default queue. Errors are ignored so the dialog still closes.
             If (localQueue.NumberOfJobs > 0) Then
                 localQueue.Purge()
             End If
+            End Using
+            End Using
         Catch
         End Try
         Me.Close()
@@ -161,8 +168,10 @@ Public Class Afdrukkentotalen
             Try
                 ' Building the queue with AdministratePrinter access throws when there is no
                 ' default queue or no right to it. That counts as "printer not found".
-                Dim localServer As New LocalPrintServer(PrintSystemDesiredAccess.AdministrateServer)
-                Dim localQueue As New PrintQueue(localServer, localServer.DefaultPrintQueue.FullName, PrintSystemDesiredAccess.AdministratePrinter)
+                Using localServer As New LocalPrintServer(PrintSystemDesiredAccess.AdministrateServer)
+                    Using localQueue As New PrintQueue(localServer, localServer.DefaultPrintQueue.FullName, PrintSystemDesiredAccess.AdministratePrinter)
+                    End Using
+                End Using
                 PrinterFound = True
             Catch
                 PrinterFound = False
@@ -177,7 +186,7 @@ Public Class Afdrukkentotalen
                 System.Threading.Thread.Sleep(4000)
                 Application.DoEvents()
                 Afdrukknop.BackColor = bColor
-                Afdrukknop.Text = "Wedstrijdblad afdrukken"
+                Afdrukknop.Text = "Totalen afdrukken"
                 StartPrint = False
                 Exit Sub
             End If
@@ -189,7 +198,7 @@ Public Class Afdrukkentotalen
             PageNumber = 1
             NextLines = ""
             ' NrLines is Length - 1 and the loop stops at NrLines - 1, so the last element of
-            ' AfdrukTekst is never added to a page.
+            ' AfdrukTekst, which TotalenScherm leaves empty, is not added to a page.
             For teller = 0 To NrLines - 1
                 NextLines = TotalenScherm.AfdrukTekst(teller)
                 ' A page break falls after every 8th entry containing a blank line (CrLf CrLf).
@@ -201,8 +210,8 @@ Public Class Afdrukkentotalen
 
                 AfdrukBladen(PageNumber) += NextLines
 
-                ' With an exact multiple of 8 entries, PageNumber ends one past the last filled
-                ' page, and that page holds Nothing.
+                ' With an exact multiple of 8 entries, the last page opened here stays empty and
+                ' is dropped after the loop.
                 If NrLinesUntil0 = 8 Then
                     NrLinesUntil0 = 0
                     ' PageNumber is a Byte, so a 256th page throws OverflowException.
@@ -210,6 +219,7 @@ Public Class Afdrukkentotalen
                     ReDim Preserve AfdrukBladen(PageNumber)
                 End If
             Next
+            If PageNumber > 1 AndAlso String.IsNullOrEmpty(AfdrukBladen(PageNumber)) Then PageNumber -= 1
 
             If KnipperTimer.Enabled Then
                 KnipperTimer.Stop()
@@ -225,8 +235,10 @@ Public Class Afdrukkentotalen
 
             End If
             Try
-                Dim localServer As New LocalPrintServer(PrintSystemDesiredAccess.AdministrateServer)
-                Dim localQueue As New PrintQueue(localServer, localServer.DefaultPrintQueue.FullName, PrintSystemDesiredAccess.AdministratePrinter)
+                Using localServer As New LocalPrintServer(PrintSystemDesiredAccess.AdministrateServer)
+                    Using localQueue As New PrintQueue(localServer, localServer.DefaultPrintQueue.FullName, PrintSystemDesiredAccess.AdministratePrinter)
+                    End Using
+                End Using
 
             Catch
                 Afdrukknop.BackColor = Color.Yellow
@@ -381,8 +393,8 @@ Public Class Afdrukkentotalen
     End Sub
 
     Private Sub PrintTimer_Tick(sender As Object, e As EventArgs) Handles PrintTimer.Tick
-        Dim localServer As New LocalPrintServer(PrintSystemDesiredAccess.AdministrateServer)
-        Dim localQueue As New PrintQueue(localServer, localServer.DefaultPrintQueue.FullName, PrintSystemDesiredAccess.AdministratePrinter)
+        Using localServer As New LocalPrintServer(PrintSystemDesiredAccess.AdministrateServer)
+        Using localQueue As New PrintQueue(localServer, localServer.DefaultPrintQueue.FullName, PrintSystemDesiredAccess.AdministratePrinter)
 
         T1Tick += 1
 
@@ -432,6 +444,8 @@ Public Class Afdrukkentotalen
                 EindeTimer.Start()
             End If
         End If
+        End Using
+        End Using
     End Sub
 
     Private Sub Printer_Click(sender As Object, e As EventArgs)
