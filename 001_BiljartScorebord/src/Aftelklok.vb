@@ -85,7 +85,7 @@ Public Class Aftelklok
 
         End If
 
-        ' Every accepted key flips Run, so one press starts the clock and the next stops it and
+        ' While stopped, a start key starts the clock; while running, any accepted key stops it and
         ' resets it to a white 5:00.
         Run = Not Run
 
@@ -97,6 +97,8 @@ Public Class Aftelklok
                 Klok.ForeColor = Color.Yellow
                 Klok.Text = "5:00"
                 KlokTimer.Start()
+            Else
+                Run = False
             End If
 
         Else

@@ -354,9 +354,11 @@ Public Class ScorebordTests
         MetSpelers({"Anna", "30", "Bert", "20"},
             Sub(lijst)
                 Dim bord = WedstrijdStarten(lijst, 1, 2)
-                ' K at 0-0: the 5-minute countdown; B starts it, a click on the clock closes it (read after 2.5 s).
+                ' K at 0-0: the 5-minute countdown; * (the beep) leaves it stopped, B starts it, a click on the clock
+                ' closes it (read after 2.5 s).
                 Beantwoord(Sub(scherm)
                                Dim klok = CType(scherm, Aftelklok)
+                               Toets(klok, Keys.Multiply)
                                Toets(klok, Keys.B)
                                Dim later As New Timer With {.Interval = 2500}
                                AddHandler later.Tick, Sub()
