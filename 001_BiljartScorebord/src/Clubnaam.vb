@@ -9,11 +9,11 @@ Public Class Clubnaam
                 '  Add some text to the file.
                 writer.Write(TextBox1.Text)
             End Using
-            ' Club is only updated when the write succeeds, but a failed save still closes with
-            ' OK.
+            ' Club is only updated when the write succeeds; a failed save is reported, and the
+            ' dialog still closes with OK.
             Spelers.Club = TextBox1.Text
         Catch ex As Exception
-
+            MessageBox.Show("Clubnaam kon niet worden opgeslagen: " & ex.Message)
         End Try
         Me.DialogResult = DialogResult.OK
         Me.Close()
