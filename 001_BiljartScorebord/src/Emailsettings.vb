@@ -17,7 +17,7 @@ Imports System.Management
 
 Public Class Emailsettings
     Public Declare Function GetKeyState Lib "user32" (ByVal ByValnVirtKey As Int32) As Int16
-    Private Declare Sub keybd_event Lib "user32" (ByVal bVk As Byte, ByVal bScan As Byte, ByVal dwFlags As Long, ByVal dwExtraInfo As Long)
+    Private Declare Sub keybd_event Lib "user32" (ByVal bVk As Byte, ByVal bScan As Byte, ByVal dwFlags As Integer, ByVal dwExtraInfo As IntPtr)
     Public Const VK_NUMLOCK = &H90
     Const KEYEVENTF_KEYUP = &H2
     Dim OpenPW As Boolean = False
@@ -84,8 +84,10 @@ Public Class Emailsettings
     Friend Function GetSerialNumber() As String
         Dim str01 As String = "0101010101"
         Dim S_number As New Management.ManagementObjectSearcher("select * from Win32_Processor")
+        Dim S_results As Management.ManagementObjectCollection = Nothing
         Try
-            For Each obj As Management.ManagementObject In S_number.Get
+            S_results = S_number.Get
+            For Each obj As Management.ManagementObject In S_results
                 For Each prop As Management.PropertyData In obj.Properties
                     If Not prop.Value Is Nothing Then
                         If prop.Value.ToString <> "" Then
@@ -98,12 +100,15 @@ Public Class Emailsettings
             Next
         Catch
             Return Nothing
+        Finally
+            If S_results IsNot Nothing Then S_results.Dispose()
+            S_number.Dispose()
         End Try
         Dnr = Pnr & Chr(245) & Chr(146) & Chr(158) & str01 & Chr(157) & Chr(157)
     End Function
 
     Function EmailAddressCheck(ByVal emailAddress As String) As Boolean
-        Dim pattern As String = "^[a-zA-Z][\w\.-]*[a-zA-Z0-9]@[a-zA-Z0-9][\w\.-]*[a-zA-Z0-9]\.[a-zA-Z][a-zA-Z\.]*[a-zA-Z]$"
+        Dim pattern As String = "^[a-zA-Z0-9][\w\.+-]*[a-zA-Z0-9]@[a-zA-Z0-9][\w\.-]*[a-zA-Z0-9]\.[a-zA-Z][a-zA-Z\.]*[a-zA-Z]$"
         If Regex.Match(emailAddress, pattern).Success Then
             EmailAddressCheck = True
         Else
@@ -203,27 +208,33 @@ Public Class Emailsettings
         ' Initiate the search using the query
         Dim objBaseBoardInfo As Management.ManagementObject
         Dim searcher As Management.ManagementObjectSearcher = New Management.ManagementObjectSearcher(wmiQuery)
+        Dim results As Management.ManagementObjectCollection = Nothing
 
         ' Get the data from the query and pass to a generic object collection 
         Try
-            For Each objBaseBoardInfo In searcher.Get
+            results = searcher.Get
+            For Each objBaseBoardInfo In results
                 Pnr = objBaseBoardInfo.GetPropertyValue("SerialNumber").ToString
             Next
         Catch
             Pnr = "1212121212"
+        Finally
+            If results IsNot Nothing Then results.Dispose()
+            searcher.Dispose()
         End Try
         GetSerialNumber()
     End Sub
 
     Private Sub Emailadressen_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         If GetKeyState(VK_NUMLOCK) = 0 Or GetKeyState(VK_NUMLOCK) = -128 Then
-            keybd_event(VK_NUMLOCK, 0, 0, 0)
-            keybd_event(VK_NUMLOCK, 0, KEYEVENTF_KEYUP, 0)
+            keybd_event(VK_NUMLOCK, 0, 0, IntPtr.Zero)
+            keybd_event(VK_NUMLOCK, 0, KEYEVENTF_KEYUP, IntPtr.Zero)
         End If
         Me.Cursor = Spelers.cur
 
         Dim wmiQuery As String = "SELECT * FROM Win32_BaseBoard"
         Dim searcher As New Management.ManagementObjectSearcher(wmiQuery)
+        searcher.Dispose()
 
         GetPNR()
 
@@ -300,9 +311,6 @@ Public Class Emailsettings
         WWvis.TextAlign = ContentAlignment.MiddleLeft
         StandaardButton.Width = ((SMTP.Right + StandaardButton.Left + 4) / 3) - 20 * verhh
 
-        With SSL
-            .Width *= verhh
-        End With
         With TestSMTP
             .Height = StandaardButton.Height
             .Width = StandaardButton.Width
@@ -546,6 +554,7 @@ Public Class Emailsettings
     Private Sub TestEmail_Click_1(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles TestEmail.Click
         TestEmail.BackColor = Color.Yellow
         Dim SmtpMail As New Net.Mail.SmtpClient()
+        Dim objMailMessage As MailMessage = Nothing
         Dim Verstuurd As Boolean = True
         Try
             TestEmail.Text = "Even geduld..."
@@ -578,7 +587,7 @@ Public Class Emailsettings
             End If
             SmtpMail.Host = SMTP.Text
             SmtpMail.Timeout = 15000
-            Dim objMailMessage As New MailMessage()
+            objMailMessage = New MailMessage()
             objMailMessage.From = New MailAddress(Afzender.Text)
             objMailMessage.To.Add(Afzender.Text)
             objMailMessage.Subject = "Testmail van het Biljart Scorebord"
@@ -592,6 +601,9 @@ Public Class Emailsettings
             TestEmail.Text = "Versturen niet geslaagd"
             TestEmail.BackColor = Color.Orange
             CheckPW = False
+        Finally
+            If objMailMessage IsNot Nothing Then objMailMessage.Dispose()
+            SmtpMail.Dispose()
         End Try
     End Sub
 
@@ -865,9 +877,8 @@ Public Class Emailsettings
                     SSL.CheckState = CheckState.Checked
             End Select
             PoortORG = Poort.Text
-            SSL.Checked = True
-            WWoord.Enabled = True
-            WWvis.Visible = True
+            WWoord.Enabled = SSL.Checked
+            WWvis.Visible = SSL.Checked
         Catch
         End Try
         If StandaardOK = False Then
