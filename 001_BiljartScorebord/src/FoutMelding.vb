@@ -15,7 +15,7 @@ Public Class FoutMelding
             .Height *= Spelers.Verhh
             .Left = Width / 2 - Okay.Width / 2
             .Top = Label1.Bottom + 35 * Spelers.Verhh
-            .Font = New Font(Label1.Font.Name, Label1.Font.Size * Spelers.Verhh)
+            .Font = New Font(Label1.Font.Name, Label1.Font.Size)
         End With
         ' The height comes from the button's bottom edge, so it must stay after the button is
         ' sized and placed.
