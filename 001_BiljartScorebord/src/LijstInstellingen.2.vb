@@ -876,6 +876,7 @@ Partial Public Class LijstInstellingen
                 ElseIf Not Spelers.BellOn Then
                     BelBij5.Text = "Bel staat uit"
                     BelBij5.BackColor = Color.LightGray
+                    Spelers.SetTSPBRT = True : AndereTSP.BackColor = Color.Yellow
                 Else
                     If AndereNum.Value > 0 Then
                         BelBij5.Text = "Bel uitgeschakeld"
