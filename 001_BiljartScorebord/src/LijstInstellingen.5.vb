@@ -256,6 +256,7 @@ Partial Public Class LijstInstellingen
             Spelers.SetTSPBRT = True
             KLBandTSP.BackColor = Color.Yellow
         End If
+        ShotL2.BackColor = Color.Yellow
         Sel = 2
         KnipperTimer.Start()
     End Sub
@@ -291,7 +292,7 @@ Partial Public Class LijstInstellingen
             setMax(2) = True
             Spelers.SetTSPBRT = False
             ShotL2.BackColor = Color.Yellow
-            KLBand.BackColor = Color.Yellow
+            KLBandTSP.BackColor = Color.LightCyan
             KLMaxBand.BackColor = Color.Yellow
             KLNumBand.Select()
         End If
