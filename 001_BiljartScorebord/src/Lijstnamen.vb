@@ -301,7 +301,7 @@ Public Class Lijstnamen
             Case Keys.Enter
                 ' With no selection, SelectedItem is Nothing, which compares equal to "", so Enter
                 ' does nothing.
-                If ListBox1.SelectedItem <> "" Then
+                If ListBox1.SelectedItem <> "" AndAlso Not TextBox1.Focused Then
                     If OK_Button.BackColor = Color.Aqua Then
                         OK_Button.PerformClick()
                     Else
