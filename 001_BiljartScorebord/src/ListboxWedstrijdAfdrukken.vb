@@ -21,7 +21,7 @@ Public Class ListboxWedstrijdAfdrukken
         Me.Width = 1350 * Spelers.Verhh
         Me.Cursor = Spelers.cur
         With Sluiten
-            .Top = 10 * Spelers.Verhh
+            .Top = 10
             .Left = 10 * Spelers.Verhh
             .Width = 250 * Spelers.Verhh
             .Height = 50 * Spelers.Verhv
@@ -80,9 +80,9 @@ Public Class ListboxWedstrijdAfdrukken
         If Directory.Exists(Filedir) Then
             Try
                 For Each Mapnaam As String In Directory.GetFiles(Filedir, "*.dat")
-                    ' EndsWith is case-sensitive, so a name ending in ".DAT" keeps its extension
+                    ' The comparison ignores case, so a name ending in ".DAT" also loses its extension
                     ' in the list.
-                    If Mapnaam.EndsWith(".dat") Then Mapnaam = System.IO.Path.GetFileNameWithoutExtension(Mapnaam)
+                    If Mapnaam.EndsWith(".dat", StringComparison.OrdinalIgnoreCase) Then Mapnaam = System.IO.Path.GetFileNameWithoutExtension(Mapnaam)
                     Dim fsize As Decimal = 0
                     ' Shrinks the font by 0.1 point until this name fits the list width. The font
                     ' only ever shrinks, so the longest name sets the size for the whole list.
@@ -114,9 +114,9 @@ Public Class ListboxWedstrijdAfdrukken
     End Sub
     Sub DochangeComBoBox()
         ListBox1.Items.Clear()
-        ' Starts again from the default font, so the shrinking below is not carried over from the
+        ' Starts again from the list font saved at load, so the shrinking below is not carried over from the
         ' previous folder.
-        ListBox1.Font = System.Windows.Forms.Control.DefaultFont
+        ListBox1.Font = DefaultAfdrukFont
         Dim subMap As String = ComboBox1.Text
         ' Must build the same path as Load: LijstNummer 10 or 11 reads from the Sets folder, other
         ' values from the game-type folder.
@@ -124,7 +124,7 @@ Public Class ListboxWedstrijdAfdrukken
         If Directory.Exists(Filedir) Then
             Try
                 For Each Mapnaam As String In Directory.GetFiles(Filedir, "*.dat")
-                    If Mapnaam.EndsWith(".dat") Then Mapnaam = System.IO.Path.GetFileNameWithoutExtension(Mapnaam)
+                    If Mapnaam.EndsWith(".dat", StringComparison.OrdinalIgnoreCase) Then Mapnaam = System.IO.Path.GetFileNameWithoutExtension(Mapnaam)
                     Dim fsize As Decimal = 0
                     Do While MeasureString(Mapnaam, ListBox1.Font).width > ListBox1.Width
                         fsize = ListBox1.Font.Size - 0.1
@@ -186,6 +186,7 @@ Public Class ListboxWedstrijdAfdrukken
         If e.KeyCode = System.Windows.Forms.Keys.Return And ListBox1.SelectedItem <> "" Then
             With VraagAfdrukken
                 .Label1.Text = ListBox1.SelectedItem
+                .OpenWedstrijblad = Filedir & ListBox1.SelectedItem & ".dat"
                 .ShowDialog()
                 If .DialogResult = DialogResult.OK Then
                     VraagAfdrukken.Dispose()
