@@ -215,7 +215,7 @@ Partial Public Class Scorebord
             Spelers.MatchClosedBeforeEnd = False
             KeepMatchMouseVisible = True
             currentKeys.Clear()
-            SetCursorPos(Screen.PrimaryScreen.Bounds.Height / 2, Screen.PrimaryScreen.Bounds.Width / 2)
+            SetCursorPos(Screen.PrimaryScreen.Bounds.Width / 2, Screen.PrimaryScreen.Bounds.Height / 2)
             Application.DoEvents()
             Spelers.resetLijst()
             Spelers.WedstrijdGespeeld = True
@@ -524,7 +524,7 @@ Partial Public Class Scorebord
                             Alltext = Alltext.Remove(0, WedstBegin - 1)
                         End If
                         Alltext = vbTab & Alltext
-                        Alltext = Alltext.TrimEnd(vbCrLf)
+                        Alltext = Alltext.TrimEnd(vbCrLf.ToCharArray())
                         Application.DoEvents()
                         Spelers.SetAttribNormal(Uitslagmap & Datum)
                         Application.DoEvents()
