@@ -228,7 +228,7 @@ Partial Public Class Scorebord
             .Height = 90 * sVerhh
             .Left = -6 * sVerhh
             .Top = HSA.Top - PTS1.Height
-            .Font = New Font(PTS1.Name, PTS1.Height * 0.7)
+            .Font = New Font(PTS1.Font.Name, PTS1.Height * 0.7)
             If Not InPutFromList Then
                 .Text = ""
             End If
