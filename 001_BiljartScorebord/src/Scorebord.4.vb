@@ -100,7 +100,7 @@ Partial Public Class Scorebord
                     VraagAfsluitenMuisOn = False
                     Return
                 Else
-                    SetCursorPos(CInt(Screen.PrimaryScreen.Bounds.Height / 2), CInt(Screen.PrimaryScreen.Bounds.Width / 2))
+                    SetCursorPos(CInt(Screen.PrimaryScreen.Bounds.Width / 2), CInt(Screen.PrimaryScreen.Bounds.Height / 2))
                     Application.DoEvents()
                     VraagAfsluiten.Dispose()
                     VraagAfsluiten.Close()
@@ -131,7 +131,7 @@ Partial Public Class Scorebord
 
             Application.DoEvents()
             currentKeys.Clear()
-            SetCursorPos(CInt(Screen.PrimaryScreen.Bounds.Height / 2), CInt(Screen.PrimaryScreen.Bounds.Width / 2))
+            SetCursorPos(CInt(Screen.PrimaryScreen.Bounds.Width / 2), CInt(Screen.PrimaryScreen.Bounds.Height / 2))
             Application.DoEvents()
             VraagAfsluiten.Dispose()
             VraagAfsluiten.Close()
