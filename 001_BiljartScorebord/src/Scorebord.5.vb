@@ -817,7 +817,7 @@ Partial Public Class Scorebord
                                     End If
                                 End Using
                                 Application.DoEvents()
-                                SetCursorPos(Screen.PrimaryScreen.Bounds.Height / 2, Screen.PrimaryScreen.Bounds.Width / 2)
+                                SetCursorPos(Screen.PrimaryScreen.Bounds.Width / 2, Screen.PrimaryScreen.Bounds.Height / 2)
                                 While Spelers.MouseStatus > -1
                                     Spelers.MouseStatus = Spelers.ShowCursor(0)
                                 End While
