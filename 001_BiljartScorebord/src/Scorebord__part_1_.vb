@@ -123,15 +123,15 @@ Partial Public Class Scorebord
     Public Declare Function GetKeyState Lib "user32" (ByVal ByValnVirtKey As Integer) As Short
 
     ' Send a key
-    Private Declare Sub keybd_event Lib "user32" (ByVal bVk As Byte, ByVal bScan As Byte, ByVal dwFlags As Long, ByVal dwExtraInfo As Long)
-    Private Declare Function SetWindowPos Lib "user32" (ByVal hwnd As Long, ByVal hWndInsertAfter As Long, ByVal x As Long, ByVal y As Long, ByVal cx As Long, ByVal cy As Long, ByVal wFlags As Long) As Long
+    Private Declare Sub keybd_event Lib "user32" (ByVal bVk As Byte, ByVal bScan As Byte, ByVal dwFlags As Integer, ByVal dwExtraInfo As IntPtr)
+    Private Declare Function SetWindowPos Lib "user32" (ByVal hwnd As IntPtr, ByVal hWndInsertAfter As IntPtr, ByVal x As Integer, ByVal y As Integer, ByVal cx As Integer, ByVal cy As Integer, ByVal wFlags As UInteger) As Integer
     ''' <summary>
     ''' These flags keep the current size and position, so SetWindowPos changes only the Z order.
     ''' </summary>
     Private Shared ReadOnly SWP_NOSIZE As UInteger = Convert.ToUInt32(1)
     Private Shared ReadOnly SWP_NOMOVE As UInteger = Convert.ToUInt32(2)
     Public Declare Function LockWindowUpdate Lib "user32" (ByVal hWnd As IntPtr) As Boolean
-    Public Declare Function GetForegroundWindow Lib "user32" () As Long
+    Public Declare Function GetForegroundWindow Lib "user32" () As IntPtr
     ' Declare a wrapper for the mouse_event function.
     Public Declare Sub mouse_event Lib "user32" (ByVal dwFlags As Integer, ByVal dx As Integer, ByVal dy As Integer, ByVal cButtons As Integer, ByVal dwExtraInfo As Integer)
 
@@ -143,29 +143,33 @@ Partial Public Class Scorebord
     End Sub
 
     Private Function Getmute() As Boolean
-        Dim enumerator As New MMDeviceEnumerator()
-        ' The default output device is looked up on every call, so a switch to another speaker or
-        ' headset is picked up.
-        Dim device = enumerator.GetDefaultAudioEndpoint(DataFlow.Render, Role.Multimedia)
-        If device.AudioEndpointVolume.Mute = True Then
-            Getmute = True
-        Else
-            Getmute = False
-        End If
+        Using enumerator As New MMDeviceEnumerator()
+            ' The default output device is looked up on every call, so a switch to another speaker or
+            ' headset is picked up.
+            Using device = enumerator.GetDefaultAudioEndpoint(DataFlow.Render, Role.Multimedia)
+                If device.AudioEndpointVolume.Mute = True Then
+                    Getmute = True
+                Else
+                    Getmute = False
+                End If
+            End Using
+        End Using
     End Function
 
     Friend Function GetVol() As Integer
         GetVol = 0
-        Dim enumerator As New MMDeviceEnumerator()
-        Dim device = enumerator.GetDefaultAudioEndpoint(DataFlow.Render, Role.Multimedia)
-        Dim Volume As Integer = 0
-        ' The scalar runs from 0.0 to 1.0, so this gives 0 to 100. Assigning it to an Integer
-        ' rounds it, so 0.5 becomes 50.
-        Volume = device.AudioEndpointVolume.MasterVolumeLevelScalar * 100
-        If Volume < GetVol Then
-            Volume = GetVol / 100
-        End If
-        Return Volume
+        Using enumerator As New MMDeviceEnumerator()
+            Using device = enumerator.GetDefaultAudioEndpoint(DataFlow.Render, Role.Multimedia)
+                Dim Volume As Integer = 0
+                ' The scalar runs from 0.0 to 1.0, so this gives 0 to 100. Assigning it to an Integer
+                ' rounds it, so 0.5 becomes 50.
+                Volume = device.AudioEndpointVolume.MasterVolumeLevelScalar * 100
+                If Volume < GetVol Then
+                    Volume = GetVol / 100
+                End If
+                Return Volume
+            End Using
+        End Using
     End Function
 
     Protected Overrides Sub WndProc(ByRef m As Message)
@@ -181,11 +185,14 @@ Partial Public Class Scorebord
 
     Friend Sub SetVol()
 
-        Dim enumerator As New MMDeviceEnumerator()
-        Dim device = enumerator.GetDefaultAudioEndpoint(DataFlow.Render, Role.Multimedia)
+        Using enumerator As New MMDeviceEnumerator()
+            Using device = enumerator.GetDefaultAudioEndpoint(DataFlow.Render, Role.Multimedia)
 
-        ' A stored volume of 0 to 100 maps back onto the 0.0 to 1.0 scalar, so 35 becomes 0.35.
-        device.AudioEndpointVolume.MasterVolumeLevelScalar = Spelers.ScorebordSoundVolume / 100
+                ' A stored volume of 0 to 100 maps back onto the 0.0 to 1.0 scalar, so 35 becomes 0.35.
+                device.AudioEndpointVolume.MasterVolumeLevelScalar = Spelers.ScorebordSoundVolume / 100
+
+            End Using
+        End Using
 
     End Sub
 
