@@ -55,18 +55,20 @@ Public Class SetDefaultPrinter
 
         Try
             ' toegang tot de rechten om printer 
-            Dim PS As LocalPrintServer = New LocalPrintServer(PrintSystemDesiredAccess.AdministrateServer)
+            Using PS As LocalPrintServer = New LocalPrintServer(PrintSystemDesiredAccess.AdministrateServer)
 
             ' This runs after the default is changed, so it purges the queue of the printer just
             ' chosen. Any exception here, such as denied access, is ignored and the dialog still
             ' closes.
-            Dim PQ As PrintQueue = New PrintQueue(PS, PS.DefaultPrintQueue.FullName, PrintSystemDesiredAccess.AdministratePrinter)
+            Using PQ As PrintQueue = New PrintQueue(PS, PS.DefaultPrintQueue.FullName, PrintSystemDesiredAccess.AdministratePrinter)
 
             If PQ.NumberOfJobs() > 0 Then
 
                 PQ.Purge()
 
             End If
+            End Using
+            End Using
         Catch
         End Try
 
@@ -124,9 +126,8 @@ Public Class SetDefaultPrinter
     End Sub
 
     Private Sub Label1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Label1.Click
-        ' This skips empty slots. It also makes any printer with a name of five characters or
-        ' fewer impossible to select.
-        If Label1.Text.Length > 5 Then
+        ' This skips empty slots.
+        If Label1.Text.Length > 0 Then
             ' Yellow and SetP(n) always change together, so SetP(n) is False here and the toggle
             ' sets it True. Tapping the yellow label again does nothing, so a tap can only switch
             ' the choice to another printer, never clear it.
@@ -150,7 +151,7 @@ Public Class SetDefaultPrinter
 
     Private Sub Label2_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Label2.Click
         If Label2.BackColor <> Color.Yellow Then
-            If Label2.Text.Length > 5 Then
+            If Label2.Text.Length > 0 Then
 
                 SetBaseColor()
                 SetP(2) = Not SetP(2)
@@ -170,7 +171,7 @@ Public Class SetDefaultPrinter
 
     Private Sub Label3_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Label3.Click
         If Label3.BackColor <> Color.Yellow Then
-            If Label3.Text.Length > 5 Then
+            If Label3.Text.Length > 0 Then
                 SetBaseColor()
                 SetP(3) = Not SetP(3)
                 If SetP(3) = True Then
@@ -189,7 +190,7 @@ Public Class SetDefaultPrinter
 
     Private Sub Label4_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Label4.Click
         If Label4.BackColor <> Color.Yellow Then
-            If Label4.Text.Length > 5 Then
+            If Label4.Text.Length > 0 Then
                 SetBaseColor()
                 SetP(4) = Not SetP(4)
                 If SetP(4) = True Then
@@ -208,7 +209,7 @@ Public Class SetDefaultPrinter
 
     Private Sub Label5_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Label5.Click
         If Label5.BackColor <> Color.Yellow Then
-            If Label5.Text.Length > 5 Then
+            If Label5.Text.Length > 0 Then
                 SetBaseColor()
                 SetP(5) = Not SetP(5)
                 If SetP(5) = True Then
@@ -227,7 +228,7 @@ Public Class SetDefaultPrinter
 
     Private Sub Label6_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Label6.Click
         If Label6.BackColor <> Color.Yellow Then
-            If Label6.Text.Length > 5 Then
+            If Label6.Text.Length > 0 Then
                 SetBaseColor()
                 SetP(6) = Not SetP(6)
                 If SetP(6) = True Then
