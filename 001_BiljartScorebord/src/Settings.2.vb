@@ -487,8 +487,8 @@ Partial Public Class Settings
             If IO.File.Exists(Spelers.TempMap & "BiljartScorebord-Backup.zip") = True Then
                 IO.File.Delete(Spelers.TempMap & "BiljartScorebord-Backup.zip")
             End If
-            If IO.File.Exists(Spelers.TempBackupMap & "BiljartScorebord-Backup.zip") = True Then
-                IO.File.Delete(Spelers.TempBackupMap & "BiljartScorebord-Backup.zip")
+            If IO.File.Exists(Spelers.TempBackupMap & "\BiljartScorebord-Backup.zip") = True Then
+                IO.File.Delete(Spelers.TempBackupMap & "\BiljartScorebord-Backup.zip")
             End If
             Application.DoEvents()
             ' The form is closed (the caller disposes it) and HerstartTimer is started so the program
