@@ -58,7 +58,7 @@ Partial Public Class Settings
                 End If
             End If
             ' a device attached
-            If m.WParam.ToInt32 = DBT_DEVICEARRIVAL Then
+            If m.Msg = WM_DEVICECHANGE AndAlso m.WParam.ToInt32 = DBT_DEVICEARRIVAL Then
                 Dim curDrive As String = ""
                 Dim str As DEV_BROADCAST_HDR
                 str = CType(Marshal.PtrToStructure(m.LParam, str.GetType()), DEV_BROADCAST_HDR)
@@ -79,6 +79,7 @@ Partial Public Class Settings
             Dim Vaste As Byte = 0
 
             Dim FreeSp As Int64 = 0
+            Dim LaatsteSp As Int64 = 0
             Dim ZoekDrive As String = ""
             ' Both arrays are filled from index 1 because the counter is raised before each store,
             ' so index 0 stays Nothing. More than 30 entries raises an exception, and the catch
@@ -104,25 +105,32 @@ Partial Public Class Settings
                 ' InStr returns 0 when the text is absent. And-ing it with the caption test is
                 ' nonzero only when both hold.
                 If InStr(objItem.MediaType.ToString(), "External hard disk media") And objItem.Caption <> "" Then
-                    VasteDisk = True
-                    HD = HD + 1
-                    Vaste = HD
-                    ' This takes the last fixed logical disk collected, not a disk matched to this
-                    ' physical drive.
-                    DriveL(HD) = DriveBaseL(Base) & "\"
-                    ZoekDrive = DriveBaseL(Base) & "\"
+                    Dim ExtDrive As String = ""
+                    For Each Part In GetObject("Winmgmts:").ExecQuery("ASSOCIATORS OF {Win32_DiskDrive.DeviceID='" & objItem.DeviceID.ToString().Replace("\", "\\") & "'} WHERE AssocClass = Win32_DiskDriveToDiskPartition")
+                        For Each LogDisk In GetObject("Winmgmts:").ExecQuery("ASSOCIATORS OF {Win32_DiskPartition.DeviceID='" & Part.DeviceID.ToString() & "'} WHERE AssocClass = Win32_LogicalDiskToPartition")
+                            If ExtDrive = "" Then ExtDrive = LogDisk.Caption.ToString() & "\"
+                        Next
+                    Next
+                    If ExtDrive <> "" Then
+                        VasteDisk = True
+                        HD = HD + 1
+                        Vaste = HD
+                        ' This takes the first logical disk on a partition of this physical drive.
+                        DriveL(HD) = ExtDrive
+                        ZoekDrive = ExtDrive
+                    End If
                 End If
             Next
             For Each driveap As System.IO.DriveInfo In My.Computer.FileSystem.Drives
                 If driveap.IsReady Then
                     ' Free space is counted in units of 1,000,000 bytes, so 2,500,000,000 bytes
-                    ' gives 2500. Each ready removable drive overwrites FreeSp, so the last one
-                    ' listed wins.
+                    ' gives 2500. FreeSp holds the space of the drive looked for; the space of the
+                    ' last removable drive listed is kept in LaatsteSp.
                     If driveap.Name = ZoekDrive Then FreeSp = CLng(driveap.AvailableFreeSpace / 1000000)
                     If driveap.DriveType = DriveType.Removable Then
                         HD += 1
                         DriveL(HD) = driveap.Name
-                        FreeSp = CLng(driveap.AvailableFreeSpace / 1000000)
+                        LaatsteSp = CLng(driveap.AvailableFreeSpace / 1000000)
                     End If
                     If ZoekDrive = "" And driveap.DriveType = DriveType.Removable Then
                         ZoekDrive = driveap.Name
@@ -132,7 +140,12 @@ Partial Public Class Settings
             Next
             ' With no drives found, HD is 0 and DriveL(0) is Nothing. VB treats Nothing as equal
             ' to "", so the checks below see no drive.
-            ZoekDrive = DriveL(HD)
+            Dim Keuze As Integer = Array.IndexOf(DriveL, ZoekDrive)
+            If Keuze < 1 Then
+                Keuze = HD
+                FreeSp = LaatsteSp
+            End If
+            ZoekDrive = DriveL(Keuze)
             Dim TeKlein As Boolean = False
             If FreeSp < 500 And ZoekDrive <> "" Then TeKlein = True
             If DMelding Then
@@ -145,15 +158,15 @@ Partial Public Class Settings
                 End If
             End If
             ' With enough space and more than one candidate, an external hard disk is preferred
-            ' over the last removable drive.
+            ' over the drive found above.
             If Not TeKlein And HD > 1 Then
                 If VasteDisk Then
                     ZoekDrive = DriveL(Vaste)
                 Else
-                    ZoekDrive = DriveL(HD)
+                    ZoekDrive = DriveL(Keuze)
                 End If
             Else
-                ZoekDrive = DriveL(HD)
+                ZoekDrive = DriveL(Keuze)
             End If
             ' DriveConnected is only set when more than 2000 units are free and only cleared when
             ' no drive is found. With 500 to 2000 units free it keeps its previous value.

@@ -1,6 +1,6 @@
 ' Stand-in for WMI (System.Management): Mono's ManagementObjectSearcher.Get throws NotImplementedException.
 ' Only the members and the WMI classes the programs query, answered from this machine:
-' Win32_Printer from CUPS (lpstat), Win32_LogicalDisk and Win32_DiskDrive from its drives (and the folder
+' Win32_Printer from CUPS (lpstat), Win32_LogicalDisk and Win32_DiskDrive (and the partitions that join them) from its drives (and the folder
 ' named in BILJART_USB as a removable disk), Win32_BaseBoard and Win32_Processor serial numbers taken from
 ' /etc/machine-id, so they stay the same on every run of this machine.
 Imports System.Collections
@@ -102,9 +102,13 @@ Namespace Global.System.Management
             Vraag = queryString
         End Sub
 
-        ''' <summary>SELECT * FROM class [WHERE Name LIKE 'pattern'], with % as wildcard.</summary>
+        ''' <summary>SELECT * FROM class [WHERE Name LIKE 'pattern'], with % as wildcard, or ASSOCIATORS OF {class.DeviceID='id'}.</summary>
         Public Function [Get]() As ManagementObjectCollection
             Dim uitkomst As New ManagementObjectCollection
+            If Vraag.StartsWith("ASSOCIATORS OF", StringComparison.OrdinalIgnoreCase) Then
+                uitkomst.Rijen.AddRange(Machine.Verwanten(Vraag.Split("'"c)(1).Replace("\\", "\")))
+                Return uitkomst
+            End If
             Dim woorden = Vraag.Split({" "c}, StringSplitOptions.RemoveEmptyEntries)
             Dim klasse As String = woorden(Array.FindIndex(woorden, Function(w) w.ToUpper() = "FROM") + 1)
             Dim filter As String = Nothing
@@ -146,15 +150,27 @@ Namespace Global.System.Management
                     Dim usb = Environment.GetEnvironmentVariable("BILJART_USB")
                     If Not String.IsNullOrEmpty(usb) Then lijst.Add(Rij("Caption", usb.TrimEnd("/"c, "\"c), "MediaType", 12, "Name", usb))
                 Case "win32_diskdrive"
-                    lijst.Add(Rij("Caption", "Vaste schijf", "MediaType", "Fixed hard disk media", "Name", "Disk0"))
+                    lijst.Add(Rij("Caption", "Vaste schijf", "MediaType", "Fixed hard disk media", "Name", "Disk0", "DeviceID", "\\.\PHYSICALDRIVE0"))
                     If Not String.IsNullOrEmpty(Environment.GetEnvironmentVariable("BILJART_USB")) Then
-                        lijst.Add(Rij("Caption", "USB schijf", "MediaType", "External hard disk media", "Name", "Disk1"))
+                        lijst.Add(Rij("Caption", "USB schijf", "MediaType", "External hard disk media", "Name", "Disk1", "DeviceID", "\\.\PHYSICALDRIVE1"))
                     End If
                 Case "win32_baseboard"
                     lijst.Add(Rij("SerialNumber", Serienummer("baseboard"), "Name", "Base Board"))
                 Case "win32_processor"
                     lijst.Add(Rij("ProcessorId", Serienummer("processor"), "Name", "Processor"))
             End Select
+            Return lijst
+        End Function
+
+        ''' <summary>
+        ''' Each disk drive holds one partition, "Disk #n, Partition #0", and that partition holds the logical disk
+        ''' of the same place in the list (C: on the fixed disk, BILJART_USB on the USB disk).
+        ''' </summary>
+        Function Verwanten(deviceId As String) As List(Of ManagementObject)
+            Dim lijst As New List(Of ManagementObject)
+            Dim schijf As Integer = Rijen("win32_diskdrive").FindIndex(Function(r) CStr(r("DeviceID")) = deviceId)
+            If schijf >= 0 Then lijst.Add(Rij("DeviceID", "Disk #" & schijf & ", Partition #0"))
+            If deviceId.StartsWith("Disk #") Then lijst.Add(Rijen("win32_logicaldisk")(CInt(deviceId.Split("#"c, ","c)(1))))
             Return lijst
         End Function
 
