@@ -88,7 +88,7 @@ Partial Public Class Spelers
                         If SetTSPBRT Then
                             CurrentList.Text = "Kleine tafel Kader 1 beurt"
                         Else
-                            CurrentList.Text = "Kleine tafel Kader Max 1 beurten"
+                            CurrentList.Text = "Kleine tafel Kader Max 1 beurt"
                         End If
                     Else
                         If SetTSPBRT Then
