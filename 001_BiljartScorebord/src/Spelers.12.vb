@@ -86,9 +86,9 @@ Partial Public Class Spelers
                                     LineTeller += 1
                                     ' The match header is recognised when characters two to eleven
                                     ' read "Wedstrijd" followed by a no-break space. A line of
-                                    ' nine characters or fewer leaves FirstWord at its previous
+                                    ' ten characters or fewer leaves FirstWord at its previous
                                     ' value.
-                                    If FileText.Length > 9 Then FirstWord = FileText.Substring(1, 10)
+                                    If FileText.Length > 10 Then FirstWord = FileText.Substring(1, 10)
                                     If FirstWord = "Wedstrijd" & ChrW(160) Then
                                         Spelers1Beurt = ""
                                         Spelers2Beurt = ""
@@ -122,7 +122,7 @@ Partial Public Class Spelers
                                             ' runs before the row checks below, so a field can
                                             ' supply the values written for its own row.
                                             Dim txt2 As String() = txt.Split(ChrW(160))
-                                            If txt2.Length > 1 Then
+                                            If txt2.Length > 2 Then
                                                 Spelers1Beurt = txt2(0)
                                                 Spelers2Beurt = txt2(1)
                                                 Spelers2Beurt = Spelers2Beurt.Remove(0, 2)
