@@ -374,7 +374,7 @@ Partial Public Class Spelers
                     End If
                 End If
                 If File.Exists(iconPath) Then
-                    Dim item = New System.IO.FileInfo("Icon.ico")
+                    Dim item = New System.IO.FileInfo(iconPath)
                     Application.DoEvents()
                     If item.IsReadOnly = True Then
                         Exit Sub
@@ -395,7 +395,7 @@ Partial Public Class Spelers
                 'make desktop ini
                 Dim desktopIni$ = Path.Combine(folder, "Desktop.ini")
                 If File.Exists(desktopIni) Then
-                    File.SetAttributes(desktopIni, File.GetAttributes(desktopIni) Xor FileAttributes.ReadOnly)
+                    File.SetAttributes(desktopIni, File.GetAttributes(desktopIni) And Not FileAttributes.ReadOnly)
                     Application.DoEvents()
                     File.Delete(desktopIni)
                 End If
