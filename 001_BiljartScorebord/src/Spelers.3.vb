@@ -237,7 +237,7 @@ Partial Public Class Spelers
                         TTSPBoxstring = "TSP" & CStr(Entervalue)
                         TTSPbox = CType(Me.Controls(TTSPBoxstring), TextBox)
                         If TtextBox.Focused = True Then
-                            If TtextBox.TextLength <> 0 Or Backkey = True Then
+                            If TtextBox.TextLength <> 0 Or Backkey = True Or Entervalue = 1 Then
                             Else
                                 TtextBox.BackColor = Color.White
                                 Labelbox.BackColor = TtextBox.BackColor
