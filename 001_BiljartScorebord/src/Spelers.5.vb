@@ -155,6 +155,8 @@ Partial Public Class Spelers
         ' GetHicon creates an unmanaged icon handle; it is kept in ptrCur for the cursor built
         ' from it.
         ptrCur = Circle.GetHicon()
+        g.Dispose()
+        Circle.Dispose()
         cur = New Cursor(ptrCur)
         Cursor = cur
 
@@ -272,7 +274,7 @@ Partial Public Class Spelers
             .Top = TextBox1.Top
             .AutoSize = False
             .Height = ActiveTop
-            .Select(TextBox13.TextLength, 0)
+            .Select(TextBox16.TextLength, 0)
             .Cursor = cur
             .BorderStyle = BorderStyle.None
         End With
@@ -1108,6 +1110,8 @@ Partial Public Class Spelers
                                         WedstrijdLine = SR.ReadLine
                                         If WedstrijdLine.Length > 10 Then
                                             SubWedstrijdLine = WedstrijdLine.Substring(1, 10)
+                                        Else
+                                            SubWedstrijdLine = ""
                                         End If
 
                                         If SubWedstrijdLine = "Wedstrijd" & ChrW(160) Then
