@@ -437,11 +437,15 @@ Partial Public Class Spelers
             Knipper.Stop()
             If FocusedNameNr > 1 Then
                 Ttextboxstring = "textBox" & FocusedNameNr - 1
-                Labelstring = "LabelN" & FocusedNameNr - 1
+                Labelstring = "Label" & FocusedNameNr - 1
+                TTSPBoxstring = "TSP" & FocusedNameNr - 1
             Else
                 Ttextboxstring = Chr(116) & "extBox1"
                 Labelstring = Chr(76) & "abel1"
+                TTSPBoxstring = "TSP1"
             End If
+            Labelbox = Controls(Labelstring)
+            TTSPbox = Controls(TTSPBoxstring)
             TtextBox = Controls(Ttextboxstring)
             TtextBox.Select()
             SelectedTxtbox = TtextBox
@@ -585,10 +589,13 @@ Partial Public Class Spelers
             If FocusedNameNr < 30 Then
                 Ttextboxstring = Chr(116) & "extBox" & FocusedNameNr + 1
                 Labelstring = Chr(76) & "abel" & FocusedNameNr + 1
+                TTSPBoxstring = Chr(84) & "SP" & FocusedNameNr + 1
             Else
                 Ttextboxstring = Chr(116) & "extBox1"
                 Labelstring = Chr(76) & "abel1"
+                TTSPBoxstring = Chr(84) & "SP1"
             End If
+            TTSPbox = Controls(TTSPBoxstring)
             Labelbox = Controls(Labelstring)
             TtextBox = Controls(Ttextboxstring)
             TtextBox.Select()
