@@ -53,12 +53,15 @@ Partial Public Class Spelers
             ' The subtraction runs before the concatenation, so FocusedNameNr 5 gives "textBox4".
             Ttextboxstring = "textBox" & FocusedNameNr - 1
             Labelstring = "Label" & FocusedNameNr - 1
+            TTSPBoxstring = "TSP" & FocusedNameNr - 1
         Else
             Ttextboxstring = "textBox1"
             Labelstring = "Label1"
+            TTSPBoxstring = "TSP1"
         End If
         Labelbox = CType(Me.Controls(Labelstring), Label)
         TtextBox = CType(Me.Controls(Ttextboxstring), TextBox)
+        TTSPbox = CType(Me.Controls(TTSPBoxstring), TextBox)
         TtextBox.Select()
         SelectedTxtbox = TtextBox
         SelectedLabel = Labelbox
