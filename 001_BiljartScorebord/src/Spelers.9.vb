@@ -89,6 +89,7 @@ Partial Public Class Spelers
                         Dialog3.Label2.Text = "Ben je zeker dat de sets mogen gereset worden?"
                     End If
                     Dialog3.ShowDialog()
+                    If Not Dialog3.DialogResult = DialogResult.OK Then WedstrijdVerloren = False
                     Dialog3.Dispose()
                 End If
                 ' When nothing is discarded, the user may reopen the match. For sets, the default
