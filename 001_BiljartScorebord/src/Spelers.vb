@@ -61,7 +61,7 @@ Partial Public Class Spelers
     <DllImport("user32", EntryPoint:="GetForegroundWindow", ExactSpelling:=True, CharSet:=CharSet.Ansi, SetLastError:=True)> Public Shared Function GetForegroundWindow() As Long
 
     End Function
-    <DllImport("user32", EntryPoint:="GetKeyboardState", ExactSpelling:=True, CharSet:=CharSet.Ansi, SetLastError:=True)> Private Shared Function GetKeyboardState(ByVal pbKeyState As Byte) As Long
+    <DllImport("user32", EntryPoint:="GetKeyboardState", ExactSpelling:=True, CharSet:=CharSet.Ansi, SetLastError:=True)> Private Shared Function GetKeyboardState(ByVal pbKeyState() As Byte) As Long
 
 
     End Function
@@ -89,7 +89,7 @@ Partial Public Class Spelers
 
     End Function
 
-    <DllImport("user32", EntryPoint:="SetWindowPos", ExactSpelling:=True, CharSet:=CharSet.Ansi, SetLastError:=True)> Public Shared Function SetWindowPos(ByVal hwnd As Long, ByVal hWndInsertAfter As Long, ByVal x As Long, ByVal y As Long, ByVal cx As Long, ByVal cy As Long, ByVal wFlags As Long) As Long
+    <DllImport("user32", EntryPoint:="SetWindowPos", ExactSpelling:=True, CharSet:=CharSet.Ansi, SetLastError:=True)> Public Shared Function SetWindowPos(ByVal hwnd As IntPtr, ByVal hWndInsertAfter As IntPtr, ByVal x As Integer, ByVal y As Integer, ByVal cx As Integer, ByVal cy As Integer, ByVal wFlags As Integer) As Long
 
 
     End Function
