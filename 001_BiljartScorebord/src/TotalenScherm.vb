@@ -204,7 +204,7 @@ Public Class TotalenScherm
                     ' SpeelText holds characters 1 to 10 and keeps its old value on a shorter
                     ' line. A short line straight after a header therefore also resets the
                     ' counter.
-                    If WedstrijdDatumStr.Length > 9 Then SpeelText = WedstrijdDatumStr.Substring(1, 10)
+                    If WedstrijdDatumStr.Length > 10 Then SpeelText = WedstrijdDatumStr.Substring(1, 10)
                     ' RegelTeller counts lines after the latest header: the names line is 1, and
                     ' the player totals lines are 3 and 4.
                     If SpeelText = "Wedstrijd" + ChrW(160) Then RegelTeller = 0      'Indien nodig de wedstrijdteller resetteren
@@ -291,10 +291,9 @@ Public Class TotalenScherm
                 NameAEqual = False : NameBEqual = False
                 Line = wn(p)                                       ' Elk wedstrijdlijntje in Line zetten
                 If Line <> "" Then                                 ' is dit geen lege lijn ? 
-                    ' And evaluates both sides in VB, so Substring runs even on short lines. Any
-                    ' non-empty line under 11 characters throws, and the Catch below marks the
-                    ' data corrupt.
-                    If Line.Length > 9 And Line.Substring(1, 10) = "Wedstrijd" + ChrW(160) Then                 'dan enkel wedstrijdlijntjes nu
+                    ' AndAlso skips Substring on lines shorter than 11 characters, so those lines
+                    ' are simply not treated as headers.
+                    If Line.Length > 10 AndAlso Line.Substring(1, 10) = "Wedstrijd" + ChrW(160) Then                 'dan enkel wedstrijdlijntjes nu
                         ' A match block is the header, the names line (p+1), a line not read here
                         ' (p+2), player A totals (p+3) and player B totals (p+4). A block cut
                         ' short runs past the end of wn and the Catch marks the data corrupt. The
@@ -738,7 +737,7 @@ Public Class TotalenScherm
         Else
             Openfile = "" : Openfile = Map & ComboBox1.SelectedItem & ".txt" : ReadCount = 0
             If IO.File.Exists(Openfile) Then ' bestaat het bestand wel ?
-                CFile = ComboBox1.SelectedItem
+                CFile = ComboBox1.SelectedItem : lineend = CFile : CorruptFiles(1) = CFile
                 Try
                     Using sr As StreamReader = New StreamReader(Openfile)
                         Do While Not sr.EndOfStream
@@ -779,7 +778,12 @@ Public Class TotalenScherm
         TextBox1.Cursor = Spelers.cur : DataLoaded = True : LockWindowUpdate(0)
         Dim FontString As String = ComboBox1.Text.Trim(" "c)
         ' CorruptFile comes from the Catch in ReadData; one dialog is shown per listed file.
-        If CorruptFile = True AndAlso NFiles > 1 Then
+        If CorruptFile = True Then
+            If NFiles = 0 Then
+                Dialog1.Label1.Text = FontString + " in " + Spelers.SpelsoortNaam + " is onleesbaar"
+                Dialog1.ShowDialog()
+                Dialog1.Dispose()
+            End If
             For x = 1 To NFiles
                 Dialog1.Label1.Text = CorruptFiles(x) + "   in de map " + Spelers.SpelsoortNaam + " bevat fouten"
                 Dialog1.ShowDialog()
@@ -803,11 +807,11 @@ Public Class TotalenScherm
                 Dialog1.Label1.Text = "Geen enkele speler van de gevonden matchen staat in de spelerslijst"
             Else
                 Dialog1.Label1.Text = "Geen enkele speler van de wedstrijden gespeeld op " + FontString + " staat in de spelerslijst"
-                Dialog1.ShowDialog()
-                Dialog1.Dispose()
-                HideCaret(TextBox1.Handle)
-                Return
             End If
+            Dialog1.ShowDialog()
+            Dialog1.Dispose()
+            HideCaret(TextBox1.Handle)
+            Return
         End If
         HideCaret(TextBox1.Handle)
     End Sub
