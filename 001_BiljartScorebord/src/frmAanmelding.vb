@@ -35,12 +35,14 @@ Public Class FrmAanmelding
         Try
             ' Name and e-mail are escaped for the query string; the version is appended as it is.
             Dim request As WebRequest = CType(WebRequest.Create("https://www.scorebord-register.example/Userdatabase-scorebord/database.php?naam=" & Uri.EscapeDataString(NaamGebruiker) & "&versie=" & Versie & "&email=" & Uri.EscapeDataString(Emailadres)), HttpWebRequest)
-            Dim response As WebResponse = CType(request.GetResponse(), HttpWebResponse)
+            Using response As WebResponse = CType(request.GetResponse(), HttpWebResponse)
 
-            Dim dataStream As Stream = response.GetResponseStream()
-            Dim reader As New StreamReader(dataStream)
-            Dim responseFromServer As String = reader.ReadToEnd()
-            MSG = responseFromServer
+                Dim dataStream As Stream = response.GetResponseStream()
+                Using reader As New StreamReader(dataStream)
+                    Dim responseFromServer As String = reader.ReadToEnd()
+                    MSG = responseFromServer
+                End Using
+            End Using
             Me.TopMost = False
             MsgBox(MSG, , "Aanmelding")
         Catch ex As Exception
