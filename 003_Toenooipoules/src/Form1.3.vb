@@ -24,7 +24,7 @@ Partial Public Class Form1
             If e.Delta > 0 AndAlso Me.ListBox1.SelectedIndex > 0 Then
                 Me.ListBox1.SelectedIndex -= 1
             Else
-                If e.Delta > 0 Then
+                If e.Delta > 0 AndAlso Me.ListBox1.Items.Count > 0 Then
                     Me.ListBox1.SelectedIndex = 0
                 End If
             End If
@@ -42,7 +42,7 @@ Partial Public Class Form1
             If e.Delta > 0 AndAlso Me.ListBox1.SelectedIndex > 3 Then
                 Me.ListBox1.SelectedIndex -= 3
             Else
-                If e.Delta > 0 Then
+                If e.Delta > 0 AndAlso Me.ListBox1.Items.Count > 0 Then
                     Me.ListBox1.SelectedIndex = 0
                 End If
             End If
@@ -74,7 +74,7 @@ Partial Public Class Form1
             If e.Delta > 0 AndAlso Me.ListBox1.SelectedIndex > 0 Then
                 Me.ListBox1.SelectedIndex -= 1
             Else
-                If e.Delta > 0 Then
+                If e.Delta > 0 AndAlso Me.ListBox1.Items.Count > 0 Then
                     Me.ListBox1.SelectedIndex = 0
                 End If
             End If
@@ -89,7 +89,7 @@ Partial Public Class Form1
             If e.Delta > 0 AndAlso Me.ListBox1.SelectedIndex > 3 Then
                 Me.ListBox1.SelectedIndex -= 3
             Else
-                If e.Delta > 0 Then
+                If e.Delta > 0 AndAlso Me.ListBox1.Items.Count > 0 Then
                     Me.ListBox1.SelectedIndex = 0
                 End If
             End If
@@ -190,8 +190,12 @@ Partial Public Class Form1
                 Catch
                 End Try
             Catch ex As Exception
+                PopupMelding.Longtime = True
+                PopupMelding.Label1.Text = "Kan bestand niet schrijven"
+                PopupMelding.ShowDialog()
+                PopupMelding.Dispose()
             End Try
-            NieuwBestand = False
+            If FileIsSaved Then NieuwBestand = False
             ThuisploegMenus()
             Max15 = False
         End If
@@ -544,11 +548,16 @@ Partial Public Class Form1
         If FileChanged Then
             OpenNieuw.Label1.Text = "Bestand " + Openbestand.Text + " werd bewerkt"
             OpenNieuw.ShowDialog()
-            ' OK saves and then clears the list. No clears it without saving. Any other result
+            ' OK saves and, once saved, clears the list. No clears it without saving. Any other result
             ' leaves the list as it is.
             If OpenNieuw.DialogResult = Windows.Forms.DialogResult.OK Then
-                Opslaan()
+                If NieuwBestand Then
+                    OpslaanAls()
+                Else
+                    Opslaan()
+                End If
                 OpenNieuw.Dispose()
+                If FileChanged Then Return False
             Else
                 If OpenNieuw.DialogResult = Windows.Forms.DialogResult.No Then
                     OpenNieuw.Dispose()
