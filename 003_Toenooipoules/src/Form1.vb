@@ -74,12 +74,11 @@ Partial Public Class Form1
     End Sub
 
     ''' <summary>
-    ''' With wParam 1 and a single value, every tab stop is set at that same spacing. Example:
-    ''' tabWidth 4 and an "M" 10 wide gives 40.
+    ''' With wParam 1 and a single value, every tab stop is set at that same spacing. The value is
+    ''' in dialog units, four per average character. Example: tabWidth 4 gives 16.
     ''' </summary>
     Public Overloads Shared Sub SetTabWidth(ByVal textbox As TextBox, ByVal tabWidth As Integer)
-        Dim characterWidth As Integer = CInt(textbox.CreateGraphics().MeasureString("M", textbox.Font).Width)
-        SendMessage(textbox.Handle, EM_SETTABSTOPS, 1, {tabWidth * characterWidth})
+        SendMessage(textbox.Handle, EM_SETTABSTOPS, 1, {tabWidth * 4})
     End Sub
 
     ''' <summary>
