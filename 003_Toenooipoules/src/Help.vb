@@ -184,8 +184,8 @@ Public Class Help
     End Sub
     Private Sub FindAllDown(substring As String)
         Dim lang As Integer = substring.Length
-        ' 0 means no search yet. -1 makes IndexOf start at index 0.
-        If TBPositie = 0 Then TBPositie = -1
+        ' 0 without an earlier match means no search yet. -1 makes IndexOf start at index 0.
+        If TBPositie = 0 And StringFound = False Then TBPositie = -1
 
         Do
             ' Both sides are upper-cased, so the match ignores case, for example "help" is found
