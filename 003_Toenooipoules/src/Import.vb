@@ -269,6 +269,7 @@ Public Class Import
                             PopupMelding.Label1.Text = "Maximum aantal spelers in deze thuislijst is 15"
                             PopupMelding.ShowDialog()
                             PopupMelding.Dispose()
+                            aant = AantalSel
                             Exit Sub
                         End If
                     End If
@@ -293,9 +294,11 @@ Public Class Import
         For i = 1 To 100
             TextBString = "Naam" & i
             TextB = Controls(TextBString)
-            If TextB.Text <> "" Then
+            If TextB.Text <> "" And Not (Form1.Max15 And (AantalInLijst + aant) > 14) Then
                 TextB.BackColor = Color.Lime
                 aant += 1
+            Else
+                TextB.BackColor = BColor
             End If
         Next i
         Aantal.Text = CStr(aant)
