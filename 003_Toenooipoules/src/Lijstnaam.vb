@@ -22,7 +22,7 @@ Public Class Lijstnaam
 
         ' The check uses the typed text as is, spaces included. The message shows for the timer's
         ' 2000 ms interval, after which Timer1_Tick puts back OldFile.
-        If File.Exists(Form1.SaveMap + TextBox1.Text + ".dat") Then
+        If File.Exists(Form1.SaveMap + TextBox1.Text + ".dat") And UCase(TextBox1.Text) <> UCase(Form1.Openbestand.Text) Then
             Label2.BackColor = Color.Aqua
             Label2.Text = "Deze lijst bestaat reeds"
             Timer1.Start()
@@ -82,7 +82,7 @@ Public Class Lijstnaam
         TextBox1.Text = RemoveIllegalFileNameChars(TextBox1.Text, "")
         If InStr(TextBox1.Text, ".") Then
             TextBox1.Text = TextBox1.Text.Replace(".", "")
-            locatie -= 1
+            If locatie > 0 Then locatie -= 1
         End If
 
         TextBox1.SelectionStart = locatie
