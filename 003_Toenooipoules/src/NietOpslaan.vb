@@ -20,8 +20,8 @@ Public Class NietOpslaan
             .Height *= Form1.Verhh
         End With
         With OK_Button
-            ' This uses the designer width of 160, since the width is only scaled two lines later.
-            .Left = (Me.width / 2 - OK_Button.Width) - 40 * Form1.Verhh
+            ' This scales the designer width here, since the width itself is only scaled two lines later.
+            .Left = (Me.width / 2 - OK_Button.Width * Form1.Verhh) - 40 * Form1.Verhh
             .Height *= Form1.Verhh
             .Width *= Form1.Verhh
             .Font = New Font(OK_Button.Font.Name, OK_Button.Font.Size * Form1.Verhh, FontStyle.Regular)
