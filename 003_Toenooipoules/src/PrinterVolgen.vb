@@ -51,8 +51,8 @@ Public Class PrinterVolgen
             PrintTimer.Stop()
         End If
         Try
-            Dim LocPrServ As New LocalPrintServer(PrintSystemDesiredAccess.AdministrateServer)
-            Dim PrQueue As New PrintQueue(LocPrServ, LocPrServ.DefaultPrintQueue.FullName, PrintSystemDesiredAccess.AdministratePrinter)
+            Using LocPrServ As New LocalPrintServer()
+            Using PrQueue As PrintQueue = LocPrServ.DefaultPrintQueue
             If PrQueue.NumberOfJobs < 1 Then
                 Label1.Text = "Document is afgedrukt"
                 ' EndTicks is set only on the first empty reading, so later empty ticks do not
@@ -64,6 +64,8 @@ Public Class PrinterVolgen
                 Exit Sub
 
             End If
+            End Using
+            End Using
 
         Catch 'afdrukken is volbracht of onderbroken door de gebruiker
         End Try
