@@ -101,11 +101,15 @@ Public Class UitvoerenNaarScorebord
         TB.Font = New Font("Microsoft Sans Serif", CSng(Math.Round(15.75 * Form1.Verhh)), FontStyle.Regular)
         If TB.Height * 25 < Me.Height - 110 * Form1.Verhv Then
             Do Until TB.Height * 25 >= Me.Height - 110 * Form1.Verhv
+                Dim OldF As Font = TB.Font
                 TB.Font = New Font(TB.Font.FontFamily, TB.Font.Size + 1)
+                OldF.Dispose()
             Loop
         Else
             Do Until TB.Height * 25 <= Me.Height - 100 * Form1.Verhv
+                Dim OldF As Font = TB.Font
                 TB.Font = New Font(TB.Font.FontFamily, TB.Font.Size - 1)
+                OldF.Dispose()
             Loop
         End If
         F = TB.Font
@@ -235,7 +239,7 @@ Public Class UitvoerenNaarScorebord
             .Width *= Form1.Verhh
             .Left = Label1.Right + 20 * Form1.Verhh
             ' This centres Aantal vertically on Label1, using the button height as the row height.
-            .Top = Label1.Top - (OK_Button.Height - Label1.Height) / 2
+            .Top = Label1.Top - (CInt(OK_Button.Height * Form1.Verhh) - Label1.Height) / 2
         End With
 
         With OK_Button
