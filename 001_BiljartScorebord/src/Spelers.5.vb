@@ -66,7 +66,7 @@ Partial Public Class Spelers
         TopMost = True
         Application.DoEvents()
         If IsTaskbarVisible() = True Then
-            Dim TaskbarHandle As Long = FindWindow("Shell_traywnd", "")
+            Dim TaskbarHandle As IntPtr = FindWindow("Shell_traywnd", "")
             ' SetWindowPos flag &H80 hides the taskbar window and &H40 shows it, so the taskbar
             ' ends up shown.
             SetWindowPos(TaskbarHandle, 0, 0, 0, 0, 0, &H80)

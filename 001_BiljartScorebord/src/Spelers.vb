@@ -84,7 +84,7 @@ Partial Public Class Spelers
     ''' <summary>
     ''' Returns zero when no top-level window matches.
     ''' </summary>
-    <DllImport("user32", EntryPoint:="FindWindowA", ExactSpelling:=True, CharSet:=CharSet.Ansi, SetLastError:=True)> Public Shared Function FindWindow(<MarshalAs(UnmanagedType.VBByRefStr)> ByRef lpClassName As String, <MarshalAs(UnmanagedType.VBByRefStr)> ByRef lpWindowName As String) As Long
+    <DllImport("user32", EntryPoint:="FindWindowA", ExactSpelling:=True, CharSet:=CharSet.Ansi, SetLastError:=True)> Public Shared Function FindWindow(<MarshalAs(UnmanagedType.VBByRefStr)> ByRef lpClassName As String, <MarshalAs(UnmanagedType.VBByRefStr)> ByRef lpWindowName As String) As IntPtr
 
 
     End Function
@@ -111,7 +111,7 @@ Partial Public Class Spelers
     ''' A click is a MOUSEEVENTF_LEFTDOWN call followed by a MOUSEEVENTF_LEFTUP call. Without the up
     ''' event the system treats the button as still held.
     ''' </summary>
-    <DllImport("user32", EntryPoint:="mouse_event", ExactSpelling:=True, CharSet:=CharSet.Ansi, SetLastError:=True)> Public Shared Sub mouse_event(ByVal dwFlags As Long, ByVal dx As Long, ByVal dy As Long, ByVal cButtons As Long, ByVal dwExtraInfo As Long)
+    <DllImport("user32", EntryPoint:="mouse_event", ExactSpelling:=True, CharSet:=CharSet.Ansi, SetLastError:=True)> Public Shared Sub mouse_event(ByVal dwFlags As Integer, ByVal dx As Integer, ByVal dy As Integer, ByVal cButtons As Integer, ByVal dwExtraInfo As IntPtr)
 
 
     End Sub
@@ -120,7 +120,7 @@ Partial Public Class Spelers
     ''' KEYEVENTF_KEYUP to release. A missing release leaves the key held down. For NumLock each
     ''' press and release pair flips the toggle state once.
     ''' </summary>
-    <DllImport("user32", EntryPoint:="keybd_event", ExactSpelling:=True, CharSet:=CharSet.Ansi, SetLastError:=True)> Private Shared Sub keybd_event(ByVal bVk As Byte, ByVal bScan As Byte, ByVal dwFlags As Long, ByVal dwExtraInfo As Long)
+    <DllImport("user32", EntryPoint:="keybd_event", ExactSpelling:=True, CharSet:=CharSet.Ansi, SetLastError:=True)> Private Shared Sub keybd_event(ByVal bVk As Byte, ByVal bScan As Byte, ByVal dwFlags As Integer, ByVal dwExtraInfo As IntPtr)
 
 
     End Sub
