@@ -698,7 +698,7 @@ Public Class TotalenScherm
                             Do While Not sr.EndOfStream
                                 line = sr.ReadLine()
                                 ReadCount += 1
-                                If line.Length > 9 Then Speeltext = line.Substring(1, 10)
+                                If line.Length > 10 Then Speeltext = line.Substring(1, 10)
                                 If Speeltext = "Wedstrijd" + ChrW(160) Then
                                     If Speeltext = "Wedstrijd" + ChrW(160) Then ReadCount = 0
                                     If Found = False Then
@@ -743,7 +743,7 @@ Public Class TotalenScherm
                         Do While Not sr.EndOfStream
                             line = sr.ReadLine()
                             ReadCount += 1
-                            If line.Length > 9 Then Speeltext = line.Substring(1, 10)
+                            If line.Length > 10 Then Speeltext = line.Substring(1, 10)
                             If Speeltext = "Wedstrijd" + ChrW(160) Then
                                 ReadCount = 0
                             End If

@@ -102,10 +102,10 @@ Public Class Uitslagen
                     While Reader.Peek > -1
                         lijn = Reader.ReadLine
                         lijncount += 1
-                        If lijn.Length > 9 Then datakolom = lijn.Substring(1, 10)
+                        If lijn.Length > 10 Then datakolom = lijn.Substring(1, 10)
                         ' Characters 1 to 10 must be "Wedstrijd" followed by NBSP. Option Compare
                         ' Text makes this = case-insensitive. datakolom keeps its last value when
-                        ' a line has 9 characters or fewer.
+                        ' a line has 10 characters or fewer.
                         If datakolom = "Wedstrijd" & ChrW(160) Then
                             'hier wordt voor elke nieuwe wedstrijd informatie ingevuld waarvan nog geen deel van in de lijst staat
                             NaamA = ""
@@ -479,7 +479,7 @@ Public Class Uitslagen
                             While Reader.Peek > -1
                                 lijn = Reader.ReadLine
                                 lijncount += 1
-                                If lijn.Length > 9 Then datakolom = lijn.Substring(1, 10)
+                                If lijn.Length > 10 Then datakolom = lijn.Substring(1, 10)
                                 If datakolom = "Wedstrijd" & ChrW(160) Then
                                     'hier wordt voor elke nieuwe wedstrijd informatie ingevuld waarvan nog geen deel van in de lijst staat
                                     NaamA = ""
@@ -1113,7 +1113,7 @@ Public Class Uitslagen
             Team1 = Team1.TrimStart({" "c})
             Team1 = Team1.TrimEnd({" "c, ChrW(160)})
             Dim Kolomdata As String = ""
-            If lijn.Length > 9 Then Kolomdata = lijn.Substring(1, 10)
+            If lijn.Length > 10 Then Kolomdata = lijn.Substring(1, 10)
 
             If Kolomdata = "Wedstrijd" & ChrW(160) Then
                 ' This builds "A - B" from a line of the form " A<NBSP>- B<NBSP>...". The second
@@ -1134,7 +1134,7 @@ Public Class Uitslagen
                 Dim SerieTeller As Integer = 0
                 Dim Seriedummy As Integer = 0
                 Dim ReOpenPartij As Boolean = False
-                If lijn.Length > 9 Then Kolomdata = lijn.Substring(1, 10)
+                If lijn.Length > 10 Then Kolomdata = lijn.Substring(1, 10)
                 If Kolomdata = "Wedstrijd" & ChrW(160) Then
                     Dim Clnt = lijn.Split(ChrW(160))
                     Clnt(1) = Clnt(1).Trim({" "c})
@@ -1195,7 +1195,7 @@ Public Class Uitslagen
                                             Partij += 1
                                         End If
                                     End If
-                                    If LineSkip.Length > 9 Then serie = LineSkip.Substring(1, 10)
+                                    If LineSkip.Length > 10 Then serie = LineSkip.Substring(1, 10)
                                     If serie = "Wedstrijd" & ChrW(160) Then
                                         Dim W1 = LineSkip.Split(ChrW(160))
                                         W1(1) = W1(1).Trim({" "c})
@@ -1227,7 +1227,7 @@ Public Class Uitslagen
 
 
                                         serie = ""
-                                        If regels(1).Length > 9 Then serie = regels(1).Substring(1, 10)
+                                        If regels(1).Length > 10 Then serie = regels(1).Substring(1, 10)
                                         If serie = "Wedstrijd" & ChrW(160) Then
 
                                             Seriedummy += 1
