@@ -136,8 +136,8 @@ Public Class PrintFromKiezen
     Function PrinterIsOnline(ByVal sPrinterName As String) As Boolean
         Dim oMS As ManagementScope = New ManagementScope("\root\cimv2")
         oMS.Connect()
-        Dim oSearcher As ManagementObjectSearcher = New ManagementObjectSearcher("SELECT * FROM Win32_Printer")
-        Dim oReturnCollection As ManagementObjectCollection = oSearcher.Get()
+        Using oSearcher As New ManagementObjectSearcher("SELECT * FROM Win32_Printer")
+        Using oReturnCollection As ManagementObjectCollection = oSearcher.Get()
         Dim sStatus As String = String.Empty
         For Each oPrinter As ManagementObject In oReturnCollection
             If oPrinter("Name").ToString().ToLower().Equals(sPrinterName.ToLower()) Then
@@ -148,6 +148,8 @@ Public Class PrintFromKiezen
                 End If
             End If
         Next
+        End Using
+        End Using
     End Function
     Sub WedstrijdbladDrukken()
         Try
@@ -185,13 +187,15 @@ Public Class PrintFromKiezen
             Try
                 ' Any failure to open the default queue with administrative access, including
                 ' missing rights, is treated the same as an offline printer.
-                Dim localPrintServer = New LocalPrintServer(PrintSystemDesiredAccess.AdministrateServer)
-                Dim localPrintQueue = New PrintQueue(localPrintServer, localPrintServer.DefaultPrintQueue.FullName, PrintSystemDesiredAccess.AdministratePrinter)
+                Using localPrintServer As New LocalPrintServer(PrintSystemDesiredAccess.AdministrateServer)
+                Using localPrintQueue As New PrintQueue(localPrintServer, localPrintServer.DefaultPrintQueue.FullName, PrintSystemDesiredAccess.AdministratePrinter)
                 ' Purging leaves only this sheet's job in the queue, so PrintTimer can treat a job
                 ' count of zero as finished. Purge needs the AdministratePrinter access asked for
                 ' above.
                 If localPrintQueue.NumberOfJobs > 0 Then localPrintQueue.Purge()
                 L = True
+                End Using
+                End Using
             Catch
                 L = False
             End Try
@@ -436,9 +440,11 @@ Public Class PrintFromKiezen
             If FoutKnipperTimer.Enabled = True Then FoutKnipperTimer.Stop() : Label1.BackColor = bColor : Label1.ForeColor = Color.Black : Label1.Text = "wedstrijdblad afdrukken"
             'Print Queue leegmaken
             Try
-                Dim localPrintServer = New LocalPrintServer(PrintSystemDesiredAccess.AdministrateServer)
-                Dim localPrintQueue = New PrintQueue(localPrintServer, localPrintServer.DefaultPrintQueue.FullName, PrintSystemDesiredAccess.AdministratePrinter)
+                Using localPrintServer As New LocalPrintServer(PrintSystemDesiredAccess.AdministrateServer)
+                Using localPrintQueue As New PrintQueue(localPrintServer, localPrintServer.DefaultPrintQueue.FullName, PrintSystemDesiredAccess.AdministratePrinter)
                 If localPrintQueue.NumberOfJobs > 0 Then localPrintQueue.Purge()
+                End Using
+                End Using
             Catch
                 Label1.BackColor = System.Drawing.Color.Yellow
                 Label1.Text = "Printer niet gevonden"
@@ -462,9 +468,11 @@ Public Class PrintFromKiezen
             End If
             Application.DoEvents()
             Try
-                Dim localPrintServer = New LocalPrintServer(PrintSystemDesiredAccess.AdministrateServer)
-                Dim localPrintQueue = New PrintQueue(localPrintServer, localPrintServer.DefaultPrintQueue.FullName, PrintSystemDesiredAccess.AdministratePrinter)
+                Using localPrintServer As New LocalPrintServer(PrintSystemDesiredAccess.AdministrateServer)
+                Using localPrintQueue As New PrintQueue(localPrintServer, localPrintServer.DefaultPrintQueue.FullName, PrintSystemDesiredAccess.AdministratePrinter)
                 If localPrintQueue.NumberOfJobs > 0 Then localPrintQueue.Purge()
+                End Using
+                End Using
             Catch
 
             End Try
@@ -516,8 +524,8 @@ Public Class PrintFromKiezen
     ''' has not changed, and any change restarts it. When the queue is empty the sheet is done.
     ''' </summary>
     Private Sub PrintTimer_Tick_1(sender As System.Object, e As System.EventArgs) Handles PrintTimer.Tick
-        Dim localPrintServer = New LocalPrintServer(PrintSystemDesiredAccess.AdministrateServer)
-        Dim localPrintQueue = New PrintQueue(localPrintServer, localPrintServer.DefaultPrintQueue.FullName, PrintSystemDesiredAccess.AdministratePrinter)
+        Using localPrintServer As New LocalPrintServer(PrintSystemDesiredAccess.AdministrateServer)
+        Using localPrintQueue As New PrintQueue(localPrintServer, localPrintServer.DefaultPrintQueue.FullName, PrintSystemDesiredAccess.AdministratePrinter)
         T1Tick += 1
         If NumberOfPrinterJobs <> localPrintQueue.NumberOfJobs Then T1Tick = 0
         NumberOfPrinterJobs = localPrintQueue.NumberOfJobs
@@ -542,6 +550,8 @@ Public Class PrintFromKiezen
         ' The Sleep keeps the done message visible for three seconds before closing, and the form
         ' does not respond meanwhile.
         If localPrintQueue.NumberOfJobs = 0 Then Label1.Text = "Uitslag afgedrukt" : Label1.BackColor = System.Drawing.Color.LightSkyBlue : Label1.ForeColor = Color.Black : PrintTimer.Stop() : Application.DoEvents() : T1Tick = 0 : Threading.Thread.Sleep(3000) : Me.Close()
+        End Using
+        End Using
     End Sub
     ''' <summary>
     ''' A printer not on USB needs Wi-Fi or a successful ping to a public host before a retry. A

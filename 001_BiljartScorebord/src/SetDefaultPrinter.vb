@@ -15,7 +15,7 @@ Public Class SetDefaultPrinter
         Dim mgmtObj As ManagementObject
         Dim mgmtScope As New ManagementScope("\root\cimv2")
         mgmtScope.Connect()
-        Dim mgmtObjSearcher As New ManagementObjectSearcher("SELECT * FROM Win32_Printer")
+        Using mgmtObjSearcher As New ManagementObjectSearcher("SELECT * FROM Win32_Printer")
         Dim sLower As String = String.Empty
 
         For Each mgmtObj In mgmtObjSearcher.Get
@@ -30,6 +30,7 @@ Public Class SetDefaultPrinter
             End If
         Next
         Return theReturnValue
+        End Using
 
     End Function
 

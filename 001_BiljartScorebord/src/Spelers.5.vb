@@ -91,11 +91,13 @@ Partial Public Class Spelers
         ' Purging needs administrative print rights and a default printer. Any failure is ignored
         ' so start-up continues.
         Try
-            Dim Ps As New LocalPrintServer(PrintSystemDesiredAccess.AdministrateServer)
-            Dim Pq As New PrintQueue(Ps, Ps.DefaultPrintQueue.FullName, PrintSystemDesiredAccess.AdministratePrinter)
+            Using Ps As New LocalPrintServer(PrintSystemDesiredAccess.AdministrateServer)
+            Using Pq As New PrintQueue(Ps, Ps.DefaultPrintQueue.FullName, PrintSystemDesiredAccess.AdministratePrinter)
             If Pq.NumberOfJobs > 0 Then
                 Pq.Purge()
             End If
+            End Using
+            End Using
         Catch
         End Try
 

@@ -30,7 +30,7 @@ Public Class WedstrijdbladAfdrukken
         scope5.Connect()
 
         ' Query the installed printers
-        Dim searcher5 As New ManagementObjectSearcher("SELECT * FROM Win32_Printer")
+        Using searcher5 As New ManagementObjectSearcher("SELECT * FROM Win32_Printer")
 
         Dim ReturnMsg As String = String.Empty
 
@@ -45,6 +45,7 @@ Public Class WedstrijdbladAfdrukken
 
             End If
         Next
+        End Using
     End Function
     Private Sub OK_Button_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
         Me.DialogResult = System.Windows.Forms.DialogResult.OK
@@ -197,9 +198,11 @@ Public Class WedstrijdbladAfdrukken
             ' Opening the default queue with administrative access is a probe. No default printer,
             ' or no access, throws and marks the server as unavailable.
             Try
-                Dim printServer As New LocalPrintServer(PrintSystemDesiredAccess.AdministrateServer)
-                Dim printQueue As New PrintQueue(printServer, printServer.DefaultPrintQueue.FullName, PrintSystemDesiredAccess.AdministratePrinter)
+                Using printServer As New LocalPrintServer(PrintSystemDesiredAccess.AdministrateServer)
+                Using printQueue As New PrintQueue(printServer, printServer.DefaultPrintQueue.FullName, PrintSystemDesiredAccess.AdministratePrinter)
                 Serverstate = True
+                End Using
+                End Using
             Catch
                 Serverstate = False
             End Try
@@ -579,10 +582,12 @@ Public Class WedstrijdbladAfdrukken
             ' The queue is probed again just before printing. Failure leaves a flashing "Printer
             ' niet gevonden".
             Try
-                Dim printServer As New LocalPrintServer(PrintSystemDesiredAccess.AdministrateServer)
-                Dim printQueue As New PrintQueue(printServer,
+                Using printServer As New LocalPrintServer(PrintSystemDesiredAccess.AdministrateServer)
+                Using printQueue As New PrintQueue(printServer,
                                                  printServer.DefaultPrintQueue.FullName,
                                                  PrintSystemDesiredAccess.AdministratePrinter)
+                End Using
+                End Using
             Catch
                 Afdrukknop.BackColor = Color.Orange
                 Afdrukknop.Text = "Printer niet gevonden"
@@ -672,8 +677,8 @@ Public Class WedstrijdbladAfdrukken
     ''' queue's job count last changed.
     ''' </summary>
     Private Sub PrintTimer_Tick(sender As Object, e As EventArgs) Handles PrintTimer.Tick
-        Dim printServer As New LocalPrintServer(PrintSystemDesiredAccess.AdministrateServer)
-        Dim printQueue As New PrintQueue(printServer,
+        Using printServer As New LocalPrintServer(PrintSystemDesiredAccess.AdministrateServer)
+        Using printQueue As New PrintQueue(printServer,
                                          printServer.DefaultPrintQueue.FullName,
                                          PrintSystemDesiredAccess.AdministratePrinter)
         T1Tick += 1
@@ -723,6 +728,8 @@ Public Class WedstrijdbladAfdrukken
             Exit Sub
         End If
 
+        End Using
+        End Using
     End Sub
 
     ''' <summary>
@@ -732,11 +739,13 @@ Public Class WedstrijdbladAfdrukken
     Private Sub Sluiten_Click(sender As Object, e As EventArgs) Handles Sluiten.Click
         If Sluiten.Text = "Afdrukken annuleren" Then
             Try
-                Dim printServer As New LocalPrintServer(PrintSystemDesiredAccess.AdministrateServer)
-                Dim printQueue As New PrintQueue(printServer, printServer.DefaultPrintQueue.FullName, PrintSystemDesiredAccess.AdministratePrinter)
+                Using printServer As New LocalPrintServer(PrintSystemDesiredAccess.AdministrateServer)
+                Using printQueue As New PrintQueue(printServer, printServer.DefaultPrintQueue.FullName, PrintSystemDesiredAccess.AdministratePrinter)
                 If printQueue.NumberOfJobs > 0 Then
                     printQueue.Purge()
                 End If
+                End Using
+                End Using
             Catch
             End Try
 

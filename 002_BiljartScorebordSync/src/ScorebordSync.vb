@@ -58,7 +58,7 @@ Public Class ScorebordSync
     Public Function PrinterIsOnline(sPrinterName As String) As Boolean
         Dim oMs = New ManagementScope("\root\cimv2")
         oMs.Connect()
-        Dim oSearcher = New ManagementObjectSearcher("SELECT * FROM Win32_Printer")
+        Using oSearcher As New ManagementObjectSearcher("SELECT * FROM Win32_Printer")
         For Each oItem As ManagementObject In oSearcher.Get()
             If oItem("Name").ToString().ToLower().Equals(sPrinterName.ToLower()) Then
                 If oItem("WorkOffline").ToString().ToLower().Equals("true") Then
@@ -69,6 +69,7 @@ Public Class ScorebordSync
             End If
         Next
 
+        End Using
     End Function
 
     Private Sub Label1_Click(sender As Object, e As EventArgs) Handles Label1.Click
@@ -359,12 +360,14 @@ Public Class ScorebordSync
         Try
             ' Purge removes every job in the default print queue, including jobs from other
             ' programs. Failures, such as missing administrative rights, are ignored.
-            Dim localPrintServer As New LocalPrintServer(PrintSystemDesiredAccess.AdministrateServer)
-            Dim selectedPrintQueue As New PrintQueue(localPrintServer, localPrintServer.DefaultPrintQueue.FullName, PrintSystemDesiredAccess.AdministratePrinter)
+            Using localPrintServer As New LocalPrintServer(PrintSystemDesiredAccess.AdministrateServer)
+            Using selectedPrintQueue As New PrintQueue(localPrintServer, localPrintServer.DefaultPrintQueue.FullName, PrintSystemDesiredAccess.AdministratePrinter)
             If selectedPrintQueue.NumberOfJobs > 0 Then
                 selectedPrintQueue.Purge()
                 Application.DoEvents()
             End If
+            End Using
+            End Using
         Catch
 
         End Try
@@ -978,8 +981,10 @@ Public Class ScorebordSync
         Try
             ' The queue is opened only to test that the default printer can be reached with
             ' administrative access. Any failure here is reported as printer not found.
-            Dim localPrintServer As New LocalPrintServer(PrintSystemDesiredAccess.AdministrateServer)
-            Dim selectedPrintQueue As New PrintQueue(localPrintServer, localPrintServer.DefaultPrintQueue.FullName, PrintSystemDesiredAccess.AdministratePrinter)
+            Using localPrintServer As New LocalPrintServer(PrintSystemDesiredAccess.AdministrateServer)
+            Using selectedPrintQueue As New PrintQueue(localPrintServer, localPrintServer.DefaultPrintQueue.FullName, PrintSystemDesiredAccess.AdministratePrinter)
+            End Using
+            End Using
         Catch
             Popup.Label1.Text = "Printer niet gevonden"
             Label1.Text = "Printer niet gevonden"
@@ -1033,8 +1038,8 @@ Public Class ScorebordSync
     End Sub
 
     Private Sub PrinterTimer_Tick(sender As Object, e As EventArgs) Handles PrintTimer.Tick
-        Dim localPrintServer As New LocalPrintServer(PrintSystemDesiredAccess.AdministrateServer)
-        Dim selectedPrintQueue As New PrintQueue(localPrintServer, localPrintServer.DefaultPrintQueue.FullName, PrintSystemDesiredAccess.AdministratePrinter)
+        Using localPrintServer As New LocalPrintServer(PrintSystemDesiredAccess.AdministrateServer)
+        Using selectedPrintQueue As New PrintQueue(localPrintServer, localPrintServer.DefaultPrintQueue.FullName, PrintSystemDesiredAccess.AdministratePrinter)
         TTick += 1
 
         ' TTick counts ticks since the job count last changed, and any change restarts it.
@@ -1084,6 +1089,8 @@ Public Class ScorebordSync
             Application.DoEvents()
             TTick = 0
         End If
+        End Using
+        End Using
     End Sub
 
     Private Sub PrintDocument1_PrintPage(sender As Object, e As System.Drawing.Printing.PrintPageEventArgs) Handles PrintDocument1.PrintPage
@@ -1110,12 +1117,14 @@ Public Class ScorebordSync
         'Wis reeds geselecteerde printerwisselaar
         Try
             ' Every job in the default queue is purged, and failures are ignored.
-            Dim localPrintServer As New LocalPrintServer(PrintSystemDesiredAccess.AdministrateServer)
-            Dim selectedPrintQueue As New PrintQueue(localPrintServer, localPrintServer.DefaultPrintQueue.FullName, PrintSystemDesiredAccess.AdministratePrinter)
+            Using localPrintServer As New LocalPrintServer(PrintSystemDesiredAccess.AdministrateServer)
+            Using selectedPrintQueue As New PrintQueue(localPrintServer, localPrintServer.DefaultPrintQueue.FullName, PrintSystemDesiredAccess.AdministratePrinter)
             If selectedPrintQueue.NumberOfJobs > 0 Then
                 selectedPrintQueue.Purge()
                 Application.DoEvents()
             End If
+            End Using
+            End Using
         Catch
 
         End Try

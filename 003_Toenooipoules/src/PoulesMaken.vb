@@ -44,6 +44,7 @@ Partial Public Class PoulesMaken
         Dim sResults As String = String.Empty
 
         oReturnCollection = oPrinterQuery.Get
+        Try
 
         For Each oPrinter In oReturnCollection
             If oPrinter.Item("Name").ToString.ToLower.Equals(sPrinterName.ToLower) Then
@@ -55,6 +56,10 @@ Partial Public Class PoulesMaken
                 Exit Function
             End If
         Next
+        Finally
+            oReturnCollection.Dispose()
+            oPrinterQuery.Dispose()
+        End Try
 
     End Function
     Dim NrOfPages As Byte = 0
@@ -223,12 +228,14 @@ Partial Public Class PoulesMaken
             ' Jobs left in the default queue are purged when the form opens and again when it
             ' closes. Administering the queue needs rights the user may lack, and any failure is
             ' swallowed so the form still opens.
-            Dim ps As New LocalPrintServer(PrintSystemDesiredAccess.AdministrateServer)
-            Dim pq As New PrintQueue(ps, ps.DefaultPrintQueue.FullName, PrintSystemDesiredAccess.AdministratePrinter)
+            Using ps As New LocalPrintServer(PrintSystemDesiredAccess.AdministrateServer)
+            Using pq As New PrintQueue(ps, ps.DefaultPrintQueue.FullName, PrintSystemDesiredAccess.AdministratePrinter)
             'Purge queue
             If pq.NumberOfJobs > 0 Then
                 pq.Purge()
             End If
+            End Using
+            End Using
 
         Catch ex As Exception
 
@@ -296,12 +303,14 @@ Partial Public Class PoulesMaken
     End Sub
     Private Sub Form2_Closing(sender As Object, e As CancelEventArgs) Handles Me.Closing
         Try
-            Dim ps As New LocalPrintServer(PrintSystemDesiredAccess.AdministrateServer)
-            Dim pq As New PrintQueue(ps, ps.DefaultPrintQueue.FullName, PrintSystemDesiredAccess.AdministratePrinter)
+            Using ps As New LocalPrintServer(PrintSystemDesiredAccess.AdministrateServer)
+            Using pq As New PrintQueue(ps, ps.DefaultPrintQueue.FullName, PrintSystemDesiredAccess.AdministratePrinter)
             'Purge queue
             If pq.NumberOfJobs > 0 Then
                 pq.Purge()
             End If
+            End Using
+            End Using
         Catch ex As Exception
 
         End Try
