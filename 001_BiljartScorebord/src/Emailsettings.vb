@@ -232,9 +232,6 @@ Public Class Emailsettings
         End If
         Me.Cursor = Spelers.cur
 
-        Dim wmiQuery As String = "SELECT * FROM Win32_BaseBoard"
-        Dim searcher As New Management.ManagementObjectSearcher(wmiQuery)
-        searcher.Dispose()
 
         GetPNR()
 
