@@ -33,7 +33,7 @@ Partial Public Class Scorebord
                 ' flips the toggle. The key that triggered this check is dropped by the Exit Sub
                 ' below, so the user has to press it again.
                 keybd_event(VK_NUMLOCK, 0, 0, &H0)
-                keybd_event(VK_NUMLOCK, 0, 2, &H0)
+                keybd_event(VK_NUMLOCK, 0, KEYEVENTF_KEYUP, &H0)
                 Exit Sub
             End If
         Else
@@ -42,7 +42,7 @@ Partial Public Class Scorebord
             ' End, Insert, Delete) alongside the NumPad ones.
             If GetKeyState(VK_NUMLOCK) = 1 Or GetKeyState(VK_NUMLOCK) = -127 Then
                 keybd_event(VK_NUMLOCK, 0, 0, &H0)
-                keybd_event(VK_NUMLOCK, 0, 2, &H0)
+                keybd_event(VK_NUMLOCK, 0, KEYEVENTF_KEYUP, &H0)
                 Exit Sub
             End If
         End If
@@ -783,7 +783,7 @@ Partial Public Class Scorebord
                                     Application.DoEvents()
                                     If GetKeyState(VK_NUMLOCK) = 0 Or GetKeyState(VK_NUMLOCK) = -128 Then
                                         keybd_event(VK_NUMLOCK, 0, 0, &H0)
-                                        keybd_event(VK_NUMLOCK, 0, 2, &H0)
+                                        keybd_event(VK_NUMLOCK, 0, KEYEVENTF_KEYUP, &H0)
                                     End If
                                 Else
                                     ' Per-point entry restores timing if TimeOutTimerWasOn, uses a
@@ -799,7 +799,7 @@ Partial Public Class Scorebord
                                     Blocktimer.Interval = 200
                                     If GetKeyState(VK_NUMLOCK) = 1 Or GetKeyState(VK_NUMLOCK) = -127 Then
                                         keybd_event(VK_NUMLOCK, 0, 0, &H0)
-                                        keybd_event(VK_NUMLOCK, 0, 2, &H0)
+                                        keybd_event(VK_NUMLOCK, 0, KEYEVENTF_KEYUP, &H0)
                                     End If
                                 End If
                                 While Spelers.MouseStatus < 0

@@ -141,12 +141,12 @@ Partial Public Class Spelers
         If MultiInput = True Then
             If GetKeyState(VK_NUMLOCK) = 0 Or GetKeyState(VK_NUMLOCK) = -128 Then
                 keybd_event(VK_NUMLOCK, 0, 0, 0)
-                keybd_event(VK_NUMLOCK, 0, 2, 0)
+                keybd_event(VK_NUMLOCK, 0, KEYEVENTF_KEYUP, 0)
             End If
         Else
             If GetKeyState(VK_NUMLOCK) = 1 Or GetKeyState(VK_NUMLOCK) = -127 Then
                 keybd_event(VK_NUMLOCK, 0, 0, 0)
-                keybd_event(VK_NUMLOCK, 0, 2, 0)
+                keybd_event(VK_NUMLOCK, 0, KEYEVENTF_KEYUP, 0)
             End If
         End If
         Application.DoEvents()

@@ -395,7 +395,7 @@ Partial Public Class Spelers
         ' settings screen.
         If GetKeyState(VK_NUMLOCK) = 0 Or GetKeyState(VK_NUMLOCK) = -128 Then
             keybd_event(VK_NUMLOCK, 0, 0, 0)
-            keybd_event(VK_NUMLOCK, 0, &H2, 0)
+            keybd_event(VK_NUMLOCK, 0, KEYEVENTF_KEYUP, 0)
         End If
         Me.Cursor = cur
         SpelesLijstMouseOn = False

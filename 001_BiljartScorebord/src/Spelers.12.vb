@@ -282,7 +282,7 @@ Partial Public Class Spelers
             If (Not NumlockState And GetKeyState(VK_NUMLOCK) = 1) Or GetKeyState(VK_NUMLOCK) = -127 Or (NumlockState And (GetKeyState(VK_NUMLOCK) = 0 Or GetKeyState(VK_NUMLOCK) = -128)) Then
                 ' A key-down and a key-up (flag 2) together flip the NumLock toggle once.
                 keybd_event(VK_NUMLOCK, 0, 0, 0)
-                keybd_event(VK_NUMLOCK, 0, 2, 0)
+                keybd_event(VK_NUMLOCK, 0, KEYEVENTF_KEYUP, 0)
             End If
 
         Catch ex As Exception
@@ -496,7 +496,7 @@ EndFormClose:
         ' SwitchToTextMode.
         If SwitchToTextMode And GetKeyState(VK_NUMLOCK) = 0 Or GetKeyState(VK_NUMLOCK) = -128 Then
             keybd_event(VK_NUMLOCK, 0, 0, 0)
-            keybd_event(VK_NUMLOCK, 0, 2, 0)
+            keybd_event(VK_NUMLOCK, 0, KEYEVENTF_KEYUP, 0)
         End If
 
 

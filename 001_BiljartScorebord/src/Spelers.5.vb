@@ -82,7 +82,7 @@ Partial Public Class Spelers
             ' A synthetic key press and release (&H2 is key-up) toggles Num Lock on when it was
             ' off.
             keybd_event(VK_NUMLOCK, &H0, 0, 0) '-> Numlock key down
-            keybd_event(VK_NUMLOCK, &H0, &H2, 0) '-> Numlock key up
+            keybd_event(VK_NUMLOCK, &H0, KEYEVENTF_KEYUP, 0) '-> Numlock key up
         End If
         FormBorderStyle = Windows.Forms.FormBorderStyle.None
         WindowState = System.Windows.Forms.FormWindowState.Maximized

@@ -625,12 +625,12 @@ Partial Public Class Spelers
                     ' without.
                     If GetKeyState(VK_NUMLOCK) = 0 Or GetKeyState(VK_NUMLOCK) = -128 Then
                         keybd_event(VK_NUMLOCK, &H0, &H0, 0)
-                        keybd_event(VK_NUMLOCK, &H0, &H2, 0)
+                        keybd_event(VK_NUMLOCK, &H0, KEYEVENTF_KEYUP, 0)
                     End If
                 Else
                     If GetKeyState(VK_NUMLOCK) = 1 Or GetKeyState(VK_NUMLOCK) = -127 Then
                         keybd_event(VK_NUMLOCK, &H0, &H0, 0)
-                        keybd_event(VK_NUMLOCK, &H0, &H2, 0)
+                        keybd_event(VK_NUMLOCK, &H0, KEYEVENTF_KEYUP, 0)
                     End If
                 End If
 

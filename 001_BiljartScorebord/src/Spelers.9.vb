@@ -232,7 +232,7 @@ Partial Public Class Spelers
             ' (flag 2) switches it on so targets can be typed on the keypad.
             If GetKeyState(VK_NUMLOCK) = 0 Or GetKeyState(VK_NUMLOCK) = -128 Then
                 keybd_event(VK_NUMLOCK, 0, 0, 0)
-                keybd_event(VK_NUMLOCK, 0, 2, 0)
+                keybd_event(VK_NUMLOCK, 0, KEYEVENTF_KEYUP, 0)
             End If
             ' The password is asked only for lists numbered below 9.
             If UserPW = True And LijstNummer < 9 Then
@@ -470,7 +470,7 @@ Partial Public Class Spelers
         ' as NumLock on, and it is switched off again.
         If GetKeyState(VK_NUMLOCK) = 1 Or GetKeyState(VK_NUMLOCK) = -127 Then
             keybd_event(VK_NUMLOCK, 0, 0, 0)
-            keybd_event(VK_NUMLOCK, 0, 2, 0)
+            keybd_event(VK_NUMLOCK, 0, KEYEVENTF_KEYUP, 0)
         End If
         Exit Sub
     End Sub
