@@ -3,7 +3,7 @@ Imports Biljart_Scorebord
 Public Class EmailTests
     Private Shared ReadOnly Instellingen As String = Environment.GetFolderPath(Environment.SpecialFolder.LocalApplicationData) & "/Biljartscorebord/"
     Private Shared ReadOnly UitslagenMap As String = Environment.GetFolderPath(Environment.SpecialFolder.UserProfile) & "/Biljart Scorebord Uitslagen/"
-    Private Shared ReadOnly Vandaag As String = Date.Today.ToString("dd-MM-yyyy")
+    Private Shared ReadOnly Vandaag As String = UitslagenTests.Vandaag
 
     ''' <summary>What the local SMTP server that .ci/run starts has received so far.</summary>
     Private Shared Function Ontvangen() As String

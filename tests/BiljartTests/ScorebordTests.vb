@@ -220,7 +220,7 @@ Public Class ScorebordTests
                 bord.BeginKnop.PerformClick()
                 Wacht(500)
             End Sub, lijstInstelling)
-        Dim dag = File.ReadAllText(Uitslagen & "Klein-Band/" & Date.Today.ToString("dd-MM-yyyy") & ".txt")
+        Dim dag = File.ReadAllText(Uitslagen & "Klein-Band/" & UitslagenTests.Vandaag & ".txt")
         Assert.Contains("Anna" & ChrW(160) & "- Bert" & ChrW(160) & "  2 - 0", dag)
     End Sub
 
@@ -270,7 +270,7 @@ Public Class ScorebordTests
                 Klik(lijst.UitslagenKnop)
                 Assert.Contains("Anna" & ChrW(160) & "- Bert", getoond)
             End Sub)
-        Dim dag = Uitslagen & "Klein-Band/" & Date.Today.ToString("dd-MM-yyyy") & ".txt"
+        Dim dag = Uitslagen & "Klein-Band/" & UitslagenTests.Vandaag & ".txt"
         Assert.True(File.Exists(dag), dag)
         Assert.Contains("Anna" & ChrW(160) & "- Bert", File.ReadAllText(dag))
     End Sub
@@ -341,7 +341,7 @@ Public Class ScorebordTests
                 bord.BeginKnop.PerformClick()
                 Wacht(500)
             End Sub, lijstInstelling)
-        Dim dag = File.ReadAllText(Uitslagen & "Sets/" & Date.Today.ToString("dd-MM-yyyy") & ".txt")
+        Dim dag = File.ReadAllText(Uitslagen & "Sets/" & UitslagenTests.Vandaag & ".txt")
         Assert.Contains("Anna" & ChrW(160) & "- Bert" & ChrW(160) & "  0 - 2", dag)
         Assert.Contains("Bert" & ChrW(160) & "- Anna" & ChrW(160) & "  2 - 0", dag)
     End Sub
@@ -411,7 +411,7 @@ Public Class ScorebordTests
         ' The sheet of the match on the board (not yet saved): inning 1, A's run and total, B's run and total.
         Assert.Matches("Speler A : Anna \(2\)\s+Speler B : Bert \(2\)", tekst)
         Assert.Matches("(?m)^\s*1\s+2\s+2\s+1\s+1\s*$", tekst)
-        Assert.Contains("Anna" & ChrW(160) & "- Bert", File.ReadAllText(Uitslagen & "Klein-Band/" & Date.Today.ToString("dd-MM-yyyy") & ".txt"))
+        Assert.Contains("Anna" & ChrW(160) & "- Bert", File.ReadAllText(Uitslagen & "Klein-Band/" & UitslagenTests.Vandaag & ".txt"))
     End Sub
 
     <Fact>
@@ -442,7 +442,7 @@ Public Class ScorebordTests
     <Fact>
     Sub OnafgewerkteWedstrijdSluitenViaDeHoek()
         Dim vraag As String = ""
-        Dim dagbestand = Uitslagen & "Klein-Band/" & Date.Today.ToString("dd-MM-yyyy") & ".txt"
+        Dim dagbestand = Uitslagen & "Klein-Band/" & UitslagenTests.Vandaag & ".txt"
         Dim dag = If(File.Exists(dagbestand), File.ReadAllText(dagbestand), "")
         MetSpelers({"Anna", "30", "Bert", "20"},
             Sub(lijst)

@@ -2,7 +2,8 @@ Imports Biljart_Scorebord
 
 Public Class UitslagenTests
     Friend Shared ReadOnly Map As String = Environment.GetFolderPath(Environment.SpecialFolder.UserProfile) & "/Biljart Scorebord Uitslagen/"
-    Friend Shared ReadOnly Vandaag As String = Date.Today.ToString("dd-MM-yyyy")
+    ''' <summary>The day of the results files: the program (Spelers.SetDatum) counts hours 0 to 6 to the day before.</summary>
+    Friend Shared ReadOnly Vandaag As String = Date.Now.AddHours(-7).ToString("dd-MM-yyyy")
 
     ''' <summary>One match block as the board saves it: header, names and score, titles, A's and B's totals.</summary>
     Private Shared Function Wedstrijd(nr As Integer, a As String, b As String, stand As String, tspA As Integer, pntA As Integer, tspB As Integer, pntB As Integer) As String
@@ -159,7 +160,7 @@ Public Class UitslagenTests
     <Fact>
     Sub DagUitslagenCsvEnDatumVerwijderen()
         DrieWedstrijden()
-        Dim gisteren = Date.Today.AddDays(-1)
+        Dim gisteren = Date.Now.AddHours(-7).AddDays(-1)
         File.Copy(Map & "Klein-Band/" & Vandaag & ".txt", Map & "Klein-Band/" & gisteren.ToString("dd-MM-yyyy") & ".txt", True)
         Wedstrijdblad("Anna - Bert", 3, "GB", "2")
         Dim csv = Map & "Excel/Uitslagen/Klein-Band/" & Vandaag & ".csv"
