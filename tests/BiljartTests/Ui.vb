@@ -66,6 +66,8 @@ Friend Module Ui
                                                KlikStandaard(dialoog)
                                                Return
                                            End If
+                                           ' A tick inside a form's Load (its DoEvents) comes before that form is ready.
+                                           If New StackTrace().GetFrames().Any(Function(f) f.GetMethod().Name = "OnLoad") Then rustig = 0 : Return
                                            Dim hoofd = Application.OpenForms.OfType(Of T)().FirstOrDefault(Function(f) f.Visible)
                                            rustig += 1
                                            If hoofd Is Nothing OrElse rustig < 4 Then Return
