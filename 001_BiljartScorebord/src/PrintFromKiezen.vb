@@ -154,6 +154,8 @@ Public Class PrintFromKiezen
     Sub WedstrijdbladDrukken()
         Try
             T1Tick = 0
+            ' A retry builds the pages again from the first one, with fresh running totals.
+            Afdrukbladen = 0 : TotA = 0 : TotB = 0
             PrintTimer.Stop()
             ' Re-entry guard: a click while a sheet is being prepared or printed is ignored.
             If Label1.Text = "Bezig met afdrukken" Or Label1.Text = "Printen voorbereiden" Then Exit Sub

@@ -377,7 +377,7 @@ Partial Public Class Scorebord
             ' than 4 remain.
             If Spelers.Ring5 Then
                 If NPA.Visible Then
-                    If Val(BPA.Text) > 0 Then
+                    If Val(BPA.Text) = 0 Then
                         If Val(TSPA.Text) - Val(NPA.Text) < 6 Then
                             NTMA.Visible = True
                         Else

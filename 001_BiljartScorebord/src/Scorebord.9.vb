@@ -22,13 +22,12 @@ Partial Public Class Scorebord
         Spelers.SingleReady = False
         Spelers.ScorebordIsOpening = False
         Spelers.ScorebordOnTop = False
-        ' A normal close always removes the "not saved" marker. The flag is then reset, so it
-        ' holds for one close only.
+        ' A normal close always removes the "not saved" marker. The flag is reset after the
+        ' end-of-match cleanup below, so it holds for one close only.
         If NormalClosed Then
             If File.Exists(Spelers.TempMap & "FileNotSaved") Then
                 File.Delete(Spelers.TempMap & "FileNotSaved")
             End If
-            NormalClosed = False
             Application.DoEvents()
         End If
         ' No innings played (BRT is 0). If NPA is also 0 nothing was scored, so both markers go.
@@ -106,6 +105,7 @@ Partial Public Class Scorebord
                 End If
             End If
         End If
+        NormalClosed = False
         Spelers.NaamSB = False
         Spelers.WedstrijdRecover = False
         Application.DoEvents()

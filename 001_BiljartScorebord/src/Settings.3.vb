@@ -91,8 +91,9 @@ Partial Public Class Settings
             ZoekDrive = LastDrive
             Dim QueryCol = GetObject("Winmgmts:").ExecQuery("Select * from Win32_LogicalDisk")
             For Each objItem In QueryCol
-                ' MediaType 12 is WMI's fixed hard disk media.
-                If (objItem.MediaType.ToString() = "12") Then
+                ' MediaType 12 is WMI's fixed hard disk media. A network or optical drive may have
+                ' none.
+                If (CStr(objItem.MediaType) = "12") Then
                     If (objItem.Caption <> "") Then
                         Base += 1
                         DriveBaseL(Base) = objItem.Caption
@@ -104,7 +105,7 @@ Partial Public Class Settings
             For Each objItem In QueryCol
                 ' InStr returns 0 when the text is absent. And-ing it with the caption test is
                 ' nonzero only when both hold.
-                If InStr(objItem.MediaType.ToString(), "External hard disk media") And objItem.Caption <> "" Then
+                If InStr(CStr(objItem.MediaType), "External hard disk media") And objItem.Caption <> "" Then
                     Dim ExtDrive As String = ""
                     For Each Part In GetObject("Winmgmts:").ExecQuery("ASSOCIATORS OF {Win32_DiskDrive.DeviceID='" & objItem.DeviceID.ToString().Replace("\", "\\") & "'} WHERE AssocClass = Win32_DiskDriveToDiskPartition")
                         For Each LogDisk In GetObject("Winmgmts:").ExecQuery("ASSOCIATORS OF {Win32_DiskPartition.DeviceID='" & Part.DeviceID.ToString() & "'} WHERE AssocClass = Win32_LogicalDiskToPartition")

@@ -31,7 +31,7 @@ Partial Public Class Spelers
                 USBSchijfC = New String(30) {}
                 Dim CC32 As Byte = 0
                 For Each queryObj As Object In GetObject("Winmgmts:").ExecQuery("Select * from Win32_LogicalDisk")
-                    If queryObj.MediaType.ToString = "12" Then
+                    If CStr(queryObj.MediaType) = "12" Then
                         If queryObj.Caption <> "" Then
                             C32 = C32 + 1
                             USBSchijf(C32) = queryObj.Caption
@@ -39,7 +39,7 @@ Partial Public Class Spelers
                     End If
                 Next
                 For Each queryObj As Object In GetObject("Winmgmts:").ExecQuery("Select * from Win32_DiskDrive")
-                    If InStr(queryObj.MediaType.ToString, "External hard disk media") And queryObj.Caption <> "" Then
+                    If InStr(CStr(queryObj.MediaType), "External hard disk media") And queryObj.Caption <> "" Then
                         CC32 = CC32 + 1
                         ' Every external disk found here maps to the last logical disk collected
                         ' above, not to its own letter.

@@ -251,10 +251,13 @@ Public Class Uitslagen
             Spelers.SetAttribNormal(ExcelOpslag & ComboBox1.Text & ".csv")
             Application.DoEvents()
             ' The whole CSV is rewritten as UTF-8 without a byte order mark. This happens before
-            ' Datafout is checked below.
-            Using writer As New StreamWriter(ExcelOpslag & ComboBox1.Text & ".csv")
-                writer.Write(ExcelUitslag)
-            End Using
+            ' Datafout is checked below. Write errors are ignored, as in Load.
+            Try
+                Using writer As New StreamWriter(ExcelOpslag & ComboBox1.Text & ".csv")
+                    writer.Write(ExcelUitslag)
+                End Using
+            Catch
+            End Try
         End If
         TextBox1.Select(0, 0)
         TextBox1.ScrollToCaret()
@@ -418,10 +421,9 @@ Public Class Uitslagen
                         ' not parse are skipped.
                         If IsDate(Text) Then
 
-                            Rindex += 1
-
                             Dim woord = Text.Split("-")
                             If woord.Length = 3 Then
+                                Rindex += 1
                                 gevonden = True
                                 Array.Resize(Dates, Rindex)
                                 ' A name "p1-p2-p3" is stored as "p3/p2/p1" so the string sort
@@ -1518,27 +1520,28 @@ Public Class Uitslagen
                                         Catch
                                         End Try
                                         ' If the data file is gone, the selection moves one date
-                                        ' up and the CSV of the removed date is deleted. Otherwise
-                                        ' the same date is reloaded.
+                                        ' up (or to the first date left) and the CSV of the removed
+                                        ' date is deleted. Otherwise the same date is reloaded. The
+                                        ' removal left no selection, so cs tells where it was.
                                         If Not File.Exists(Openfile) Then
-                                            If ComboBox1.Items.Count > 1 Then
-                                                If ComboBox1.SelectedIndex > 1 Then
-                                                    ComboBox1.SelectedIndex = ComboBox1.SelectedIndex - 1
-                                                    DochangeComBoBox()
-                                                Else
-                                                    If ComboBox1.SelectedIndex = 1 Then
-                                                        ComboBox1.SelectedIndex = 0
-                                                        DochangeComBoBox()
-                                                    End If
-
-                                                End If
-                                            End If
                                             If File.Exists(ExcelUitslagbestand) Then
                                                 Try
                                                     File.Delete(ExcelUitslagbestand)
                                                 Catch
 
                                                 End Try
+                                            End If
+                                            If ComboBox1.Items.Count > 0 Then
+                                                If cs > 1 Then
+                                                    cs -= 1
+                                                    ComboBox1.SelectedIndex = cs
+                                                    DochangeComBoBox()
+                                                Else
+                                                    cs = 0
+                                                    ComboBox1.SelectedIndex = 0
+                                                    DochangeComBoBox()
+
+                                                End If
                                             End If
                                         Else
                                             DochangeComBoBox()

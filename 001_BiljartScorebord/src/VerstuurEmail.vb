@@ -358,7 +358,11 @@ Public Class VerstuurEmail
         For i = 1 To 8 ' Email(0) is niet gebruikt; maar is toch toegevoegd
             If Not Email(i) = "" Then
                 Dosend = True
-                mail.To.Add(Email(i))
+                ' An address that is not valid is skipped, as the settings screen drops it.
+                Try
+                    mail.To.Add(Email(i))
+                Catch ex As FormatException
+                End Try
             End If
         Next
         Application.DoEvents()
@@ -502,6 +506,8 @@ Public Class VerstuurEmail
                     EmailWarning.ShortText = True
                     EmailWarning.Label1.Text = "Beveiligde verbinding op poort 25 staat aan"
                     EmailWarning.Label2.Text = "of fout in afzender of in alle andere emailadressen!"
+                    EmailWarning.ShowDialog()
+                    EmailWarning.Dispose()
                     Versturen.Text = "Uitslag versturen"
                     Versturen.BackColor = Color.Yellow
                     Noclick = False
@@ -513,6 +519,8 @@ Public Class VerstuurEmail
                     EmailWarning.ShortText = True
                     EmailWarning.Label1.Text = "Fout in het emailadres van de afzender"
                     EmailWarning.Label2.Text = " of alle andere emailadressen!"
+                    EmailWarning.ShowDialog()
+                    EmailWarning.Dispose()
                     Versturen.Text = "Uitslag versturen"
                     Versturen.BackColor = Color.Yellow
                     Noclick = False

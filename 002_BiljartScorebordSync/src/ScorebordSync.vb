@@ -117,6 +117,8 @@ Public Class ScorebordSync
         Application.DoEvents()
 
         Dim CurrentList As String()
+        ' On a first run the results folder is made here.
+        If Not Directory.Exists(WedstrijdOpslagMap) Then Directory.CreateDirectory(WedstrijdOpslagMap)
         ' Read-only and other attributes are cleared on every file in the results folder,
         ' including LastFolder.dat, because a StreamWriter cannot open a read-only file for
         ' writing.

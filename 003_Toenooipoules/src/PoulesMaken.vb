@@ -193,7 +193,9 @@ Partial Public Class PoulesMaken
             Dim drawFont As New Drawing.Font(Printfont, 15.75, FontStyle.Regular, GraphicsUnit.Point)
             e.Graphics.DrawString(TextToPrint, drawFont, System.Drawing.Brushes.Black, 0.0, 50)
             ' HasMorePages stays True until PrintNr reaches NrOfPages, and that is what triggers
-            ' the next PrintPage call.
+            ' the next PrintPage call. Pool breaks leave blank slots, so a page is added while lines
+            ' are left.
+            If PrintNr = NrOfPages And LinesOnPage > 0 And TextLineNr <= TextBox1.Lines.Length - 1 Then NrOfPages += 1
             If PrintNr = NrOfPages Then
                 e.HasMorePages = False
             Else
@@ -306,7 +308,8 @@ Partial Public Class PoulesMaken
             Using ps As New LocalPrintServer(PrintSystemDesiredAccess.AdministrateServer)
             Using pq As New PrintQueue(ps, ps.DefaultPrintQueue.FullName, PrintSystemDesiredAccess.AdministratePrinter)
             'Purge queue
-            If pq.NumberOfJobs > 0 Then
+            ' A list still followed by PrinterVolgen is being printed and stays in the queue.
+            If pq.NumberOfJobs > 0 AndAlso Not PrinterVolgen.Visible Then
                 pq.Purge()
             End If
             End Using
@@ -660,6 +663,8 @@ Partial Public Class PoulesMaken
 
             Dim drawFont As New Drawing.Font(Printfont, 15.75, FontStyle.Regular, GraphicsUnit.Point)
             e.Graphics.DrawString(TextToPrint, drawFont, System.Drawing.Brushes.Black, 5, 50)
+            ' As on paper: a page is added while lines are left after the pool breaks.
+            If PrintNr = NrOfPages And LinesOnPage > 0 And TextLineNr <= If(PrintContalist, TextBox1.Lines.Length - 1, AantalLines) Then NrOfPages += 1
             If PrintNr = NrOfPages Then
                 e.HasMorePages = False
             Else

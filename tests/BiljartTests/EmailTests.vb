@@ -39,6 +39,8 @@ Public Class EmailTests
     <Fact>
     Sub UitslagPerEmailVersturen()
         ServerInstellen()
+        ' A recipient that is no valid address is left out; the others still get the mail.
+        File.WriteAllText(Instellingen & "Email_Settings.dat", File.ReadAllText(Instellingen & "Email_Settings.dat").Replace("leden@example.org" & vbCrLf, "leden@example.org" & vbCrLf & "jan@@example.org"))
         DagMetUitslag()
         Dim eerder = Ontvangen().Length
         Dim melding As String = Nothing
@@ -60,6 +62,40 @@ Public Class EmailTests
         ' The day's CSV and the result text are attached.
         Assert.Contains("filename=" & Vandaag & ".csv", mail)
         Assert.Contains("filename=""Klein-Band " & Vandaag & ".txt""", mail)
+
+        ' A server that drops each connection (a general SMTP failure, here with SSL on): the user is told. The port
+        ' is one that the settings' Short holds.
+        Dim server As New Net.Sockets.TcpListener(Net.IPAddress.Loopback, 2525)
+        server.Start()
+        Dim weiger As New Threading.Thread(Sub()
+                                               Try
+                                                   Do
+                                                       server.AcceptTcpClient().Close()
+                                                   Loop
+                                               Catch
+                                               End Try
+                                           End Sub) With {.IsBackground = True}
+        weiger.Start()
+        File.WriteAllText(Instellingen & "Email_Settings.dat", String.Join(vbCrLf, {"V3", "127.0.0.1", "scorebord@example.org", CStr(CType(server.LocalEndpoint, Net.IPEndPoint).Port), "SSL", "leden@example.org", "", "", "", "", "", ""}))
+        Dim waarschuwing As String = Nothing
+        ScorebordTests.MetSpelers({"Carla", "30", "Dirk", "20"},
+            Sub(lijst)
+                Beantwoord(Sub(uitslagen)
+                               Beantwoord(Sub(verstuur)
+                                              Beantwoord(Sub(w)
+                                                             waarschuwing = CType(w, EmailWarning).Label1.Text
+                                                             w.Close()
+                                                         End Sub)
+                                              Versturen(Sub(t) melding = t)(verstuur)
+                                          End Sub)
+                               Klik(CType(uitslagen, Biljart_Scorebord.Uitslagen).UitslagVersturen)
+                               Knop("Sluiten")(uitslagen)
+                           End Sub)
+                Klik(lijst.UitslagenKnop)
+            End Sub)
+        server.Stop()
+        Assert.Equal("Beveiligde verbinding op poort 25 staat aan", waarschuwing)
+        Assert.Equal("Uitslag versturen", melding)
     End Sub
 
     ''' <summary>Opens Emailsettings from Settings on the player list; instellen does its work there.</summary>

@@ -347,6 +347,31 @@ Public Class ScorebordTests
     End Sub
 
     <Fact>
+    Sub EenOnbeslisteSetreeksBlijftNaHetSluitenTeHervatten()
+        ' List 10 (Sets): 3 sets of 1 inning. After the first set the board is closed with Begin (answered Ja).
+        Dim lijstInstelling = {"ListVersion-1", "Sets", "0", "0", "0", "0", "0", "0", "0", "0", "0", "1", " 3", "Gelijk"}.
+            Concat(Enumerable.Repeat("TSP", 10)).ToArray()
+        Directory.CreateDirectory(Instellingen)
+        File.WriteAllLines(Instellingen & "Sets.dat", {"Anna", "4", "Bert", "2"})
+        MetSpelers({},
+            Sub(lijst)
+                Dim bord = WedstrijdStarten(lijst, 1, 2)
+                For speler = 1 To 2
+                    Toets(bord, Keys.Add)
+                    Toets(bord, Keys.B)
+                Next
+                Wacht(800)
+                Assert.Equal({"0", "1"}, {bord.SetPuntenA.Text, bord.SetpuntenB.Text})
+                Beantwoord(AddressOf KlikStandaard)
+                bord.BeginKnop.PerformClick()
+                Wacht(500)
+                Assert.False(bord.Visible)
+            End Sub, lijstInstelling)
+        ' The marker that offers the rest of the series at the next start.
+        Assert.True(File.Exists(Instellingen & "Temp/SetSerieNotEnded"))
+    End Sub
+
+    <Fact>
     Sub AftelklokEnAfstootklokLopen()
         Directory.CreateDirectory(Instellingen)
         File.WriteAllText(Instellingen & "Settings.dat", String.Join(vbCrLf, {"<Afstoottimer>", "ON", ""}))
@@ -476,6 +501,13 @@ Public Class ScorebordTests
                 Dim bord = WedstrijdStarten(lijst, 2, 1)
                 Toetsen(bord, Keys.ControlKey, Keys.O)
                 Assert.Equal({"Anna", "5"}, {bord.SPA.Text, bord.NTMA.Text})
+                Assert.True(bord.NTMA.Visible)
+                ' A switch later in the match: A's side keeps its 4 points, and Bert's 9 leave 5 to go.
+                For Each t In {Keys.Add, Keys.Add, Keys.Add, Keys.Add, Keys.B, Keys.B}
+                    Toets(bord, t)
+                Next
+                Toetsen(bord, Keys.ControlKey, Keys.O)
+                Assert.Equal({"Bert", "4", "5"}, {bord.SPA.Text, bord.BPA.Text, bord.NTMA.Text})
                 Assert.True(bord.NTMA.Visible)
                 ' I shows or hides the match info (the list) on the board.
                 Dim info = lijst.WedstrijdInfo

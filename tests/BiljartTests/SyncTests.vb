@@ -73,7 +73,8 @@ Public Class SyncTests
 
     <Fact>
     Sub BackupZonderClubnaamWordtGeweigerd()
-        Directory.CreateDirectory(Uitslagen)
+        ' A first run: the results folder is not there yet.
+        If Directory.Exists(Uitslagen) Then Directory.Delete(Uitslagen, True)
         Dim zip = Backup(Nothing, New Dictionary(Of String, String) From {{"Klein-Vrijspel/03-11-2026.txt", Blok(1, "Jan", "Piet")}})
         Start(Of ScorebordSync)(
             Sub(sync)

@@ -157,6 +157,15 @@ Public Class ToenooipoulesTests
                 Assert.Contains("Poule 3", NieuwePdfTekst(pdfs))
                 Toenooipoules.My.MyProject.Forms.PoulesMaken.Close()
             End Sub)
+        ' A long list: the pool breaks leave blank lines on the pages, and the last pool still comes on paper.
+        MetLijst("Poules.dat", {"4"}.Concat(Enumerable.Range(1, 52).Select(Function(i) "Speler " & i & ";" & i & ";")).ToArray(),
+            Sub(lijst)
+                lijst.PoulesMakenVanDezeLijstToolStripMenuItem.PerformClick()
+                Dim pdfs = PdfBestanden()
+                Toenooipoules.My.MyProject.Forms.PoulesMaken.Button1.PerformClick()
+                Assert.Contains("Poule 13", NieuwePdfTekst(pdfs))
+                Toenooipoules.My.MyProject.Forms.PoulesMaken.Close()
+            End Sub)
     End Sub
 
     <Fact>

@@ -163,6 +163,8 @@ Public Class UitslagenTests
         Dim gisteren = Date.Now.AddHours(-7).AddDays(-1)
         File.Copy(Map & "Klein-Band/" & Vandaag & ".txt", Map & "Klein-Band/" & gisteren.ToString("dd-MM-yyyy") & ".txt", True)
         Wedstrijdblad("Anna - Bert", 3, "GB", "2")
+        ' A date-named file that is not day-month-year is no day of the list.
+        File.WriteAllText(Map & "Klein-Band/2026-12.txt", "")
         Dim csv = Map & "Excel/Uitslagen/Klein-Band/" & Vandaag & ".csv"
         Dim datums As String() = Nothing
         ScorebordTests.MetSpelers({"Anna", "30", "Bert", "20", "Carla", "25"},
@@ -171,6 +173,12 @@ Public Class UitslagenTests
                                Dim uitslagen = CType(scherm, Uitslagen)
                                ' The day shown is written as CSV.
                                Assert.Contains("Carla;25;10;10;5;1,000;0;", File.ReadAllText(csv))
+                               ' The day before still loads while a spreadsheet holds its CSV.
+                               Using open As New FileStream(Map & "Excel/Uitslagen/Klein-Band/" & gisteren.ToString("dd-MM-yyyy") & ".csv", FileMode.OpenOrCreate, FileAccess.ReadWrite, FileShare.None)
+                                   uitslagen.ComboBox1.SelectedIndex = 1
+                               End Using
+                               Assert.Contains("Carla", uitslagen.TextBox1.Text)
+                               uitslagen.ComboBox1.SelectedIndex = 0
                                ' A right click on the date deletes it, after two questions.
                                Beantwoord(Knop("Ja"), Knop("Ja"))
                                Muis(uitslagen.ComboBox1, MouseButtons.Right)
@@ -184,6 +192,7 @@ Public Class UitslagenTests
         Assert.False(Directory.Exists(Map & "Wedstrijdbladen/Klein-Band/" & Vandaag))
         Assert.Contains(gisteren.ToString("yyyy/MM/dd"), datums)
         Assert.DoesNotContain(Date.Today.ToString("yyyy/MM/dd"), datums)
+        File.Delete(Map & "Klein-Band/2026-12.txt")
     End Sub
 
     <Fact>
@@ -281,5 +290,23 @@ Public Class UitslagenTests
         Assert.DoesNotContain("Bert" & ChrW(160) & "- Carla", dag)
         Assert.Contains("Anna" & ChrW(160) & "- Bert", dag)
         Assert.Contains("Anna" & ChrW(160) & "- Carla", dag)
+        ' The only match of a day: the day goes, and the day before it is shown.
+        Dim gisteren = Date.Now.AddHours(-7).AddDays(-1).ToString("dd-MM-yyyy")
+        File.Copy(Map & "Klein-Band/" & Vandaag & ".txt", Map & "Klein-Band/" & gisteren & ".txt", True)
+        File.WriteAllText(Map & "Klein-Band/" & Vandaag & ".txt", Wedstrijd(1, "Anna", "Bert", "2 - 0", 30, 30, 20, 12))
+        Dim getoond As String() = Nothing
+        ScorebordTests.MetSpelers({"Anna", "30", "Bert", "20", "Carla", "25"},
+            Sub(lijst)
+                Beantwoord(Sub(scherm)
+                               Dim uitslagen = CType(scherm, Uitslagen)
+                               Beantwoord(Sub(keuze) Klik(CType(keuze, WatTeDoen).Label1), Knop("Ja"))
+                               Muis(uitslagen.TextBox1, MouseButtons.Right, uitslagen.TextBox1.GetPositionFromCharIndex(0).Y)
+                               getoond = {uitslagen.ComboBox1.Text, CStr(uitslagen.TextBox1.Text.Contains("Carla"))}
+                               Knop("Sluiten")(scherm)
+                           End Sub)
+                Klik(lijst.UitslagenKnop)
+            End Sub)
+        Assert.False(File.Exists(Map & "Klein-Band/" & Vandaag & ".txt"))
+        Assert.Equal({gisteren, "True"}, getoond)
     End Sub
 End Class
