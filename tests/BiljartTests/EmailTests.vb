@@ -94,6 +94,7 @@ Public Class EmailTests
                 Klik(lijst.UitslagenKnop)
             End Sub)
         server.Stop()
+        ServerInstellen()
         Assert.Equal("Beveiligde verbinding op poort 25 staat aan", waarschuwing)
         Assert.Equal("Uitslag versturen", melding)
     End Sub
