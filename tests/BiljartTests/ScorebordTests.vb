@@ -292,14 +292,20 @@ Public Class ScorebordTests
             End Sub)
     End Sub
 
-    <Fact>
-    Sub SetsWordenGewonnenOpVerhoudingTotEenWinnaarGekendIs()
-        ' List 10 (Sets): 5 sets of at most 3 innings, with the after-turn (LastList.dat: list, 10 innings limits, sets,
-        ' unequal innings, 10 flags).
-        Dim lijstInstelling = {"ListVersion-1", "Sets", "0", "0", "0", "0", "0", "0", "0", "0", "0", "3", " 5", "Gelijk"}.
-            Concat(Enumerable.Repeat("TSP", 10)).ToArray()
+    ''' <summary>
+    ''' List 10 (Sets) with Anna (4) and Bert (2): its LastList.dat lines (list, 10 innings limits, the last one given,
+    ''' sets, unequal innings, 10 flags).
+    ''' </summary>
+    Private Shared Function SetsLijst(beurten As String, sets As String) As String()
         Directory.CreateDirectory(Instellingen)
         File.WriteAllLines(Instellingen & "Sets.dat", {"Anna", "4", "Bert", "2"})
+        Return {"ListVersion-1", "Sets", "0", "0", "0", "0", "0", "0", "0", "0", "0", beurten, sets, "Gelijk"}.
+            Concat(Enumerable.Repeat("TSP", 10)).ToArray()
+    End Function
+
+    <Fact>
+    Sub SetsWordenGewonnenOpVerhoudingTotEenWinnaarGekendIs()
+        ' List 10 (Sets): 5 sets of at most 3 innings, with the after-turn.
         MetSpelers({},
             Sub(lijst)
                 Dim bord = WedstrijdStarten(lijst, 1, 2)
@@ -340,7 +346,7 @@ Public Class ScorebordTests
                 Assert.Equal("Winnaar" & vbCrLf & "gekend", bord.VolgendeSetKnop.Text)
                 bord.BeginKnop.PerformClick()
                 Wacht(500)
-            End Sub, lijstInstelling)
+            End Sub, SetsLijst("3", " 5"))
         Dim dag = File.ReadAllText(Uitslagen & "Sets/" & UitslagenTests.Vandaag & ".txt")
         Assert.Contains("Anna" & ChrW(160) & "- Bert" & ChrW(160) & "  0 - 2", dag)
         Assert.Contains("Bert" & ChrW(160) & "- Anna" & ChrW(160) & "  2 - 0", dag)
@@ -349,10 +355,6 @@ Public Class ScorebordTests
     <Fact>
     Sub EenOnbeslisteSetreeksBlijftNaHetSluitenTeHervatten()
         ' List 10 (Sets): 3 sets of 1 inning. After the first set the board is closed with Begin (answered Ja).
-        Dim lijstInstelling = {"ListVersion-1", "Sets", "0", "0", "0", "0", "0", "0", "0", "0", "0", "1", " 3", "Gelijk"}.
-            Concat(Enumerable.Repeat("TSP", 10)).ToArray()
-        Directory.CreateDirectory(Instellingen)
-        File.WriteAllLines(Instellingen & "Sets.dat", {"Anna", "4", "Bert", "2"})
         MetSpelers({},
             Sub(lijst)
                 Dim bord = WedstrijdStarten(lijst, 1, 2)
@@ -366,7 +368,7 @@ Public Class ScorebordTests
                 bord.BeginKnop.PerformClick()
                 Wacht(500)
                 Assert.False(bord.Visible)
-            End Sub, lijstInstelling)
+            End Sub, SetsLijst("1", " 3"))
         ' The marker that offers the rest of the series at the next start.
         Assert.True(File.Exists(Instellingen & "Temp/SetSerieNotEnded"))
     End Sub
